@@ -1,0 +1,104 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My.Resources
+    
+    '''<summary>
+    '''  A strongly-typed resource class, for looking up localized strings, etc.
+    '''</summary>
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+     Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0")> _
+    Friend Class ChartStrings
+
+        Private Shared resourceMan As Global.System.Resources.ResourceManager
+
+        Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+
+        Friend Sub New()
+            MyBase.New()
+        End Sub
+
+        '''<summary>
+        '''  Returns the cached ResourceManager instance used by this class.
+        '''</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
+        Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("VC1xxCDB.ChartStrings", GetType(ChartStrings).Assembly)
+                    resourceMan = temp
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Overrides the current thread's CurrentUICulture property for all
+        '''  resource lookups using this strongly typed resource class.
+        '''</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
+        Friend Shared Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set(ByVal value As Global.System.Globalization.CultureInfo)
+                resourceCulture = value
+            End Set
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to Actual frequency response.
+        '''</summary>
+        Friend Shared ReadOnly Property strActualFrequencyResponse() As String
+            Get
+                Return ResourceManager.GetString("strActualFrequencyResponse", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to Frequency.
+        '''</summary>
+        Friend Shared ReadOnly Property strFrequency() As String
+            Get
+                Return ResourceManager.GetString("strFrequency", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to Frequency response.
+        '''</summary>
+        Friend Shared ReadOnly Property strFrequencyResponse() As String
+            Get
+                Return ResourceManager.GetString("strFrequencyResponse", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to Last frequency response.
+        '''</summary>
+        Friend Shared ReadOnly Property strLastFrequencyResponse() As String
+            Get
+                Return ResourceManager.GetString("strLastFrequencyResponse", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to Reference frequency response.
+        '''</summary>
+        Friend Shared ReadOnly Property strReferenceFrequencyResponse() As String
+            Get
+                Return ResourceManager.GetString("strReferenceFrequencyResponse", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to Tolerance Zone.
+        '''</summary>
+        Friend Shared ReadOnly Property strToleranceZone() As String
+            Get
+                Return ResourceManager.GetString("strToleranceZone", resourceCulture)
+            End Get
+        End Property
+    End Class
+End Namespace
