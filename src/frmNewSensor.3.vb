@@ -7,9 +7,6 @@ Partial Public Class frmNewSensor
     Inherits System.Windows.Forms.Form
 
     'Measurement Settings
-    Friend strLastAP, _
-        strLastRef1, _
-        strLastRef2 As String
     '-----------------------------------
     'Sensor parameter
     '-----------------------------------

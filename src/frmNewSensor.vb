@@ -81,9 +81,9 @@ Partial Public Class frmNewSensor
     Friend intSensortype As Integer = -1
     Friend strSensortype As String = ""
     Friend strSerialnumber As String = ""
-    Friend strLastAP As String = ""
-    Friend strLastRef1 As String = ""
-    Friend strLastRef2 As String = ""
+    Friend strLastAP As String = "-"
+    Friend strLastRef1 As String = "-"
+    Friend strLastRef2 As String = "-"
     ''' <summary>
     ''' Each list is created once at declaration. Code that uses them should clear them rather than
     ''' assume they start as Nothing, unless a field is reassigned elsewhere.

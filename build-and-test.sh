@@ -1,0 +1,17 @@
+#!/usr/bin/env bash
+# Builds src and tests, then runs the xunit tests under Mono and Xvfb.
+set -eu
+cd "$(dirname "$0")"
+dotnet build tests/VC1xxCDB.Tests.vbproj -nologo -v q
+cd tests/bin/Debug/net48
+set +e
+MONO_IOMAP=all xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" VC1xxCDB.Tests.dll -noappdomain | tee /tmp/xunit-out.txt
+rc=${PIPESTATUS[0]}
+set -e
+line=$(grep -Eo 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' /tmp/xunit-out.txt | tail -1)
+if [ -n "$line" ]; then
+  t=$(echo "$line" | sed -E 's/Total: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+  f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); s=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
+  echo "$((t - f - s)) passed, $((f + e)) failed, $s skipped"
+fi
+exit $rc
