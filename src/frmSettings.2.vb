@@ -143,9 +143,9 @@ Partial Public Class frmSettings
         My.Settings.ProgramLanguageAutomatic = chbxLanguageAutomatic.Checked
         Select Case True
             Case rbLangEnglish.Checked
-                My.Settings.Language = 0
+                My.Settings.ProgramLanguage = 0
             Case rbLangGerman.Checked
-                My.Settings.Language = 1
+                My.Settings.ProgramLanguage = 1
         End Select
         Select Case cbxConvidence.SelectedIndex
             Case 0

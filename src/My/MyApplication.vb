@@ -59,4 +59,12 @@ Partial Class MyApplication
     End Function
 
 End Class
+
+''' <summary>
+''' Program language stored in My.Settings.ProgramLanguage.
+''' </summary>
+Public Enum AppLanguage
+    English = 0
+    German = 1
+End Enum
 End Namespace
