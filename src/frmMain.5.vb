@@ -390,7 +390,7 @@ Partial Public Class frmMain
 
                     'Create new node for unassigned sensors
                     tnSubNode = tnMainNode.Nodes.Add(My.Resources.frmMainStrings.strUnassignedSensors)
-                    tnSubNode.Text = My.Resources.frmMainStrings.strUnassignedSensors
+                    tnSubNode.Tag = My.Resources.frmMainStrings.strUnassignedSensors
                     tnSubNode.ForeColor = Color.Red
 
                     'Write sensor...

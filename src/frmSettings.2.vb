@@ -71,6 +71,33 @@ Partial Public Class frmSettings
         txtWarmup.Text = CStr(My.Settings.WarmUpTime)
     End Sub
 
+    Private Sub frmSettings_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+        Me.taMeasuringModes.Fill(Me.VC1xxCDBDataSet.MeasuringModes)
+        Me.taTemplates.Fill(Me.VC1xxCDBDataSet.Templates)
+        Me.taMountings.Fill(Me.VC1xxCDBDataSet.Mountings)
+        Me.taUsers.Fill(Me.VC1xxCDBDataSet.Users)
+        LoadSettings()
+        LoadReportSettings()
+
+    End Sub
+
+    Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+
+        SaveSettings()
+        SaveReportSettings()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+
+    End Sub
+
     ' This sub lets the user choose the location of the logo
     Private Sub pbLogo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbLogo.Click
         bLogo = True

@@ -472,31 +472,31 @@ Partial Public Class frmSettings
 
     End Sub
 
-    Private Sub chbxSweep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chbxSweep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxSweep.CheckedChanged
 
         gbSweepSettings.Enabled = chbxSweep.Checked
 
     End Sub
 
-    Private Sub chbxFixedSweep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chbxFixedSweep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxFixedSweep.CheckedChanged
 
         gbFixedSweepSettings.Enabled = chbxFixedSweep.Checked
 
     End Sub
 
-    Private Sub chbxSweep_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chbxSweep_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxSweep.EnabledChanged
 
         If chbxSweep.Enabled Then gbSweepSettings.Enabled = chbxSweep.Checked
 
     End Sub
 
-    Private Sub chbxFixedSweep_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chbxFixedSweep_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxFixedSweep.EnabledChanged
 
         If chbxFixedSweep.Enabled Then gbFixedSweepSettings.Enabled = chbxFixedSweep.Checked
 
     End Sub
 
-    Private Sub rbListProtocol_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rbListProtocol_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbListProtocol.CheckedChanged
 
         chbxSensortype.Enabled = Not rbListProtocol.Checked
         chbxMeasurmentDescription.Enabled = Not rbListProtocol.Checked
