@@ -57,8 +57,9 @@ Namespace Microsoft.Reporting.WinForms
         Public Sub Write(ByVal stream As Stream, ByVal lines As IList(Of String))
             Dim records As New List(Of Byte())
             Dim text As Byte() = Encoding.Unicode.GetBytes(String.Join(vbCrLf, lines))
-            records.Add(Record(EmrGdiComment, New Integer() {text.Length}, text))
+            ' The comment is not the first record: libgdiplus reads a first comment as an EMF+ header.
             records.Add(Record(EmrSelectObject, StockBlackBrush))
+            records.Add(Record(EmrGdiComment, New Integer() {text.Length}, text))
             For i As Integer = 0 To lines.Count - 1
                 If lines(i).Trim().Length = 0 Then Continue For
                 Using path As New GraphicsPath()
@@ -128,7 +129,7 @@ Namespace Microsoft.Reporting.WinForms
 
         ''' <summary>A record: type, size, the 32-bit values, then the data padded to four bytes.</summary>
         Private Shared Function Record(ByVal type As Integer, ByVal values As Integer(), ByVal data As Byte()) As Byte()
-            Dim result(8 + 4 * values.Length + (data.Length + 3) \ 4 * 4 - 1) As Byte
+            Dim result(8 + 4 * values.Length + ((data.Length + 3) \ 4) * 4 - 1) As Byte
             BitConverter.GetBytes(type).CopyTo(result, 0)
             BitConverter.GetBytes(result.Length).CopyTo(result, 4)
             For k As Integer = 0 To values.Length - 1
