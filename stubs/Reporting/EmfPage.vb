@@ -60,13 +60,15 @@ Namespace Microsoft.Reporting.WinForms
             ' The comment is not the first record: libgdiplus reads a first comment as an EMF+ header.
             records.Add(Record(EmrSelectObject, StockBlackBrush))
             records.Add(Record(EmrGdiComment, New Integer() {text.Length}, text))
-            For i As Integer = 0 To lines.Count - 1
-                If lines(i).Trim().Length = 0 Then Continue For
-                Using path As New GraphicsPath()
-                    path.AddString(lines(i), FontFamily.GenericMonospace, CInt(FontStyle.Regular), m_emSize, New PointF(m_left, m_top + i * m_lineHeight), StringFormat.GenericTypographic)
-                    AddOutline(records, path)
-                End Using
-            Next
+            Using family As FontFamily = FontFamily.GenericMonospace
+                For i As Integer = 0 To lines.Count - 1
+                    If lines(i).Trim().Length = 0 Then Continue For
+                    Using path As New GraphicsPath()
+                        path.AddString(lines(i), family, CInt(FontStyle.Regular), m_emSize, New PointF(m_left, m_top + i * m_lineHeight), StringFormat.GenericTypographic)
+                        AddOutline(records, path)
+                    End Using
+                Next
+            End Using
             records.Add(Record(EmrEof, 0, 16, 20))
             Dim size As Integer = 88
             For Each r As Byte() In records
