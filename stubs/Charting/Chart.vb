@@ -16,7 +16,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         Private ReadOnly toolTip As New ToolTip()
         Private toolTipText As String = ""
-        Private WithEvents repaintTimer As New Timer With {.Interval = 250, .Enabled = True}
+        Private WithEvents repaintTimer As New Timer With {.Interval = 250}
 
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint, True)
@@ -61,10 +61,20 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Return image
         End Function
 
-        ' The chart's parts hold no link back to it, so a visible chart is repainted four times a second
+        ' The chart's parts hold no link back to it, so a chart on screen is repainted four times a second
         ' to show what the program has changed.
         Private Sub repaintTimer_Tick(sender As Object, e As EventArgs) Handles repaintTimer.Tick
             If Visible Then Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            repaintTimer.Start()
+        End Sub
+
+        Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
+            repaintTimer.Stop()
+            MyBase.OnHandleDestroyed(e)
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
