@@ -94,11 +94,12 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             End If
         End Sub
 
-        ' The data point whose position lies within 5 pixels of (x, y), the nearest one winning.
+        ' The visible data point whose position lies within 5 pixels of (x, y), the nearest one winning.
+        ' Transparent series, such as the trend chart's axis copies, are not seen.
         Private Function HitTest(x As Integer, y As Integer) As HitTestResult
             Dim result As New HitTestResult()
             Dim distance As Single = 5
-            For Each s As Charting.Series In Series.Where(Function(item) item.Enabled)
+            For Each s As Charting.Series In Series.Where(Function(item) item.Enabled AndAlso item.Color.A > 0)
                 Dim area As ChartArea = ChartAreas.FirstOrDefault(Function(a) a.Name = s.ChartArea)
                 If area Is Nothing Then Continue For
                 For i As Integer = 0 To s.Points.Count - 1
