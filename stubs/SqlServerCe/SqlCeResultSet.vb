@@ -95,6 +95,8 @@ Namespace System.Data.SqlServerCe
                     If typColumn Is Nothing OrElse lstRows.Exists(Function(r) Not TypeOf r(j) Is DBNull AndAlso r(j).GetType() IsNot typColumn) Then
                         typColumn = GetType(Object)
                     End If
+                    ' Pictures are bound as images, so the grid shows them in an image column.
+                    If typColumn Is GetType(Byte()) Then typColumn = GetType(Drawing.Bitmap)
                     Dim strName As String = strNames(i)
                     Dim n As Integer = 1
                     While dtRows.Columns.Contains(strName)
@@ -104,10 +106,20 @@ Namespace System.Data.SqlServerCe
                     dtRows.Columns.Add(strName, typColumn)
                 Next
                 For Each values As Object() In lstRows
-                    dtRows.Rows.Add(values)
+                    dtRows.Rows.Add(Array.ConvertAll(values, AddressOf BindingValue))
                 Next
             End If
             Return dtRows.DefaultView
+        End Function
+
+        ''' <summary>A value for binding: bytes become the image they hold, or DBNull if they hold none.</summary>
+        Private Shared Function BindingValue(value As Object) As Object
+            If Not TypeOf value Is Byte() Then Return value
+            Try
+                Return New Drawing.Bitmap(New IO.MemoryStream(DirectCast(value, Byte())))
+            Catch ex As ArgumentException
+                Return DBNull.Value
+            End Try
         End Function
 
     End Class
