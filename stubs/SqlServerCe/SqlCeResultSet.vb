@@ -116,10 +116,12 @@ Namespace System.Data.SqlServerCe
         Private Shared Function BindingValue(value As Object) As Object
             If Not TypeOf value Is Byte() Then Return value
             Try
-                Return New Drawing.Bitmap(New IO.MemoryStream(DirectCast(value, Byte())))
+                Dim bmpPicture As New Drawing.Bitmap(New IO.MemoryStream(DirectCast(value, Byte())))
+                ' Mono finds bytes that are no picture only when the size is read.
+                If bmpPicture.Width > 0 Then Return bmpPicture
             Catch ex As ArgumentException
-                Return DBNull.Value
             End Try
+            Return DBNull.Value
         End Function
 
     End Class
