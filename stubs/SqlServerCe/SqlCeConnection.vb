@@ -37,10 +37,7 @@ Namespace System.Data.SqlServerCe
         ''' </summary>
         Private Function SqliteConnectionString() As String
             Dim cs As New DbConnectionStringBuilder() With {.ConnectionString = strConnectionString}
-            Dim strFile As String = ""
-            For Each strKey As String In {"Data Source", "DataSource"}
-                If cs.ContainsKey(strKey) Then strFile = CStr(cs(strKey))
-            Next
+            Dim strFile As String = If(cs.ContainsKey("Data Source"), CStr(cs("Data Source")), "")
             If strFile.IndexOf("|DataDirectory|", StringComparison.OrdinalIgnoreCase) >= 0 Then
                 Dim strDir As String = TryCast(AppDomain.CurrentDomain.GetData("DataDirectory"), String)
                 If String.IsNullOrEmpty(strDir) Then strDir = AppDomain.CurrentDomain.BaseDirectory
@@ -89,7 +86,8 @@ Namespace System.Data.SqlServerCe
 
         Public Overrides ReadOnly Property ServerVersion As String
             Get
-                Return "3.5.8080.0"
+                If State <> ConnectionState.Open Then Throw New InvalidOperationException("The connection is not open.")
+                Return Inner.ServerVersion
             End Get
         End Property
 
