@@ -613,7 +613,6 @@ Partial Class frmMain
         '
         Me.bsCustomers.DataMember = "Customers"
         Me.bsCustomers.DataSource = Me.VC1xxCDBDataSet
-        Me.bsCustomers.Sort = "No"
         '
         'VC1xxCDBDataSet
         '
@@ -754,7 +753,6 @@ Partial Class frmMain
         '
         Me.bsSensortypes.DataMember = "Sensortypes"
         Me.bsSensortypes.DataSource = Me.VC1xxCDBDataSet
-        Me.bsSensortypes.Sort = "No"
         '
         'DataGridViewTextBoxColumn9
         '
@@ -1489,7 +1487,6 @@ Partial Class frmMain
         '
         Me.bsMountings.DataMember = "Mountings"
         Me.bsMountings.DataSource = Me.VC1xxCDBDataSet
-        Me.bsMountings.Sort = "Description"
         '
         'cbxClassID
         '
@@ -1721,7 +1718,6 @@ Partial Class frmMain
         Me.bsSensors_Customers.AllowNew = False
         Me.bsSensors_Customers.DataMember = "Customers"
         Me.bsSensors_Customers.DataSource = Me.VC1xxCDBDataSet
-        Me.bsSensors_Customers.Sort = "Name"
         '
         'DataGridViewTextBoxColumn16
         '
@@ -1743,7 +1739,6 @@ Partial Class frmMain
         '
         Me.bsTemplates.DataMember = "Templates"
         Me.bsTemplates.DataSource = Me.VC1xxCDBDataSet
-        Me.bsTemplates.Sort = "Description"
         '
         'cmsSensors
         '
@@ -1784,7 +1779,6 @@ Partial Class frmMain
         '
         Me.bsSensors.DataMember = "Sensors"
         Me.bsSensors.DataSource = Me.VC1xxCDBDataSet
-        Me.bsSensors.Sort = "SensortypeID, Serialnumber"
         '
         'tcSensors
         '
@@ -2190,7 +2184,6 @@ Partial Class frmMain
         '
         Me.bsSensors_FrequencyResponses.DataMember = "Sensors_FrequencyResponses"
         Me.bsSensors_FrequencyResponses.DataSource = Me.bsSensors
-        Me.bsSensors_FrequencyResponses.Sort = "No DESC"
         '
         'tpSensorsAllMeasurements
         '
@@ -2447,7 +2440,6 @@ Partial Class frmMain
         '
         Me.bsSensors_Measurements.DataMember = "Sensors_Measurements"
         Me.bsSensors_Measurements.DataSource = Me.bsSensors
-        Me.bsSensors_Measurements.Sort = "Date"
         '
         'scDevices
         '
@@ -4100,5 +4092,13 @@ Partial Class frmMain
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
+        ' Under Mono, BindingSource.Sort throws until the binding source is initialized, and on a relation while the parent
+        ' list is empty, so the sorts are set here, and the relation views (frequency responses, measurements) stay unsorted.
+        Me.bsCustomers.Sort = "No"
+        Me.bsSensortypes.Sort = "No"
+        Me.bsMountings.Sort = "Description"
+        Me.bsSensors_Customers.Sort = "Name"
+        Me.bsTemplates.Sort = "Description"
+        Me.bsSensors.Sort = "SensortypeID, Serialnumber"
     End Sub
 End Class

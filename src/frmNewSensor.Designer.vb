@@ -145,7 +145,6 @@ Partial Class frmNewSensor
         '
         Me.bsSensortypes.DataMember = "Sensortypes"
         Me.bsSensortypes.DataSource = Me.VC1xxCDBDataSet
-        Me.bsSensortypes.Sort = "Name"
         '
         'VC1xxCDBDataSet
         '
@@ -187,7 +186,6 @@ Partial Class frmNewSensor
         '
         Me.bsCustomers.DataMember = "Customers"
         Me.bsCustomers.DataSource = Me.VC1xxCDBDataSet
-        Me.bsCustomers.Sort = "Name"
         '
         'cbxTemplate
         '
@@ -203,7 +201,6 @@ Partial Class frmNewSensor
         '
         Me.bsTemplates.DataMember = "Templates"
         Me.bsTemplates.DataSource = Me.VC1xxCDBDataSet
-        Me.bsTemplates.Sort = "Description"
         '
         'lblCustomer
         '
@@ -878,5 +875,10 @@ Partial Class frmNewSensor
         Me.gbLastCalibrationData.PerformLayout()
         Me.ResumeLayout(False)
 
+        ' Under Mono, BindingSource.Sort throws until the binding source is initialized, and on a relation while the parent
+        ' list is empty, so the sorts are set here, and the relation views (frequency responses, measurements) stay unsorted.
+        Me.bsSensortypes.Sort = "Name"
+        Me.bsCustomers.Sort = "Name"
+        Me.bsTemplates.Sort = "Description"
     End Sub
 End Class
