@@ -46,9 +46,9 @@ Public Class VC1xxCDBDataSet
         For i As Integer = 0 To TableColumns.GetUpperBound(0)
             Dim table As DataTable
             Select Case TableColumns(i, 0)
-                Case "Sensors" : table = New SensorsDataTable
-                Case "Sensortypes" : table = New SensortypesDataTable
-                Case "FrequencyResponses" : table = New FrequencyResponsesDataTable
+                Case "Sensors" : table = New TypedTable(Of SensorsRow)
+                Case "Sensortypes" : table = New TypedTable(Of SensortypesRow)
+                Case "FrequencyResponses" : table = New TypedTable(Of FrequencyResponsesRow)
                 Case Else : table = New DataTable
             End Select
             table.TableName = TableColumns(i, 0)
@@ -121,15 +121,15 @@ Public Class VC1xxCDBDataSet
         End Get
     End Property
 
-    Public ReadOnly Property Sensortypes() As SensortypesDataTable
+    Public ReadOnly Property Sensortypes() As TypedTable(Of SensortypesRow)
         Get
-            Return CType(Tables("Sensortypes"), SensortypesDataTable)
+            Return CType(Tables("Sensortypes"), TypedTable(Of SensortypesRow))
         End Get
     End Property
 
-    Public ReadOnly Property Sensors() As SensorsDataTable
+    Public ReadOnly Property Sensors() As TypedTable(Of SensorsRow)
         Get
-            Return CType(Tables("Sensors"), SensorsDataTable)
+            Return CType(Tables("Sensors"), TypedTable(Of SensorsRow))
         End Get
     End Property
 
@@ -139,9 +139,9 @@ Public Class VC1xxCDBDataSet
         End Get
     End Property
 
-    Public ReadOnly Property FrequencyResponses() As FrequencyResponsesDataTable
+    Public ReadOnly Property FrequencyResponses() As TypedTable(Of FrequencyResponsesRow)
         Get
-            Return CType(Tables("FrequencyResponses"), FrequencyResponsesDataTable)
+            Return CType(Tables("FrequencyResponses"), TypedTable(Of FrequencyResponsesRow))
         End Get
     End Property
 
@@ -162,49 +162,26 @@ Public Class VC1xxCDBDataSet
         Return row(column)
     End Function
 
-#Region "Typed tables"
-    Public Class SensorsDataTable
+    ''' <summary>
+    ''' A table whose rows are of the typed row class TRow.
+    ''' </summary>
+    Public Class TypedTable(Of TRow As DataRow)
         Inherits DataTable
 
         Protected Overrides Function GetRowType() As Type
-            Return GetType(SensorsRow)
+            Return GetType(TRow)
         End Function
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
-            Return New SensorsRow(builder)
+            Return CType(Activator.CreateInstance(GetType(TRow), builder), DataRow)
         End Function
     End Class
-
-    Public Class SensortypesDataTable
-        Inherits DataTable
-
-        Protected Overrides Function GetRowType() As Type
-            Return GetType(SensortypesRow)
-        End Function
-
-        Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
-            Return New SensortypesRow(builder)
-        End Function
-    End Class
-
-    Public Class FrequencyResponsesDataTable
-        Inherits DataTable
-
-        Protected Overrides Function GetRowType() As Type
-            Return GetType(FrequencyResponsesRow)
-        End Function
-
-        Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
-            Return New FrequencyResponsesRow(builder)
-        End Function
-    End Class
-#End Region
 
 #Region "Typed rows"
     Public Class SensorsRow
         Inherits DataRow
 
-        Friend Sub New(ByVal builder As DataRowBuilder)
+        Public Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
         End Sub
 
@@ -257,7 +234,7 @@ Public Class VC1xxCDBDataSet
     Public Class SensortypesRow
         Inherits DataRow
 
-        Friend Sub New(ByVal builder As DataRowBuilder)
+        Public Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
         End Sub
 
@@ -271,7 +248,7 @@ Public Class VC1xxCDBDataSet
     Public Class FrequencyResponsesRow
         Inherits DataRow
 
-        Friend Sub New(ByVal builder As DataRowBuilder)
+        Public Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
         End Sub
 
