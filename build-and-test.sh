@@ -4,6 +4,8 @@ set -eu
 cd "$(dirname "$0")"
 dotnet build tests/VC1xxCDB.Tests.vbproj -nologo -v q
 cd tests/bin/Debug/net48
+# The program's settings go to a fresh folder, so each run starts from the defaults.
+export XDG_DATA_HOME="$(mktemp -d)"
 set +e
 MONO_IOMAP=all xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" VC1xxCDB.Tests.dll -noappdomain | tee /tmp/xunit-out.txt
 rc=${PIPESTATUS[0]}

@@ -26,6 +26,17 @@ Namespace My
 #End If
 #End Region
 
+        ''' <summary>
+        ''' Mono's settings provider writes a setting that still holds its default as an empty value, which the next
+        ''' start reads back in place of the default; each setting is assigned before they are saved.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each setting As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(setting.Name) = Me(setting.Name)
+            Next
+            MyBase.Save()
+        End Sub
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
 
