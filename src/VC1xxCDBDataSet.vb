@@ -54,7 +54,9 @@ Public Class VC1xxCDBDataSet
             table.TableName = TableColumns(i, 0)
             For Each strColumn As String In TableColumns(i, 1).Split(" "c)
                 Dim parts As String() = strColumn.Split(":"c)
-                table.Columns.Add(parts(0), If(parts.Length > 1, Type.GetType("System." & parts(1)), GetType(String)))
+                Dim column As DataColumn = table.Columns.Add(parts(0), If(parts.Length > 1, Type.GetType("System." & parts(1)), GetType(String)))
+                ' Flags start as False, as the schema's DEFAULT 0 has them.
+                If column.DataType Is GetType(Boolean) Then column.DefaultValue = False
             Next
             table.PrimaryKey = {table.Columns("No")}
             If Array.IndexOf(NewRowTables, table.TableName) >= 0 Then
