@@ -149,7 +149,7 @@ Partial Public Class frmNewSensor
                 Me.Cursor = Cursors.WaitCursor
                 ' The grid is detached before the refill and bound again afterwards so it shows
                 ' the reloaded Sensors table.
-                frmMain.dgvSensors.DataSource = ""
+                frmMain.dgvSensors.DataSource = Nothing
                 frmMain.taSensors.Fill(frmMain.VC1xxCDBDataSet.Sensors)
                 frmMain.dgvSensors.DataSource = frmMain.bsSensors
                 Me.DialogResult = Windows.Forms.DialogResult.OK
