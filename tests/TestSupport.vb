@@ -125,5 +125,16 @@ Public Module MainWindow
         f.Close()
         f.Dispose()
         VC1xxCDB.My.MyProject.Forms.frmMain = Nothing
+        ' The closed window's device handler goes too, as with the end of the program.
+        GetType(VC1xxCDB.VC1xx).GetField("VC1XXDataChangedEvent", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
     End Sub
+End Module
+
+''' <summary>Reaches the program's private handlers and checks, where no control event can raise them.</summary>
+Public Module PrivateCalls
+
+    ''' <summary>Calls a private method of the form by its name and returns its result.</summary>
+    Public Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
+    End Function
 End Module
