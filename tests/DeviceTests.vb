@@ -178,6 +178,7 @@ Public Class DeviceTests
         Dim f = StartUnlocked()
         Try
             Choose(f.cbxDevicesQuantity, 0)
+            Choose(f.cbxDevicesUnit, 0)
             Choose(f.cbxDevices_N, 0)
             f.txtDevicesSweepStartFrequency.Text = "1000"
             f.txtDevicesSweepFlipFrequency.Text = "1000"
