@@ -4100,5 +4100,7 @@ Partial Class frmMain
         Me.bsSensors_Customers.Sort = "Name"
         Me.bsTemplates.Sort = "Description"
         Me.bsSensors.Sort = "SensortypeID, Serialnumber"
+        ' Mono drops a relation's DataMember while the binding sources initialize, so it is set again here.
+        Me.bsCustomers_Sensors.DataMember = "Customers_Sensors"
     End Sub
 End Class
