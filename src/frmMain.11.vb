@@ -188,8 +188,9 @@ Partial Public Class frmMain
     Private Sub CustomersUpdate()
         Try
             ' Validate pushes pending control edits into the bound row before EndEdit commits
-            ' them. A pending edit in the sensor grid is discarded, not saved.
-            Validate()
+            ' them (the split container's children, as Mono's Validate skips the focused box). A
+            ' pending edit in the sensor grid is discarded, not saved.
+            scCustomers.ValidateChildren()
             bsCustomers.EndEdit()
             bsCustomers_Sensors.CancelEdit()
 
