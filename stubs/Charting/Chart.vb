@@ -48,8 +48,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         ' libgdiplus has no EMF encoder, so an Emf image is written PNG-encoded.
         Public Sub SaveImage(imageFileName As String, format As ImageFormat)
-            Using image As Bitmap = ToBitmap()
-                image.Save(imageFileName, If(format.Equals(ImageFormat.Emf), ImageFormat.Png, format))
+            ' Written through a managed stream, so the runtime's path mapping (MONO_IOMAP) applies to the name.
+            Using image As Bitmap = ToBitmap(), file As New IO.FileStream(imageFileName, IO.FileMode.Create)
+                image.Save(file, If(format.Equals(ImageFormat.Emf), ImageFormat.Png, format))
             End Using
         End Sub
 

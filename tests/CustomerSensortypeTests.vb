@@ -1,0 +1,155 @@
+Imports Xunit
+Imports System.Windows.Forms
+Imports VC1xxCDB.My.Resources
+
+''' <summary>Customers, sensortypes, the chart menu on the reference response, and the demo record.</summary>
+Public Class CustomerSensortypeTests
+
+    Private Shared Function Db(sql As String) As Object
+        Using c As New System.Data.SqlServerCe.SqlCeConnection(VC1xxCDB.My.MySettings.Default.VC1xxCDBConnectionString)
+            c.Open()
+            Using cmd As New System.Data.SqlServerCe.SqlCeCommand(sql, c)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Raises a protected On… method of a control, as a key press or a click would.</summary>
+    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    Private Shared Sub Enter(f As VC1xxCDB.frmMain, t As TextBox, text As String)
+        t.Focus()
+        t.Text = text
+        Raise(t, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+        MainWindow.Pump(100)
+    End Sub
+
+    ''' <summary>Starts on a fresh database, creates the demo record and shows the given tab.</summary>
+    Private Shared Function StartWithDemo(tab As TabPage) As VC1xxCDB.frmMain
+        Dim f = MainWindow.StartFresh()
+        f.tsmiCreateDemo.PerformClick()
+        f.tcMain.SelectedTab = f.tcMain.TabPages(tab.Name)
+        MainWindow.Pump(300)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub DemoRecordCreatesAndDeletesTheDemoData()
+        Dim f = MainWindow.StartFresh()
+        Try
+            f.tsmiCreateDemo.PerformClick()
+            Assert.Equal(4L, Db("SELECT COUNT(*) FROM Sensortypes WHERE Picture IS NOT NULL AND Demo = 1"))
+            Assert.Equal("Example Dynamics Lab", Db("SELECT Name FROM Customers"))
+            Assert.Equal(6L, Db("SELECT COUNT(*) FROM Sensors WHERE Demo = 1"))
+            Assert.Equal(6, f.VC1xxCDBDataSet.Sensors.Rows.Count)
+            f.tsmiCreateDemo.PerformClick()
+            Assert.Equal(6L, Db("SELECT COUNT(*) FROM Sensors"))
+            f.tsmiDeleteDemo.PerformClick()
+            For Each table In {"Sensortypes", "Customers", "Sensors", "Measurements", "FrequencyResponses", "CalibrationSet", "Mountings"}
+                Assert.Equal(0L, Db("SELECT COUNT(*) FROM " & table))
+            Next
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM Users"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewCustomerIsSavedByEnterInTheNameBox()
+        Dim f = MainWindow.StartFresh()
+        Try
+            f.tcMain.SelectedTab = f.tpCustomers
+            MainWindow.Pump(200)
+            f.bnCustomersAddNewItem.PerformClick()
+            Enter(f, f.txtCustomersName, "ACME")
+            Assert.Equal("ACME", Db("SELECT Name FROM Customers"))
+            Assert.True(f.bnCustomersAddNewItem.Enabled)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerEditsAreSavedBySaveButtonAndTabLeave()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            f.txtCustomersTown.Focus()
+            f.txtCustomersTown.Text = "Berlin"
+            f.tsbtnCustomersSave.PerformClick()
+            Assert.Equal("Berlin", Db("SELECT Town FROM Customers"))
+            f.txtCustomersZip.Focus()
+            f.txtCustomersZip.Text = "10115"
+            f.tcMain.SelectedTab = f.tpSensortypes
+            MainWindow.Pump(200)
+            Assert.Equal("10115", Db("SELECT Zip FROM Customers"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerNameMustBeFilledAndUnique()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            Db("INSERT INTO Customers (Name) VALUES ('Other Lab')")
+            f.taCustomers.Fill(f.VC1xxCDBDataSet.Customers)
+            f.bsCustomers.Position = 0
+            Enter(f, f.txtCustomersName, "")
+            Assert.Equal(frmMainStrings.strUniqueCustomer, f.epMain.GetError(f.txtCustomersName))
+            Enter(f, f.txtCustomersName, "Other Lab")
+            Assert.Equal(frmMainStrings.strUniqueCustomer, f.epMain.GetError(f.txtCustomersName))
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM Customers WHERE Name = 'Example Dynamics Lab'"))
+            Enter(f, f.txtCustomersName, "Example Dynamics Lab")
+            Assert.Equal("", f.epMain.GetError(f.txtCustomersName))
+            Enter(f, f.txtCustomersName, "Renamed Lab")
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM Customers WHERE Name = 'Renamed Lab'"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerDeleteAsksAboutItsSensors()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            Using driver As New DialogDriver(DialogDriver.Click("No"))
+                f.tsbtnCustomersDelete.PerformClick()
+                MainWindow.Pump(200)
+                Assert.Equal(frmMainStrings.strDeleteSensortypesChildRecords, driver.Shown.Single())
+            End Using
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Customers"))
+            Assert.Equal(6L, Db("SELECT COUNT(*) FROM Sensors WHERE CustomerID IS NULL"))
+            f.tsmiCreateDemo.PerformClick()
+            f.bsCustomers.Position = 0
+            Using driver As New DialogDriver(DialogDriver.Click("Yes"))
+                f.tsbtnCustomersDelete.PerformClick()
+                MainWindow.Pump(200)
+            End Using
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Sensors"))
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Measurements"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SensorGridLinksOpenTheSensortypeAndTheSensor()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            Assert.Equal(6, f.dgvCustomers_Sensors.Rows.Count)
+            Raise(f.dgvCustomers_Sensors, "OnCellContentClick", New DataGridViewCellEventArgs(1, 3))
+            MainWindow.Pump(200)
+            Assert.Same(f.tpSensortypes, f.tcMain.SelectedTab)
+            Assert.Equal("KS943B.100", f.txtSensortypesName.Text)
+            f.tcMain.SelectedTab = f.tpCustomers
+            Raise(f.dgvCustomers_Sensors, "OnCellContentClick", New DataGridViewCellEventArgs(2, 4))
+            MainWindow.Pump(200)
+            Assert.Same(f.tpSensors, f.tcMain.SelectedTab)
+            Assert.Equal(f.dgvCustomers_Sensors.Rows(4).Cells(0).Value, CType(f.bsSensors.Current, Data.DataRowView)("No"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+End Class
