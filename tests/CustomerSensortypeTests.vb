@@ -21,6 +21,7 @@ Public Class CustomerSensortypeTests
 
     Private Shared Sub Enter(f As VC1xxCDB.frmMain, t As TextBox, text As String)
         t.Focus()
+        MainWindow.Pump(50)
         t.Text = text
         Raise(t, "OnKeyUp", New KeyEventArgs(Keys.Enter))
         MainWindow.Pump(100)
@@ -148,6 +149,52 @@ Public Class CustomerSensortypeTests
             MainWindow.Pump(200)
             Assert.Same(f.tpSensors, f.tcMain.SelectedTab)
             Assert.Equal(f.dgvCustomers_Sensors.Rows(4).Cells(0).Value, CType(f.bsSensors.Current, Data.DataRowView)("No"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub SensortypeInputIsChecked()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            Enter(f, f.txtSensortypesName, "")
+            Assert.Equal(frmMainStrings.strUniqueSensortype, f.epMain.GetError(f.txtSensortypesName))
+            Enter(f, f.txtSensortypesName, "KS57")
+            Assert.Equal(frmMainStrings.strUniqueSensortype, f.epMain.GetError(f.txtSensortypesName))
+            Enter(f, f.txtSensortypesName, "KS76C.100")
+            Assert.Equal("", f.epMain.GetError(f.txtSensortypesName))
+            ' Weight: metric grams up to 400; text, zero and more give their messages.
+            For Each c In {({"abc", Resources.strOnlyNumbers}), ({"0", Resources.strOnlyNumbers}), ({"401", frmMainStrings.strTooMuchLoad}), ({"400", ""})}
+                Enter(f, f.txtSensortypesWeight, c(0))
+                Assert.Equal(c(1), f.epMain.GetError(f.txtSensortypesWeight))
+            Next
+            Assert.Equal(400.0, CDbl(Db("SELECT Weight FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            ' CheckNumber: inclusive ranges, whole numbers where asked, "-" for no value.
+            Dim cases = {(f.txtSensortypesRefFreqA, "69", False), (f.txtSensortypesRefFreqA, "70", True), (f.txtSensortypesRefFreqB, "10001", False),
+                         (f.txtSensortypesRefFreqB, "80.5", False), (f.txtSensortypesOPTol, "101", False), (f.txtSensortypesOPTol, "-", True),
+                         (f.txtSensortypesOP, "1000001", False), (f.txtSensortypesOP, "12.5", True), (f.txtSensortypesRefSensA, "-1", False),
+                         (f.txtSensortypes3dB, "200001", False), (f.txtSensortypes3dB, "200000", True)}
+            For Each c In cases
+                Enter(f, c.Item1, c.Item2)
+                Assert.True(c.Item3 = (f.epMain.GetError(c.Item1) = ""), c.Item1.Name & " " & c.Item2)
+            Next
+            Assert.Equal(70L, Db("SELECT ReferenceFrequencyA FROM Sensortypes WHERE Name = 'KS76C.100'"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SensortypeDeleteAsksAboutItsSensors()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            Using driver As New DialogDriver(DialogDriver.Click("No"))
+                f.tsbtnDeleteSensortype.PerformClick()
+                MainWindow.Pump(200)
+            End Using
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'KS76C.100'"))
+            Assert.Equal(3L, Db("SELECT COUNT(*) FROM Sensors WHERE SensortypeID IS NULL"))
+            Assert.Equal(3, f.bsSensortypes.Count)
         Finally
             MainWindow.Close(f)
         End Try
