@@ -335,7 +335,7 @@ Partial Public Class frmMain
             gbSensortypesDetail.Enabled = True
 
             ' The new record starts in the default unit. Setting Checked here raises
-            ' CheckStateChanged, but the box is not focused, so nothing is written.
+            ' CheckedChanged, but the box is not focused, so nothing is written.
             chbxUnit.Checked = My.Settings.MetricUnits
             txtSensortypesName.Focus()
         Catch ex As Exception
@@ -503,7 +503,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub chbxUnit_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxUnit.CheckStateChanged
+    Private Sub chbxUnit_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxUnit.CheckedChanged
         Dim MyConn As SqlCeConnection
         Dim I As Integer
         Dim ans As DialogResult

@@ -199,4 +199,67 @@ Public Class CustomerSensortypeTests
             MainWindow.Close(f)
         End Try
     End Sub
+    <Fact>
+    Public Sub NewSensortypeIsSavedByEnterInTheNameBox()
+        Dim f = MainWindow.StartFresh()
+        Try
+            f.tcMain.SelectedTab = f.tpSensortypes
+            MainWindow.Pump(200)
+            f.bnSensortypesAddNewItem.PerformClick()
+            Enter(f, f.txtSensortypesName, "T100")
+            Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'T100'")))
+            Assert.True(f.bnSensortypesAddNewItem.Enabled)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SensortypeClassAndPictureAreStored()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            f.cbxClassID.Focus()
+            MainWindow.Pump(50)
+            f.cbxClassID.SelectedIndex = 1
+            Assert.Equal(1L, CLng(Db("SELECT ClassID FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            Assert.Contains("pC", f.lblSensA.Text)
+            f.ofdMain.FileName = IO.Path.GetFullPath("C:/Users/Public/Documents/Belvora Torlebex/VC1xxCDB/Resources/Pictures/ks78.jpg")
+            Using driver As New DialogDriver(DialogDriver.Click("Open"))
+                Raise(f.pbPicture, "OnClick", EventArgs.Empty)
+            End Using
+            Assert.Equal(New IO.FileInfo(f.ofdMain.FileName).Length, CLng(Db("SELECT LENGTH(Picture) FROM Sensortypes WHERE Name = 'KS76C.100'")))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnitSwitchConvertsOnlyWhenTheUserAgrees()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            f.chbxUnit.Focus()
+            MainWindow.Pump(50)
+            Using driver As New DialogDriver(DialogDriver.Click("Yes"))
+                Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
+                Assert.Equal(frmMainStrings.strConvertDataAndMeasurement, driver.Shown.Single())
+            End Using
+            Assert.Equal(0L, CLng(Db("SELECT Unit FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            Assert.Equal(23 / 28.35, CDbl(Db("SELECT Weight FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
+            Assert.Equal(10.2 * 9.80665, CDbl(Db("SELECT ReferenceSensitivityA FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
+            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements m JOIN Sensors s ON m.SensorID = s.No WHERE s.SensortypeID = 1 AND m.Unit = 'mV/(m/s²)'")))
+            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements m JOIN Sensors s ON m.SensorID = s.No WHERE s.SensortypeID = 3 AND m.Unit = 'mV/g'")))
+            Dim converted = CDbl(Db("SELECT SUM(Measurement) FROM Measurements WHERE Unit = 'mV/g'"))
+            Assert.Contains("[mV/g]", f.lblSensA.Text)
+            f.chbxUnit.Focus()
+            MainWindow.Pump(50)
+            Using driver As New DialogDriver(DialogDriver.Click("No"))
+                Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
+            End Using
+            Assert.True(CBool(Db("SELECT Unit FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            Assert.Equal(10.2 * 9.80665, CDbl(Db("SELECT ReferenceSensitivityA FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
+            Assert.Equal(converted, CDbl(Db("SELECT SUM(Measurement) FROM Measurements WHERE Unit = 'mV/g'")), 6)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
 End Class
