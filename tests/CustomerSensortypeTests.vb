@@ -262,4 +262,54 @@ Public Class CustomerSensortypeTests
             MainWindow.Close(f)
         End Try
     End Sub
+    <Fact>
+    Public Sub ChartMenuRedrawsAndSavesTheReferenceResponse()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Dim chart = f.msccSensortypes_FrequencyResponse
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "vc1xxcdb-charts-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Environment.SetEnvironmentVariable("PATH", IO.Path.GetFullPath("../../../../stubs/explorer") & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Try
+            f.tcSensortypes.SelectedTab = f.tpReferenceResponse
+            f.cbxSensortypesReferenceResponse.SelectedIndex = 1
+            Assert.True(chart.Visible)
+            Assert.Equal(22, chart.Series(1).Points.Count)
+            Assert.StartsWith(Resources.strSensitivity, chart.ChartAreas(0).AxisY.Title)
+            f.tsmiYdB.PerformClick()
+            Assert.Contains("[dB]", chart.ChartAreas(0).AxisY.Title)
+            Assert.Equal(0.0, chart.Series(1).Points(0).YValues(0), 6)
+            f.tsmiYProzent.PerformClick()
+            Assert.Contains("[%]", chart.ChartAreas(0).AxisY.Title)
+            f.tsmiLinear.PerformClick()
+            Assert.False(chart.ChartAreas(0).AxisX.IsLogarithmic)
+            f.tsmiLogaritmic.PerformClick()
+            Assert.True(chart.ChartAreas(0).AxisX.IsLogarithmic)
+            f.tsmiFrequencyRange.PerformClick()
+            Assert.True(chart.Series(0).Enabled)
+            Assert.NotEqual(0, chart.Series(0).Points.Count)
+            f.tsmiHideDataPonits.PerformClick()
+            Assert.Equal(DataVisualization.Charting.MarkerStyle.None, chart.Series(1).MarkerStyle)
+            f.tsmiScaleChart.Checked = True
+            Using driver As New DialogDriver(DialogDriver.Type("5"), DialogDriver.Type("-5"))
+                f.UpperLimitToolStripMenuItem.PerformClick()
+                f.LowerLimitToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal(5.0, chart.ChartAreas(0).AxisY.Maximum)
+            Assert.Equal(-5.0, chart.ChartAreas(0).AxisY.Minimum)
+            f.fbdMain.SelectedPath = folder
+            For Each item In {f.tsmiChartsPNG, f.tsmiChartsJPEG, f.tsmiChartsBMP, f.tsmiChartsEMF, f.tsmiChartsTXT}
+                Using driver As New DialogDriver(DialogDriver.Click("OK"))
+                    item.PerformClick()
+                End Using
+            Next
+            Dim files = IO.Directory.GetFiles(folder).Select(Function(p) IO.Path.GetFileName(p)).OrderBy(Function(p) p).ToArray()
+            Assert.Equal({"KS76C.100_Reference-Response.bmp", "KS76C.100_Reference-Response.emf", "KS76C.100_Reference-Response.jpeg", "KS76C.100_Reference-Response.png", "KS76C.100_Reference-Response.txt"}, files)
+            Using png As New Drawing.Bitmap(IO.Path.Combine(folder, files(3)))
+                Assert.Equal(chart.Width, png.Width)
+            End Using
+            Assert.Equal(25, IO.File.ReadAllLines(IO.Path.Combine(folder, files(4))).Length)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
 End Class
