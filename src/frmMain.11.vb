@@ -188,8 +188,9 @@ Partial Public Class frmMain
     Private Sub CustomersUpdate()
         Try
             ' Validate pushes pending control edits into the bound row before EndEdit commits
-            ' them. A pending edit in the sensor grid is discarded, not saved.
-            Validate()
+            ' them (the split container's children, as Mono's Validate skips the focused box). A
+            ' pending edit in the sensor grid is discarded, not saved.
+            scCustomers.ValidateChildren()
             bsCustomers.EndEdit()
             bsCustomers_Sensors.CancelEdit()
 
@@ -334,7 +335,7 @@ Partial Public Class frmMain
             gbSensortypesDetail.Enabled = True
 
             ' The new record starts in the default unit. Setting Checked here raises
-            ' CheckStateChanged, but the box is not focused, so nothing is written.
+            ' CheckedChanged, but the box is not focused, so nothing is written.
             chbxUnit.Checked = My.Settings.MetricUnits
             txtSensortypesName.Focus()
         Catch ex As Exception
@@ -502,7 +503,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub chbxUnit_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxUnit.CheckStateChanged
+    Private Sub chbxUnit_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbxUnit.CheckedChanged
         Dim MyConn As SqlCeConnection
         Dim I As Integer
         Dim ans As DialogResult

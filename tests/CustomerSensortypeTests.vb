@@ -1,0 +1,315 @@
+Imports Xunit
+Imports System.Windows.Forms
+Imports VC1xxCDB.My.Resources
+
+''' <summary>Customers, sensortypes, the chart menu on the reference response, and the demo record.</summary>
+Public Class CustomerSensortypeTests
+
+    Private Shared Function Db(sql As String) As Object
+        Using c As New System.Data.SqlServerCe.SqlCeConnection(VC1xxCDB.My.MySettings.Default.VC1xxCDBConnectionString)
+            c.Open()
+            Using cmd As New System.Data.SqlServerCe.SqlCeCommand(sql, c)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Raises a protected On… method of a control, as a key press or a click would.</summary>
+    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    Private Shared Sub Enter(f As VC1xxCDB.frmMain, t As TextBox, text As String)
+        t.Focus()
+        MainWindow.Pump(50)
+        t.Text = text
+        Raise(t, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+        MainWindow.Pump(100)
+    End Sub
+
+    ''' <summary>Starts on a fresh database, creates the demo record and shows the given tab.</summary>
+    Private Shared Function StartWithDemo(tab As TabPage) As VC1xxCDB.frmMain
+        Dim f = MainWindow.StartFresh()
+        f.tsmiCreateDemo.PerformClick()
+        f.tcMain.SelectedTab = f.tcMain.TabPages(tab.Name)
+        MainWindow.Pump(300)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub DemoRecordCreatesAndDeletesTheDemoData()
+        Dim f = MainWindow.StartFresh()
+        Try
+            f.tsmiCreateDemo.PerformClick()
+            Assert.Equal(4L, Db("SELECT COUNT(*) FROM Sensortypes WHERE Picture IS NOT NULL AND Demo = 1"))
+            Assert.Equal("Example Dynamics Lab", Db("SELECT Name FROM Customers"))
+            Assert.Equal(6L, Db("SELECT COUNT(*) FROM Sensors WHERE Demo = 1"))
+            Assert.Equal(6, f.VC1xxCDBDataSet.Sensors.Rows.Count)
+            f.tsmiCreateDemo.PerformClick()
+            Assert.Equal(6L, Db("SELECT COUNT(*) FROM Sensors"))
+            f.tsmiDeleteDemo.PerformClick()
+            For Each table In {"Sensortypes", "Customers", "Sensors", "Measurements", "FrequencyResponses", "CalibrationSet", "Mountings"}
+                Assert.Equal(0L, Db("SELECT COUNT(*) FROM " & table))
+            Next
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM Users"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewCustomerIsSavedByEnterInTheNameBox()
+        Dim f = MainWindow.StartFresh()
+        Try
+            f.tcMain.SelectedTab = f.tpCustomers
+            MainWindow.Pump(200)
+            f.bnCustomersAddNewItem.PerformClick()
+            Enter(f, f.txtCustomersName, "ACME")
+            Assert.Equal("ACME", Db("SELECT Name FROM Customers"))
+            Assert.True(f.bnCustomersAddNewItem.Enabled)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerEditsAreSavedBySaveButtonAndTabLeave()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            f.txtCustomersTown.Focus()
+            f.txtCustomersTown.Text = "Berlin"
+            f.tsbtnCustomersSave.PerformClick()
+            Assert.Equal("Berlin", Db("SELECT Town FROM Customers"))
+            f.txtCustomersZip.Focus()
+            f.txtCustomersZip.Text = "10115"
+            f.tcMain.SelectedTab = f.tpSensortypes
+            MainWindow.Pump(200)
+            Assert.Equal("10115", Db("SELECT Zip FROM Customers"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerNameMustBeFilledAndUnique()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            Db("INSERT INTO Customers (Name) VALUES ('Other Lab')")
+            f.taCustomers.Fill(f.VC1xxCDBDataSet.Customers)
+            f.bsCustomers.Position = 0
+            Enter(f, f.txtCustomersName, "")
+            Assert.Equal(frmMainStrings.strUniqueCustomer, f.epMain.GetError(f.txtCustomersName))
+            Enter(f, f.txtCustomersName, "Other Lab")
+            Assert.Equal(frmMainStrings.strUniqueCustomer, f.epMain.GetError(f.txtCustomersName))
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM Customers WHERE Name = 'Example Dynamics Lab'"))
+            Enter(f, f.txtCustomersName, "Example Dynamics Lab")
+            Assert.Equal("", f.epMain.GetError(f.txtCustomersName))
+            Enter(f, f.txtCustomersName, "Renamed Lab")
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM Customers WHERE Name = 'Renamed Lab'"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerDeleteAsksAboutItsSensors()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            Using driver As New DialogDriver(DialogDriver.Click("No"))
+                f.tsbtnCustomersDelete.PerformClick()
+                MainWindow.Pump(200)
+                Assert.Equal(frmMainStrings.strDeleteSensortypesChildRecords, driver.Shown.Single())
+            End Using
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Customers"))
+            Assert.Equal(6L, Db("SELECT COUNT(*) FROM Sensors WHERE CustomerID IS NULL"))
+            f.tsmiCreateDemo.PerformClick()
+            f.bsCustomers.Position = 0
+            Using driver As New DialogDriver(DialogDriver.Click("Yes"))
+                f.tsbtnCustomersDelete.PerformClick()
+                MainWindow.Pump(200)
+            End Using
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Sensors"))
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Measurements"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SensorGridLinksOpenTheSensortypeAndTheSensor()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Try
+            Assert.Equal(6, f.dgvCustomers_Sensors.Rows.Count)
+            Raise(f.dgvCustomers_Sensors, "OnCellContentClick", New DataGridViewCellEventArgs(1, 3))
+            MainWindow.Pump(200)
+            Assert.Same(f.tpSensortypes, f.tcMain.SelectedTab)
+            Assert.Equal("KS943B.100", f.txtSensortypesName.Text)
+            f.tcMain.SelectedTab = f.tpCustomers
+            Raise(f.dgvCustomers_Sensors, "OnCellContentClick", New DataGridViewCellEventArgs(2, 4))
+            MainWindow.Pump(200)
+            Assert.Same(f.tpSensors, f.tcMain.SelectedTab)
+            Assert.Equal(f.dgvCustomers_Sensors.Rows(4).Cells(0).Value, CType(f.bsSensors.Current, Data.DataRowView)("No"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub SensortypeInputIsChecked()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            Enter(f, f.txtSensortypesName, "")
+            Assert.Equal(frmMainStrings.strUniqueSensortype, f.epMain.GetError(f.txtSensortypesName))
+            Enter(f, f.txtSensortypesName, "KS57")
+            Assert.Equal(frmMainStrings.strUniqueSensortype, f.epMain.GetError(f.txtSensortypesName))
+            Enter(f, f.txtSensortypesName, "KS76C.100")
+            Assert.Equal("", f.epMain.GetError(f.txtSensortypesName))
+            ' Weight: metric grams up to 400; text, zero and more give their messages.
+            For Each c In {({"abc", Resources.strOnlyNumbers}), ({"0", Resources.strOnlyNumbers}), ({"401", frmMainStrings.strTooMuchLoad}), ({"400", ""})}
+                Enter(f, f.txtSensortypesWeight, c(0))
+                Assert.Equal(c(1), f.epMain.GetError(f.txtSensortypesWeight))
+            Next
+            Assert.Equal(400.0, CDbl(Db("SELECT Weight FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            ' CheckNumber: inclusive ranges, whole numbers where asked, "-" for no value.
+            Dim cases = {(f.txtSensortypesRefFreqA, "69", False), (f.txtSensortypesRefFreqA, "70", True), (f.txtSensortypesRefFreqB, "10001", False),
+                         (f.txtSensortypesRefFreqB, "80.5", False), (f.txtSensortypesOPTol, "101", False), (f.txtSensortypesOPTol, "-", True),
+                         (f.txtSensortypesOP, "1000001", False), (f.txtSensortypesOP, "12.5", True), (f.txtSensortypesRefSensA, "-1", False),
+                         (f.txtSensortypes3dB, "200001", False), (f.txtSensortypes3dB, "200000", True)}
+            For Each c In cases
+                Enter(f, c.Item1, c.Item2)
+                Assert.True(c.Item3 = (f.epMain.GetError(c.Item1) = ""), c.Item1.Name & " " & c.Item2)
+            Next
+            Assert.Equal(70L, Db("SELECT ReferenceFrequencyA FROM Sensortypes WHERE Name = 'KS76C.100'"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SensortypeDeleteAsksAboutItsSensors()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            Using driver As New DialogDriver(DialogDriver.Click("No"))
+                f.tsbtnDeleteSensortype.PerformClick()
+                MainWindow.Pump(200)
+            End Using
+            Assert.Equal(0L, Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'KS76C.100'"))
+            Assert.Equal(3L, Db("SELECT COUNT(*) FROM Sensors WHERE SensortypeID IS NULL"))
+            Assert.Equal(3, f.bsSensortypes.Count)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub NewSensortypeIsSavedByEnterInTheNameBox()
+        Dim f = MainWindow.StartFresh()
+        Try
+            f.tcMain.SelectedTab = f.tpSensortypes
+            MainWindow.Pump(200)
+            f.bnSensortypesAddNewItem.PerformClick()
+            Enter(f, f.txtSensortypesName, "T100")
+            Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'T100'")))
+            Assert.True(f.bnSensortypesAddNewItem.Enabled)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SensortypeClassAndPictureAreStored()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            f.cbxClassID.Focus()
+            MainWindow.Pump(50)
+            f.cbxClassID.SelectedIndex = 1
+            Assert.Equal(1L, CLng(Db("SELECT ClassID FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            Assert.Contains("pC", f.lblSensA.Text)
+            f.ofdMain.FileName = IO.Path.GetFullPath("C:/Users/Public/Documents/Belvora Torlebex/VC1xxCDB/Resources/Pictures/ks78.jpg")
+            Using driver As New DialogDriver(DialogDriver.Click("Open"))
+                Raise(f.pbPicture, "OnClick", EventArgs.Empty)
+            End Using
+            Assert.Equal(New IO.FileInfo(f.ofdMain.FileName).Length, CLng(Db("SELECT LENGTH(Picture) FROM Sensortypes WHERE Name = 'KS76C.100'")))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnitSwitchConvertsOnlyWhenTheUserAgrees()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Try
+            f.chbxUnit.Focus()
+            MainWindow.Pump(50)
+            Using driver As New DialogDriver(DialogDriver.Click("Yes"))
+                Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
+                Assert.Equal(frmMainStrings.strConvertDataAndMeasurement, driver.Shown.Single())
+            End Using
+            Assert.Equal(0L, CLng(Db("SELECT Unit FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            Assert.Equal(23 / 28.35, CDbl(Db("SELECT Weight FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
+            Assert.Equal(10.2 * 9.80665, CDbl(Db("SELECT ReferenceSensitivityA FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
+            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements m JOIN Sensors s ON m.SensorID = s.No WHERE s.SensortypeID = 1 AND m.Unit = 'mV/(m/s²)'")))
+            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements m JOIN Sensors s ON m.SensorID = s.No WHERE s.SensortypeID = 3 AND m.Unit = 'mV/g'")))
+            Dim converted = CDbl(Db("SELECT SUM(Measurement) FROM Measurements WHERE Unit = 'mV/g'"))
+            Assert.Contains("[mV/g]", f.lblSensA.Text)
+            f.chbxUnit.Focus()
+            MainWindow.Pump(50)
+            Using driver As New DialogDriver(DialogDriver.Click("No"))
+                Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
+            End Using
+            Assert.True(CBool(Db("SELECT Unit FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            Assert.Equal(10.2 * 9.80665, CDbl(Db("SELECT ReferenceSensitivityA FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
+            Assert.Equal(converted, CDbl(Db("SELECT SUM(Measurement) FROM Measurements WHERE Unit = 'mV/g'")), 6)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub ChartMenuRedrawsAndSavesTheReferenceResponse()
+        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Dim chart = f.msccSensortypes_FrequencyResponse
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "vc1xxcdb-charts-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Environment.SetEnvironmentVariable("PATH", IO.Path.GetFullPath("../../../../stubs/explorer") & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Try
+            f.tcSensortypes.SelectedTab = f.tpReferenceResponse
+            f.cbxSensortypesReferenceResponse.SelectedIndex = 1
+            Assert.True(chart.Visible)
+            Assert.Equal(22, chart.Series(1).Points.Count)
+            Assert.StartsWith(Resources.strSensitivity, chart.ChartAreas(0).AxisY.Title)
+            f.tsmiYdB.PerformClick()
+            Assert.Contains("[dB]", chart.ChartAreas(0).AxisY.Title)
+            Assert.Equal(0.0, chart.Series(1).Points(0).YValues(0), 6)
+            f.tsmiYProzent.PerformClick()
+            Assert.Contains("[%]", chart.ChartAreas(0).AxisY.Title)
+            f.tsmiLinear.PerformClick()
+            Assert.False(chart.ChartAreas(0).AxisX.IsLogarithmic)
+            f.tsmiLogaritmic.PerformClick()
+            Assert.True(chart.ChartAreas(0).AxisX.IsLogarithmic)
+            f.tsmiFrequencyRange.PerformClick()
+            Assert.True(chart.Series(0).Enabled)
+            Assert.NotEqual(0, chart.Series(0).Points.Count)
+            f.tsmiHideDataPonits.PerformClick()
+            Assert.Equal(DataVisualization.Charting.MarkerStyle.None, chart.Series(1).MarkerStyle)
+            f.tsmiScaleChart.Checked = True
+            Using driver As New DialogDriver(DialogDriver.Type("5"), DialogDriver.Type("-5"))
+                f.UpperLimitToolStripMenuItem.PerformClick()
+                f.LowerLimitToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal(5.0, chart.ChartAreas(0).AxisY.Maximum)
+            Assert.Equal(-5.0, chart.ChartAreas(0).AxisY.Minimum)
+            f.fbdMain.SelectedPath = folder
+            For Each item In {f.tsmiChartsPNG, f.tsmiChartsJPEG, f.tsmiChartsBMP, f.tsmiChartsEMF, f.tsmiChartsTXT}
+                Using driver As New DialogDriver(DialogDriver.Click("OK"))
+                    item.PerformClick()
+                End Using
+            Next
+            Dim files = IO.Directory.GetFiles(folder).Select(Function(p) IO.Path.GetFileName(p)).OrderBy(Function(p) p).ToArray()
+            Assert.Equal({"KS76C.100_Reference-Response.bmp", "KS76C.100_Reference-Response.emf", "KS76C.100_Reference-Response.jpeg", "KS76C.100_Reference-Response.png", "KS76C.100_Reference-Response.txt"}, files)
+            Using png As New Drawing.Bitmap(IO.Path.Combine(folder, files(3)))
+                Assert.Equal(chart.Width, png.Width)
+            End Using
+            Assert.Equal(25, IO.File.ReadAllLines(IO.Path.Combine(folder, files(4))).Length)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+End Class
