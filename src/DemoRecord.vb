@@ -931,7 +931,7 @@ Module DemoRecord
         frmMain.taMountings.Fill(frmMain.VC1xxCDBDataSet.Mountings)
         frmMain.taSensortypes.Fill(frmMain.VC1xxCDBDataSet.Sensortypes)
         frmMain.taTemplates.Fill(frmMain.VC1xxCDBDataSet.Templates)
-        frmMain.dgvSensors.DataSource = ""  ' Damit Anzeige wg. GetSensorDetails aktualisiert wird
+        frmMain.dgvSensors.DataSource = Nothing  ' Damit Anzeige wg. GetSensorDetails aktualisiert wird
         frmMain.taSensors.Fill(frmMain.VC1xxCDBDataSet.Sensors)
         ' Rebound only after Sensors is refilled, so the grid builds its rows from the new data.
         frmMain.dgvSensors.DataSource = frmMain.bsSensors

@@ -382,7 +382,7 @@ Partial Public Class frmMain
         objConn.Dispose()
 
         ' The grid is unbound while the tables are refilled, then bound to bsSensors again.
-        dgvSensors.DataSource = ""
+        dgvSensors.DataSource = Nothing
         taSensors.Fill(VC1xxCDBDataSet.Sensors)
         taMeasurements.Fill(VC1xxCDBDataSet.Measurements)
         taFrequencyResponses.Fill(VC1xxCDBDataSet.FrequencyResponses)
@@ -567,7 +567,7 @@ Partial Public Class frmMain
         objConn = New SqlCeConnection(My.MySettings.Default.VC1xxCDBConnectionString)
 
         ' The grid is unbound while the filter changes and bound again at the end.
-        dgvSensors.DataSource = ""
+        dgvSensors.DataSource = Nothing
 
         Dim rs As SqlCeResultSet
 

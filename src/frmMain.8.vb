@@ -504,7 +504,7 @@ Partial Public Class frmMain
 
         ' The grid is detached while the three tables refill and bound again afterwards. Then the
         ' tree is rebuilt from the new data.
-        dgvSensors.DataSource = ""
+        dgvSensors.DataSource = Nothing
         taSensors.Fill(Me.VC1xxCDBDataSet.Sensors)
         taMeasurements.Fill(Me.VC1xxCDBDataSet.Measurements)
         taFrequencyResponses.Fill(Me.VC1xxCDBDataSet.FrequencyResponses)
@@ -552,7 +552,7 @@ Partial Public Class frmMain
         cn.Close()
         cn.Dispose()
 
-        dgvSensors.DataSource = ""
+        dgvSensors.DataSource = Nothing
         taSensors.Fill(Me.VC1xxCDBDataSet.Sensors)
         taMeasurements.Fill(Me.VC1xxCDBDataSet.Measurements)
         taFrequencyResponses.Fill(Me.VC1xxCDBDataSet.FrequencyResponses)
