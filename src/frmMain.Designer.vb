@@ -4100,8 +4100,5 @@ Partial Class frmMain
         Me.bsSensors_Customers.Sort = "Name"
         Me.bsTemplates.Sort = "Description"
         Me.bsSensors.Sort = "SensortypeID, Serialnumber"
-        ' Mono drops a relation's DataMember set during initialization, so the sensor's relation views are named again.
-        Me.bsSensors_FrequencyResponses.DataMember = "Sensors_FrequencyResponses"
-        Me.bsSensors_Measurements.DataMember = "Sensors_Measurements"
     End Sub
 End Class
