@@ -89,8 +89,8 @@ Partial Public Class frmMain
     ''' would not see those edits. Any save error is swallowed without a message.
     ''' </summary>
     Friend Sub SensorUpdate()
-        ' Update Database
-        Me.Validate()
+        ' Update Database (the split container's children, as Mono's Validate skips the focused box)
+        scSensors.ValidateChildren()
         Me.bsSensors.EndEdit()
         Me.bsSensors_FrequencyResponses.EndEdit()
         Me.bsSensortypesFrequencyResponses.EndEdit()
