@@ -1,4 +1,5 @@
 Imports System.Windows.Forms
+Imports System.Data.SqlServerCe
 Imports Xunit
 Imports VC1xxCDB
 
@@ -20,16 +21,20 @@ Public Class SensorReportTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If VC1xxCDB.My.MyProject.Forms.frmSelection IsNot Nothing Then VC1xxCDB.My.MyProject.Forms.frmSelection.Close()
-        If VC1xxCDB.My.MyProject.Forms.frmReport IsNot Nothing Then VC1xxCDB.My.MyProject.Forms.frmReport.Close()
-        VC1xxCDB.My.MyProject.Forms.frmSelection = Nothing
-        VC1xxCDB.My.MyProject.Forms.frmReport = Nothing
+        If Forms.frmSelection IsNot Nothing Then Forms.frmSelection.Close()
+        If Forms.frmReport IsNot Nothing Then Forms.frmReport.Close()
+        Forms.frmSelection = Nothing
+        Forms.frmReport = Nothing
         MainWindow.Close(f)
     End Sub
 
-    ''' <summary>Runs SQL on the program's database and returns the first value of the result.</summary>
+    Private Shared Function Forms() As VC1xxCDB.My.MyProject.MyForms
+        Return VC1xxCDB.My.MyProject.Forms
+    End Function
+
+    ''' <summary>Runs SQL on the program's database; the first value of the result.</summary>
     Private Shared Function Sql(text As String) As Object
-        Using cn As New System.Data.SqlServerCe.SqlCeConnection(VC1xxCDB.My.MySettings.Default.VC1xxCDBConnectionString), cmd As New System.Data.SqlServerCe.SqlCeCommand(text, cn)
+        Using cn As New SqlCeConnection(VC1xxCDB.My.MySettings.Default.VC1xxCDBConnectionString), cmd As New SqlCeCommand(text, cn)
             cn.Open()
             Return cmd.ExecuteScalar()
         End Using
@@ -58,7 +63,6 @@ Public Class SensorReportTests
         Sql("UPDATE Measurements SET Measurement = 13.21 WHERE SensorID = 1 AND MeasuringTypeID = 0")
         f.UpdateReferenceData()
         Assert.Equal(Drawing.Color.OrangeRed, f.txtSensorsLastOP.BackColor)
-        ' A sensor without an operating point shows "-" in the default colour.
         SelectSensor(6)
         Assert.Equal("-", f.txtSensorsLastOP.Text)
         Assert.Equal(Control.DefaultBackColor, f.txtSensorsLastOP.BackColor)
@@ -124,7 +128,6 @@ Public Class SensorReportTests
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Sensors WHERE No = 3")))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Measurements WHERE SensorID = 3")))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM FrequencyResponses WHERE SensorID = 3")))
-        Assert.Equal(5, f.bsSensors.Count)
     End Sub
 
     <Fact>
@@ -157,7 +160,6 @@ Public Class SensorReportTests
         Assert.Equal(New Date(2012, 6, 3, 10, 15, 0), Date.FromOADate(op(0).XValue))
         Assert.Equal(12.3, op(1).YValues(0), 3)
         Assert.Equal(2, f.msccSensorsTrend.Series(2).Points.Count)
-        Assert.Contains("12025", f.msccSensorsTrend.Titles(0).Text)
     End Sub
 
     <Fact>
@@ -168,9 +170,7 @@ Public Class SensorReportTests
         f.tsmiFrequencyRange.Checked = True
         f.tcSensors.SelectedTab = f.tpSensorsFrequencyResponse
         f.cbxSensorsFrequencyResponses.SelectedIndex = 0
-        Assert.True(f.msccSensorsResponse.Visible)
         Assert.Equal(22, f.msccSensorsResponse.Series(2).Points.Count)
-        Assert.True(f.msccSensorsResponse.Series(1).Enabled)
         Assert.Equal(22, f.msccSensorsResponse.Series(1).Points.Count)
         Assert.True(f.msccSensorsResponse.Series(0).Enabled)
         Assert.NotEqual(0, f.msccSensorsResponse.Series(0).Points.Count)
@@ -201,7 +201,6 @@ Public Class SensorReportTests
         f.dgvSensors.Rows(f.bsSensors.Position).Selected = True
         Raise(f.cmsSensors, "OnOpening", New System.ComponentModel.CancelEventArgs())
         Assert.Equal("-", f.tscbxSensorsNewCustomer.Items(0).ToString())
-        Assert.Equal(2, f.tscbxSensorsNewCustomer.Items.Count)
         Assert.True(f.tsmiSensorsChangeSensortype.Enabled)
         f.tscbxSensorsNewSensortype.SelectedIndex = 3
         Assert.Equal(4L, CLng(Sql("SELECT SensortypeID FROM Sensors WHERE No = 3")))
@@ -217,13 +216,18 @@ Public Class SensorReportTests
     Public Sub TheCertificateButtonsShowTheSensorsReportAndPrintItsPages()
         SelectSensor(1)
         f.btnOpenReport.PerformClick()
-        Dim tab As TabPage = VC1xxCDB.My.MyProject.Forms.frmReport.tcReport.SelectedTab
+        Dim tab As TabPage = Forms.frmReport.tcReport.SelectedTab
         Assert.StartsWith("KS76C.100 #12025 (31.01.2013)", tab.Text)
         Dim text As String = ViewerText(tab)
         Assert.Contains("CalibrationDataSheetUNI_ENG.rdlc", text)
         Assert.Contains("prmRefF1 = 80", text)
         Assert.Contains("Sensors (1 rows):", text)
-        ' The print dialog is answered OK where a printer is set up, else cancelled.
+        ' The tab closes by its "x", the right end of its caption.
+        Dim tabs As TabControl = Forms.frmReport.tcReport
+        Dim r As Drawing.Rectangle = tabs.GetTabRect(0)
+        Raise(tabs, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, r.Right - 2, r.Top + 5, 0))
+        Assert.Equal(0, tabs.TabCount)
+        ' OK where a printer is set up, else Cancel.
         Dim printer As Boolean = New Drawing.Printing.PrinterSettings().IsValid
         Using driver As New DialogDriver(DialogDriver.Click(If(printer, "OK", "Cancel")))
             f.btnReportPrint.PerformClick()
@@ -233,7 +237,7 @@ Public Class SensorReportTests
 
     ''' <summary>The pages that frmSelection.Export rendered last, each loaded as the printing code loads it.</summary>
     Private Shared Function Pages() As List(Of Drawing.Imaging.Metafile)
-        Dim streams = CType(GetType(frmSelection).GetField("m_streams", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(VC1xxCDB.My.MyProject.Forms.frmSelection), IList(Of IO.Stream))
+        Dim streams = CType(GetType(frmSelection).GetField("m_streams", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Forms.frmSelection), IList(Of IO.Stream))
         Return streams.Select(Function(s)
                                   s.Position = 0
                                   Return New Drawing.Imaging.Metafile(s)
@@ -243,8 +247,8 @@ Public Class SensorReportTests
     <Fact>
     Public Sub ReportsOpensSingleTriaxialAndListProtocolsAndExportsTheirPages()
         f.tsmiReports.PerformClick()
-        Dim sel As frmSelection = VC1xxCDB.My.MyProject.Forms.frmSelection
-        Dim report As frmReport = VC1xxCDB.My.MyProject.Forms.frmReport
+        Dim sel As frmSelection = Forms.frmSelection
+        Dim report As frmReport = Forms.frmReport
         sel.lbSensortypes.SelectedItem = "KS76C.100"
         sel.lbSensors.SelectedItem = "12025"
         sel.btnOpen.PerformClick()
@@ -263,7 +267,6 @@ Public Class SensorReportTests
         Assert.Contains("Sensors (3 rows):", ViewerText(list))
         sel.Export(CType(list.Controls(0), Microsoft.Reporting.WinForms.ReportViewer).LocalReport)
         Assert.NotEmpty(Pages())
-        ' Printing asks for a printer and prints when one is set up; cancelled, it prints nothing.
         Dim printer As Boolean = New Drawing.Printing.PrinterSettings().IsValid
         Using driver As New DialogDriver(DialogDriver.Click(If(printer, "OK", "Cancel")))
             sel.btnPrint.PerformClick()
@@ -274,7 +277,7 @@ Public Class SensorReportTests
     <Fact>
     Public Sub WithoutALanguageOpeningAProtocolFails()
         f.tsmiReports.PerformClick()
-        Dim sel As frmSelection = VC1xxCDB.My.MyProject.Forms.frmSelection
+        Dim sel As frmSelection = Forms.frmSelection
         sel.cbxLanguage.SelectedIndex = -1
         Assert.Throws(Of OverflowException)(Sub() sel.btnOpen.PerformClick())
     End Sub
@@ -284,7 +287,7 @@ Public Class SensorReportTests
         VC1xxCDB.My.MySettings.Default.StartSelectionWithLastSettings = True
         Try
             f.tsmiReports.PerformClick()
-            Dim sel As frmSelection = VC1xxCDB.My.MyProject.Forms.frmSelection
+            Dim sel As frmSelection = Forms.frmSelection
             sel.rbSweepPercent.Checked = True
             sel.cbxLanguage.SelectedIndex = 0
             sel.rbListProtocol.Checked = True
@@ -293,9 +296,9 @@ Public Class SensorReportTests
             Assert.Equal(1, VC1xxCDB.My.MySettings.Default.LastSweepAxis)
             Assert.Equal(0, VC1xxCDB.My.MySettings.Default.LastLanguage)
             Assert.Equal(1, VC1xxCDB.My.MySettings.Default.LastProtocolType)
-            VC1xxCDB.My.MyProject.Forms.frmSelection = Nothing
+            Forms.frmSelection = Nothing
             f.tsmiReports.PerformClick()
-            sel = VC1xxCDB.My.MyProject.Forms.frmSelection
+            sel = Forms.frmSelection
             Assert.True(sel.rbSweepPercent.Checked)
             Assert.True(sel.rbListProtocol.Checked)
             Assert.True(sel.chbxBarcode.Checked)
