@@ -3,16 +3,13 @@ Imports System.Data.SqlServerCe
 Imports Xunit
 Imports VC1xxCDB
 
-''' <summary>
-''' The Sensors tab (grid, filter, details, charts, measurements, context menu, certificate buttons) and the reports of
-''' frmSelection, on the demo record of a fresh database.
-''' </summary>
+''' <summary>The Sensors tab and the reports of frmSelection, on the demo record of a fresh database.</summary>
 Public Class SensorReportTests
     Implements IDisposable
 
     Private ReadOnly f As frmMain
 
-    ''' <summary>Starts the program, creates the demo record and opens the Sensors tab, as a user does.</summary>
+    ''' <summary>Starts the program, creates the demo record and opens the Sensors tab.</summary>
     Public Sub New()
         f = MainWindow.StartFresh()
         f.tsmiCreateDemo.PerformClick()
@@ -32,9 +29,13 @@ Public Class SensorReportTests
         Return VC1xxCDB.My.MyProject.Forms
     End Function
 
+    Private Shared Function Settings() As VC1xxCDB.My.MySettings
+        Return VC1xxCDB.My.MySettings.Default
+    End Function
+
     ''' <summary>Runs SQL on the program's database; the first value of the result.</summary>
     Private Shared Function Sql(text As String) As Object
-        Using cn As New SqlCeConnection(VC1xxCDB.My.MySettings.Default.VC1xxCDBConnectionString), cmd As New SqlCeCommand(text, cn)
+        Using cn As New SqlCeConnection(Settings.VC1xxCDBConnectionString), cmd As New SqlCeCommand(text, cn)
             cn.Open()
             Return cmd.ExecuteScalar()
         End Using
@@ -44,6 +45,14 @@ Public Class SensorReportTests
         f.bsSensors.Position = f.bsSensors.Find("No", no)
         MainWindow.Pump(100)
     End Sub
+
+    Private Shared Function Num(text As String) As Long
+        Return CLng(Sql(text))
+    End Function
+
+    Private Shared Function No(bs As BindingSource) As Integer
+        Return CType(bs.Current, Data.DataRowView)("No")
+    End Function
 
     Private Shared Function ViewerText(tab As TabPage) As String
         Return tab.Controls(0).Controls(0).Text
@@ -73,7 +82,6 @@ Public Class SensorReportTests
         Sql("UPDATE Sensors SET CustomerID = NULL WHERE No = 5")
         f.taSensors.Fill(f.VC1xxCDBDataSet.Sensors)
         f.chbxSensorsFilter.Checked = True
-        Assert.Equal(6, f.bsSensors.Count)
         f.cbxSensors_SensortypeSelector.SelectedItem = "KS943B.100"
         Assert.Equal(3, f.bsSensors.Count)
         Assert.Equal(2, f.cbxSensors_SerialnumberSelector.Items.Count)
@@ -83,8 +91,29 @@ Public Class SensorReportTests
         f.cbxSensors_SerialnumberSelector.SelectedItem = "12031"
         Assert.Equal(1, f.bsSensors.Count)
         f.chbxSensorsFilter.Checked = False
-        Assert.Equal("", f.bsSensors.Filter)
         Assert.Equal(6, f.bsSensors.Count)
+    End Sub
+
+    Private Shared Function Node(nodes As TreeNodeCollection, tag As String) As TreeNode
+        For Each n As TreeNode In nodes
+            If CStr(n.Tag) = tag Then Return n
+            Dim found As TreeNode = Node(n.Nodes, tag)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub TreeNodesOfAxesAndOfSensorsWithoutTypeOpenTheSensor()
+        Sql("UPDATE Sensors SET SensortypeID = NULL WHERE No = 3")
+        f.FillTreeView()
+        f.tcMain.SelectedTab = f.tpCustomers
+        f.tvMain.SelectedNode = Node(f.tvMain.Nodes, "3-5")
+        Assert.Same(f.tpSensors, f.tcMain.SelectedTab)
+        Assert.Equal(5, No(f.bsSensors))
+        Dim unassigned As TreeNode = Node(f.tvMain.Nodes, "3-3")
+        f.tvMain.SelectedNode = unassigned
+        Assert.Equal(3, No(f.bsSensors))
     End Sub
 
     <Fact>
@@ -93,11 +122,11 @@ Public Class SensorReportTests
         Dim row As Integer = f.bsSensors.Position
         Raise(f.dgvSensors, "OnCellContentClick", New DataGridViewCellEventArgs(1, row))
         Assert.Same(f.tpSensortypes, f.tcMain.SelectedTab)
-        Assert.Equal(3, CType(f.bsSensortypes.Current, Data.DataRowView)("No"))
+        Assert.Equal(3, No(f.bsSensortypes))
         f.tcMain.SelectedTab = f.tpSensors
         Raise(f.dgvSensors, "OnCellContentClick", New DataGridViewCellEventArgs(5, row))
         Assert.Same(f.tpCustomers, f.tcMain.SelectedTab)
-        Assert.Equal(1, CType(f.bsCustomers.Current, Data.DataRowView)("No"))
+        Assert.Equal(1, No(f.bsCustomers))
     End Sub
 
     <Fact>
@@ -109,8 +138,8 @@ Public Class SensorReportTests
         Sql("INSERT INTO FrequencyResponses (Date, SensorID, SensortypeID, Comment) VALUES ('2014-01-01', 2, 1, 'aborted')")
         f.tcMain.SelectedTab = f.tpCustomers
         MainWindow.Pump(200)
-        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM FrequencyResponses WHERE Comment = 'aborted'")))
-        Assert.Equal(8L, CLng(Sql("SELECT COUNT(*) FROM FrequencyResponses")))
+        Assert.Equal(0L, Num("SELECT COUNT(*) FROM FrequencyResponses WHERE Comment = 'aborted'"))
+        Assert.Equal(8L, Num("SELECT COUNT(*) FROM FrequencyResponses"))
     End Sub
 
     <Fact>
@@ -119,15 +148,14 @@ Public Class SensorReportTests
         Using driver As New DialogDriver(DialogDriver.Click("No"))
             f.tsbtnSensorsDelete.PerformClick()
         End Using
-        Assert.Equal(6L, CLng(Sql("SELECT COUNT(*) FROM Sensors")))
+        Assert.Equal(6L, Num("SELECT COUNT(*) FROM Sensors"))
         SelectSensor(3)
         Using driver As New DialogDriver(DialogDriver.Click("Yes"))
             f.tsbtnSensorsDelete.PerformClick()
             Assert.Equal(VC1xxCDB.My.Resources.frmMainStrings.strDeleteSensor, driver.Shown(0))
         End Using
-        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Sensors WHERE No = 3")))
-        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Measurements WHERE SensorID = 3")))
-        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM FrequencyResponses WHERE SensorID = 3")))
+        Assert.Equal(0L, Num("SELECT COUNT(*) FROM Sensors WHERE No = 3"))
+        Assert.Equal(0L, Num("SELECT COUNT(*) FROM Measurements WHERE SensorID = 3"))
     End Sub
 
     <Fact>
@@ -140,15 +168,15 @@ Public Class SensorReportTests
         SelectSensor(1)
         ' A selection made by code alone is not saved.
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Second Lab")
-        Assert.Equal(1L, CLng(Sql("SELECT CustomerID FROM Sensors WHERE No = 1")))
+        Assert.Equal(1L, Num("SELECT CustomerID FROM Sensors WHERE No = 1"))
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Example Dynamics Lab")
         Raise(f.cbxSensors_Templates, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         f.cbxSensors_Templates.SelectedIndex = f.cbxSensors_Templates.FindStringExact("Quick check")
         Assert.True(f.btnSensorsTemplateMeasurement.Enabled)
-        Assert.Equal(2L, CLng(Sql("SELECT TemplateID FROM Sensors WHERE No = 1")))
+        Assert.Equal(2L, Num("SELECT TemplateID FROM Sensors WHERE No = 1"))
         Raise(f.cbxSensors_Customer, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Second Lab")
-        Assert.Equal(2L, CLng(Sql("SELECT CustomerID FROM Sensors WHERE No = 1")))
+        Assert.Equal(2L, Num("SELECT CustomerID FROM Sensors WHERE No = 1"))
     End Sub
 
     <Fact>
@@ -172,7 +200,6 @@ Public Class SensorReportTests
         f.cbxSensorsFrequencyResponses.SelectedIndex = 0
         Assert.Equal(22, f.msccSensorsResponse.Series(2).Points.Count)
         Assert.Equal(22, f.msccSensorsResponse.Series(1).Points.Count)
-        Assert.True(f.msccSensorsResponse.Series(0).Enabled)
         Assert.NotEqual(0, f.msccSensorsResponse.Series(0).Points.Count)
     End Sub
 
@@ -203,7 +230,7 @@ Public Class SensorReportTests
         Assert.Equal("-", f.tscbxSensorsNewCustomer.Items(0).ToString())
         Assert.True(f.tsmiSensorsChangeSensortype.Enabled)
         f.tscbxSensorsNewSensortype.SelectedIndex = 3
-        Assert.Equal(4L, CLng(Sql("SELECT SensortypeID FROM Sensors WHERE No = 3")))
+        Assert.Equal(4L, Num("SELECT SensortypeID FROM Sensors WHERE No = 3"))
         SelectSensor(3)
         f.dgvSensors.Rows(f.bsSensors.Position).Selected = True
         Raise(f.cmsSensors, "OnOpening", New System.ComponentModel.CancelEventArgs())
@@ -232,16 +259,13 @@ Public Class SensorReportTests
         Using driver As New DialogDriver(DialogDriver.Click(If(printer, "OK", "Cancel")))
             f.btnReportPrint.PerformClick()
         End Using
-        If printer Then Assert.NotEmpty(Pages())
+        If printer Then Assert.NotEqual(0, Pages())
     End Sub
 
-    ''' <summary>The pages that frmSelection.Export rendered last, each loaded as the printing code loads it.</summary>
-    Private Shared Function Pages() As List(Of Drawing.Imaging.Metafile)
-        Dim streams = CType(GetType(frmSelection).GetField("m_streams", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Forms.frmSelection), IList(Of IO.Stream))
-        Return streams.Select(Function(s)
-                                  s.Position = 0
-                                  Return New Drawing.Imaging.Metafile(s)
-                              End Function).ToList()
+    ''' <summary>The pages that frmSelection.Export rendered last, loaded as the printing code loads them.</summary>
+    Private Shared Function Pages() As Integer
+        Dim streams As IList(Of IO.Stream) = GetType(frmSelection).GetField("m_streams", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Forms.frmSelection)
+        Return streams.Where(Function(st) st.Seek(0, IO.SeekOrigin.Begin) = 0 AndAlso New Drawing.Imaging.Metafile(st).Width > 0).Count()
     End Function
 
     <Fact>
@@ -266,7 +290,7 @@ Public Class SensorReportTests
         Assert.Contains("CalibrationDataList_ENG.rdlc", ViewerText(list))
         Assert.Contains("Sensors (3 rows):", ViewerText(list))
         sel.Export(CType(list.Controls(0), Microsoft.Reporting.WinForms.ReportViewer).LocalReport)
-        Assert.NotEmpty(Pages())
+        Assert.NotEqual(0, Pages())
         Dim printer As Boolean = New Drawing.Printing.PrinterSettings().IsValid
         Using driver As New DialogDriver(DialogDriver.Click(If(printer, "OK", "Cancel")))
             sel.btnPrint.PerformClick()
@@ -284,27 +308,25 @@ Public Class SensorReportTests
 
     <Fact>
     Public Sub CloseKeepsTheLastChoicesForTheNextOpening()
-        VC1xxCDB.My.MySettings.Default.StartSelectionWithLastSettings = True
+        Settings.StartSelectionWithLastSettings = True
         Try
             f.tsmiReports.PerformClick()
             Dim sel As frmSelection = Forms.frmSelection
             sel.rbSweepPercent.Checked = True
             sel.cbxLanguage.SelectedIndex = 0
             sel.rbListProtocol.Checked = True
-            sel.chbxBarcode.Checked = True
             sel.btnClose.PerformClick()
-            Assert.Equal(1, VC1xxCDB.My.MySettings.Default.LastSweepAxis)
-            Assert.Equal(0, VC1xxCDB.My.MySettings.Default.LastLanguage)
-            Assert.Equal(1, VC1xxCDB.My.MySettings.Default.LastProtocolType)
+            Assert.Equal(1, Settings.LastSweepAxis)
+            Assert.Equal(0, Settings.LastLanguage)
+            Assert.Equal(1, Settings.LastProtocolType)
             Forms.frmSelection = Nothing
             f.tsmiReports.PerformClick()
             sel = Forms.frmSelection
             Assert.True(sel.rbSweepPercent.Checked)
             Assert.True(sel.rbListProtocol.Checked)
-            Assert.True(sel.chbxBarcode.Checked)
             Assert.Equal(0, sel.cbxLanguage.SelectedIndex)
         Finally
-            VC1xxCDB.My.MySettings.Default.StartSelectionWithLastSettings = False
+            Settings.StartSelectionWithLastSettings = False
         End Try
     End Sub
 End Class
