@@ -120,11 +120,11 @@ Public Class SensorReportTests
     Public Sub TheGridsTypeAndCustomerCellsOpenTheirTabsAtTheRecord()
         SelectSensor(4)
         Dim row As Integer = f.bsSensors.Position
-        Raise(f.dgvSensors, "OnCellContentClick", New DataGridViewCellEventArgs(1, row))
+        CallPrivate(f, "dgvSensors_CellContentClick", f.dgvSensors, New DataGridViewCellEventArgs(1, row))
         Assert.Same(f.tpSensortypes, f.tcMain.SelectedTab)
         Assert.Equal(3, No(f.bsSensortypes))
         f.tcMain.SelectedTab = f.tpSensors
-        Raise(f.dgvSensors, "OnCellContentClick", New DataGridViewCellEventArgs(5, row))
+        CallPrivate(f, "dgvSensors_CellContentClick", f.dgvSensors, New DataGridViewCellEventArgs(5, row))
         Assert.Same(f.tpCustomers, f.tcMain.SelectedTab)
         Assert.Equal(1, No(f.bsCustomers))
     End Sub
@@ -170,11 +170,11 @@ Public Class SensorReportTests
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Second Lab")
         Assert.Equal(1L, Num("SELECT CustomerID FROM Sensors WHERE No = 1"))
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Example Dynamics Lab")
-        Raise(f.cbxSensors_Templates, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        CallPrivate(f, "cbxSensors_Templates_MouseUp", f.cbxSensors_Templates, Nothing)
         f.cbxSensors_Templates.SelectedIndex = f.cbxSensors_Templates.FindStringExact("Quick check")
         Assert.True(f.btnSensorsTemplateMeasurement.Enabled)
         Assert.Equal(2L, Num("SELECT TemplateID FROM Sensors WHERE No = 1"))
-        Raise(f.cbxSensors_Customer, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        CallPrivate(f, "cbxSensors_Customer_MouseUp", f.cbxSensors_Customer, Nothing)
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Second Lab")
         Assert.Equal(2L, Num("SELECT CustomerID FROM Sensors WHERE No = 1"))
     End Sub
@@ -226,14 +226,14 @@ Public Class SensorReportTests
         f.taSensors.Fill(f.VC1xxCDBDataSet.Sensors)
         SelectSensor(3)
         f.dgvSensors.Rows(f.bsSensors.Position).Selected = True
-        Raise(f.cmsSensors, "OnOpening", New System.ComponentModel.CancelEventArgs())
+        CallPrivate(f, "cmsSensors_Opening", f.cmsSensors, New System.ComponentModel.CancelEventArgs())
         Assert.Equal("-", f.tscbxSensorsNewCustomer.Items(0).ToString())
         Assert.True(f.tsmiSensorsChangeSensortype.Enabled)
         f.tscbxSensorsNewSensortype.SelectedIndex = 3
         Assert.Equal(4L, Num("SELECT SensortypeID FROM Sensors WHERE No = 3"))
         SelectSensor(3)
         f.dgvSensors.Rows(f.bsSensors.Position).Selected = True
-        Raise(f.cmsSensors, "OnOpening", New System.ComponentModel.CancelEventArgs())
+        CallPrivate(f, "cmsSensors_Opening", f.cmsSensors, New System.ComponentModel.CancelEventArgs())
         Assert.False(f.tsmiSensorsChangeSensortype.Enabled)
         f.tscbxSensorsNewCustomer.SelectedIndex = 0
         Assert.IsType(Of DBNull)(Sql("SELECT CustomerID FROM Sensors WHERE No = 3"))
@@ -252,7 +252,7 @@ Public Class SensorReportTests
         ' The tab closes by its "x", the right end of its caption.
         Dim tabs As TabControl = Forms.frmReport.tcReport
         Dim r As Drawing.Rectangle = tabs.GetTabRect(0)
-        Raise(tabs, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, r.Right - 2, r.Top + 5, 0))
+        CallPrivate(Forms.frmReport, "tcReport_MouseUp", tabs, New MouseEventArgs(MouseButtons.Left, 1, r.Right - 2, r.Top + 5, 0))
         Assert.Equal(0, tabs.TabCount)
         ' OK where a printer is set up, else Cancel.
         Dim printer As Boolean = New Drawing.Printing.PrinterSettings().IsValid
