@@ -19,7 +19,7 @@ Public Class CustomerSensortypeTests
         c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
-    Private Shared Sub Enter(f As VC1xxCDB.frmMain, t As TextBox, text As String)
+    Private Shared Sub Enter(t As TextBox, text As String)
         t.Focus()
         MainWindow.Pump(50)
         t.Text = text
@@ -27,11 +27,11 @@ Public Class CustomerSensortypeTests
         MainWindow.Pump(100)
     End Sub
 
-    ''' <summary>Starts on a fresh database, creates the demo record and shows the given tab.</summary>
-    Private Shared Function StartWithDemo(tab As TabPage) As VC1xxCDB.frmMain
+    ''' <summary>Starts on a fresh database, creates the demo record and shows the named tab.</summary>
+    Private Shared Function StartWithDemo(tab As String) As VC1xxCDB.frmMain
         Dim f = MainWindow.StartFresh()
         f.tsmiCreateDemo.PerformClick()
-        f.tcMain.SelectedTab = f.tcMain.TabPages(tab.Name)
+        f.tcMain.SelectedTab = f.tcMain.TabPages(tab)
         MainWindow.Pump(300)
         Return f
     End Function
@@ -64,7 +64,7 @@ Public Class CustomerSensortypeTests
             f.tcMain.SelectedTab = f.tpCustomers
             MainWindow.Pump(200)
             f.bnCustomersAddNewItem.PerformClick()
-            Enter(f, f.txtCustomersName, "ACME")
+            Enter(f.txtCustomersName, "ACME")
             Assert.Equal("ACME", Db("SELECT Name FROM Customers"))
             Assert.True(f.bnCustomersAddNewItem.Enabled)
         Finally
@@ -74,7 +74,7 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub CustomerEditsAreSavedBySaveButtonAndTabLeave()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Dim f = StartWithDemo("tpCustomers")
         Try
             f.txtCustomersTown.Focus()
             f.txtCustomersTown.Text = "Berlin"
@@ -92,19 +92,19 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub CustomerNameMustBeFilledAndUnique()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Dim f = StartWithDemo("tpCustomers")
         Try
             Db("INSERT INTO Customers (Name) VALUES ('Other Lab')")
             f.taCustomers.Fill(f.VC1xxCDBDataSet.Customers)
             f.bsCustomers.Position = 0
-            Enter(f, f.txtCustomersName, "")
+            Enter(f.txtCustomersName, "")
             Assert.Equal(frmMainStrings.strUniqueCustomer, f.epMain.GetError(f.txtCustomersName))
-            Enter(f, f.txtCustomersName, "Other Lab")
+            Enter(f.txtCustomersName, "Other Lab")
             Assert.Equal(frmMainStrings.strUniqueCustomer, f.epMain.GetError(f.txtCustomersName))
             Assert.Equal(1L, Db("SELECT COUNT(*) FROM Customers WHERE Name = 'Example Dynamics Lab'"))
-            Enter(f, f.txtCustomersName, "Example Dynamics Lab")
+            Enter(f.txtCustomersName, "Example Dynamics Lab")
             Assert.Equal("", f.epMain.GetError(f.txtCustomersName))
-            Enter(f, f.txtCustomersName, "Renamed Lab")
+            Enter(f.txtCustomersName, "Renamed Lab")
             Assert.Equal(1L, Db("SELECT COUNT(*) FROM Customers WHERE Name = 'Renamed Lab'"))
         Finally
             MainWindow.Close(f)
@@ -113,7 +113,7 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub CustomerDeleteAsksAboutItsSensors()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Dim f = StartWithDemo("tpCustomers")
         Try
             Using driver As New DialogDriver(DialogDriver.Click("No"))
                 f.tsbtnCustomersDelete.PerformClick()
@@ -137,7 +137,7 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub SensorGridLinksOpenTheSensortypeAndTheSensor()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpCustomers"})
+        Dim f = StartWithDemo("tpCustomers")
         Try
             Assert.Equal(6, f.dgvCustomers_Sensors.Rows.Count)
             Raise(f.dgvCustomers_Sensors, "OnCellContentClick", New DataGridViewCellEventArgs(1, 3))
@@ -155,17 +155,17 @@ Public Class CustomerSensortypeTests
     End Sub
     <Fact>
     Public Sub SensortypeInputIsChecked()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Dim f = StartWithDemo("tpSensortypes")
         Try
-            Enter(f, f.txtSensortypesName, "")
+            Enter(f.txtSensortypesName, "")
             Assert.Equal(frmMainStrings.strUniqueSensortype, f.epMain.GetError(f.txtSensortypesName))
-            Enter(f, f.txtSensortypesName, "KS57")
+            Enter(f.txtSensortypesName, "KS57")
             Assert.Equal(frmMainStrings.strUniqueSensortype, f.epMain.GetError(f.txtSensortypesName))
-            Enter(f, f.txtSensortypesName, "KS76C.100")
+            Enter(f.txtSensortypesName, "KS76C.100")
             Assert.Equal("", f.epMain.GetError(f.txtSensortypesName))
             ' Weight: metric grams up to 400; text, zero and more give their messages.
             For Each c In {({"abc", Resources.strOnlyNumbers}), ({"0", Resources.strOnlyNumbers}), ({"401", frmMainStrings.strTooMuchLoad}), ({"400", ""})}
-                Enter(f, f.txtSensortypesWeight, c(0))
+                Enter(f.txtSensortypesWeight, c(0))
                 Assert.Equal(c(1), f.epMain.GetError(f.txtSensortypesWeight))
             Next
             Assert.Equal(400.0, CDbl(Db("SELECT Weight FROM Sensortypes WHERE Name = 'KS76C.100'")))
@@ -175,7 +175,7 @@ Public Class CustomerSensortypeTests
                          (f.txtSensortypesOP, "1000001", False), (f.txtSensortypesOP, "12.5", True), (f.txtSensortypesRefSensA, "-1", False),
                          (f.txtSensortypes3dB, "200001", False), (f.txtSensortypes3dB, "200000", True)}
             For Each c In cases
-                Enter(f, c.Item1, c.Item2)
+                Enter(c.Item1, c.Item2)
                 Assert.True(c.Item3 = (f.epMain.GetError(c.Item1) = ""), c.Item1.Name & " " & c.Item2)
             Next
             Assert.Equal(70L, Db("SELECT ReferenceFrequencyA FROM Sensortypes WHERE Name = 'KS76C.100'"))
@@ -186,7 +186,7 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub SensortypeDeleteAsksAboutItsSensors()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Dim f = StartWithDemo("tpSensortypes")
         Try
             Using driver As New DialogDriver(DialogDriver.Click("No"))
                 f.tsbtnDeleteSensortype.PerformClick()
@@ -206,7 +206,7 @@ Public Class CustomerSensortypeTests
             f.tcMain.SelectedTab = f.tpSensortypes
             MainWindow.Pump(200)
             f.bnSensortypesAddNewItem.PerformClick()
-            Enter(f, f.txtSensortypesName, "T100")
+            Enter(f.txtSensortypesName, "T100")
             Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'T100'")))
             Assert.True(f.bnSensortypesAddNewItem.Enabled)
         Finally
@@ -216,7 +216,7 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub SensortypeClassAndPictureAreStored()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Dim f = StartWithDemo("tpSensortypes")
         Try
             f.cbxClassID.Focus()
             MainWindow.Pump(50)
@@ -235,7 +235,9 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub UnitSwitchConvertsOnlyWhenTheUserAgrees()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Dim f = StartWithDemo("tpSensortypes")
+        Dim type = Function(column As String) CDbl(Db("SELECT " & column & " FROM Sensortypes WHERE No = 1"))
+        Dim perG = Function() CDbl(Db("SELECT SUM(Measurement) FROM Measurements WHERE Unit = 'mV/g'"))
         Try
             f.chbxUnit.Focus()
             MainWindow.Pump(50)
@@ -243,28 +245,30 @@ Public Class CustomerSensortypeTests
                 Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
                 Assert.Equal(frmMainStrings.strConvertDataAndMeasurement, driver.Shown.Single())
             End Using
-            Assert.Equal(0L, CLng(Db("SELECT Unit FROM Sensortypes WHERE Name = 'KS76C.100'")))
-            Assert.Equal(23 / 28.35, CDbl(Db("SELECT Weight FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
-            Assert.Equal(10.2 * 9.80665, CDbl(Db("SELECT ReferenceSensitivityA FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
-            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements m JOIN Sensors s ON m.SensorID = s.No WHERE s.SensortypeID = 1 AND m.Unit = 'mV/(m/s²)'")))
-            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements m JOIN Sensors s ON m.SensorID = s.No WHERE s.SensortypeID = 3 AND m.Unit = 'mV/g'")))
-            Dim converted = CDbl(Db("SELECT SUM(Measurement) FROM Measurements WHERE Unit = 'mV/g'"))
+            Assert.Equal(0.0, type("Unit"))
+            Assert.Equal(23 / 28.35, type("Weight"), 3)
+            Assert.Equal(10.2 * 9.80665, type("ReferenceSensitivityA"), 3)
+            ' Only the measurements of this type's sensors (1 to 3) change unit.
+            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements WHERE SensorID <= 3 AND Unit = 'mV/(m/s²)'")))
+            Assert.Equal(0L, CLng(Db("SELECT COUNT(*) FROM Measurements WHERE SensorID > 3 AND Unit = 'mV/g'")))
+            Dim converted = perG()
             Assert.Contains("[mV/g]", f.lblSensA.Text)
             f.chbxUnit.Focus()
             MainWindow.Pump(50)
             Using driver As New DialogDriver(DialogDriver.Click("No"))
                 Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
             End Using
-            Assert.True(CBool(Db("SELECT Unit FROM Sensortypes WHERE Name = 'KS76C.100'")))
-            Assert.Equal(10.2 * 9.80665, CDbl(Db("SELECT ReferenceSensitivityA FROM Sensortypes WHERE Name = 'KS76C.100'")), 3)
-            Assert.Equal(converted, CDbl(Db("SELECT SUM(Measurement) FROM Measurements WHERE Unit = 'mV/g'")), 6)
+            Assert.NotEqual(0.0, type("Unit"))
+            Assert.Equal(10.2 * 9.80665, type("ReferenceSensitivityA"), 3)
+            Assert.Equal(converted, perG(), 6)
         Finally
             MainWindow.Close(f)
         End Try
     End Sub
+
     <Fact>
     Public Sub ChartMenuRedrawsAndSavesTheReferenceResponse()
-        Dim f = StartWithDemo(New TabPage With {.Name = "tpSensortypes"})
+        Dim f = StartWithDemo("tpSensortypes")
         Dim chart = f.msccSensortypes_FrequencyResponse
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "vc1xxcdb-charts-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
@@ -303,7 +307,7 @@ Public Class CustomerSensortypeTests
                 End Using
             Next
             Dim files = IO.Directory.GetFiles(folder).Select(Function(p) IO.Path.GetFileName(p)).OrderBy(Function(p) p).ToArray()
-            Assert.Equal({"KS76C.100_Reference-Response.bmp", "KS76C.100_Reference-Response.emf", "KS76C.100_Reference-Response.jpeg", "KS76C.100_Reference-Response.png", "KS76C.100_Reference-Response.txt"}, files)
+            Assert.Equal({".bmp", ".emf", ".jpeg", ".png", ".txt"}.Select(Function(x) "KS76C.100_Reference-Response" & x), files)
             Using png As New Drawing.Bitmap(IO.Path.Combine(folder, files(3)))
                 Assert.Equal(chart.Width, png.Width)
             End Using
