@@ -138,10 +138,3 @@ Public Module PrivateCalls
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Function
 End Module
-
-''' <summary>Raises a control's event through its protected On... method, where no public member raises it.</summary>
-Public Module EventRaiser
-    Public Sub Raise(target As Object, onMethod As String, e As EventArgs)
-        target.GetType().GetMethod(onMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-    End Sub
-End Module
