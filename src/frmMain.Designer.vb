@@ -963,7 +963,7 @@ Partial Class frmMain
         'chbxSensortypesTEDS
         '
         resources.ApplyResources(Me.chbxSensortypesTEDS, "chbxSensortypesTEDS")
-        Me.chbxSensortypesTEDS.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.bsSensortypes, "TEDS", True))
+        Me.chbxSensortypesTEDS.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.bsSensortypes, "TEDS", True))
         Me.chbxSensortypesTEDS.Name = "chbxSensortypesTEDS"
         Me.chbxSensortypesTEDS.UseVisualStyleBackColor = True
         '
@@ -1468,7 +1468,7 @@ Partial Class frmMain
         'chbxSensortypes_Triaxial
         '
         resources.ApplyResources(Me.chbxSensortypes_Triaxial, "chbxSensortypes_Triaxial")
-        Me.chbxSensortypes_Triaxial.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.bsSensortypes, "Triaxial", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, "-"))
+        Me.chbxSensortypes_Triaxial.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.bsSensortypes, "Triaxial", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, "-"))
         Me.chbxSensortypes_Triaxial.Name = "chbxSensortypes_Triaxial"
         Me.chbxSensortypes_Triaxial.UseVisualStyleBackColor = True
         '
@@ -1531,7 +1531,7 @@ Partial Class frmMain
         'chbxUnit
         '
         resources.ApplyResources(Me.chbxUnit, "chbxUnit")
-        Me.chbxUnit.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.bsSensortypes, "Unit", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, "-"))
+        Me.chbxUnit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.bsSensortypes, "Unit", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, "-"))
         Me.chbxUnit.Name = "chbxUnit"
         Me.chbxUnit.UseVisualStyleBackColor = True
         '

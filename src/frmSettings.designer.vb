@@ -446,21 +446,21 @@ Partial Class frmSettings
         'chbxTemplatesOP
         '
         resources.ApplyResources(Me.chbxTemplatesOP, "chbxTemplatesOP")
-        Me.chbxTemplatesOP.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.bsTemplates, "OperationPoint", True))
+        Me.chbxTemplatesOP.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.bsTemplates, "OperationPoint", True))
         Me.chbxTemplatesOP.Name = "chbxTemplatesOP"
         Me.chbxTemplatesOP.UseVisualStyleBackColor = True
         '
         'chbxTemplatesReferencePoints
         '
         resources.ApplyResources(Me.chbxTemplatesReferencePoints, "chbxTemplatesReferencePoints")
-        Me.chbxTemplatesReferencePoints.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.bsTemplates, "ReferencePoints", True))
+        Me.chbxTemplatesReferencePoints.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.bsTemplates, "ReferencePoints", True))
         Me.chbxTemplatesReferencePoints.Name = "chbxTemplatesReferencePoints"
         Me.chbxTemplatesReferencePoints.UseVisualStyleBackColor = True
         '
         'chbxTemplatesSweep
         '
         resources.ApplyResources(Me.chbxTemplatesSweep, "chbxTemplatesSweep")
-        Me.chbxTemplatesSweep.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.bsTemplates, "Sweep", True))
+        Me.chbxTemplatesSweep.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.bsTemplates, "Sweep", True))
         Me.chbxTemplatesSweep.Name = "chbxTemplatesSweep"
         Me.chbxTemplatesSweep.UseVisualStyleBackColor = True
         '
@@ -495,7 +495,7 @@ Partial Class frmSettings
         'chbxTemplatesFixedFrequencies
         '
         resources.ApplyResources(Me.chbxTemplatesFixedFrequencies, "chbxTemplatesFixedFrequencies")
-        Me.chbxTemplatesFixedFrequencies.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.bsTemplates, "Fixed", True))
+        Me.chbxTemplatesFixedFrequencies.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.bsTemplates, "Fixed", True))
         Me.chbxTemplatesFixedFrequencies.Name = "chbxTemplatesFixedFrequencies"
         Me.chbxTemplatesFixedFrequencies.UseVisualStyleBackColor = True
         '
