@@ -205,7 +205,7 @@ Public Class frmSearch
 
         bSearch = True
         ' Disconnect from DataBinding
-        dgvSearchResult.DataSource = ""
+        dgvSearchResult.DataSource = Nothing
         ' Clearing the columns also removes the last search's button column. Otherwise each search
         ' would add another one.
         dgvSearchResult.Columns.Clear()
@@ -398,7 +398,7 @@ Public Class frmSearch
         Try
             ' The grid is unbound before the result set is closed so it no longer reads from a
             ' closed set.
-            dgvSearchResult.DataSource = ""
+            dgvSearchResult.DataSource = Nothing
             dgvSearchResult.Columns.Clear()
             cers.Close()
             cers.Dispose()

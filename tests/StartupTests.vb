@@ -1,7 +1,59 @@
+Imports System.Windows.Forms
 Imports Xunit
+Imports VC1xxCDB
+Imports P = VC1xxCDB.My
 
-''' <summary>Start-up jobs: the first-run administrator and the login.</summary>
+''' <summary>Start-up, login, the tree, Settings, Search, About and Exit.</summary>
 Public Class StartupTests
+
+    ''' <summary>Runs SQL on the test's database through sqlite3 and returns what it prints.</summary>
+    Private Shared Function Sql(file As String, query As String) As String
+        Dim info As New ProcessStartInfo("sqlite3", """" & file & """") With {.RedirectStandardInput = True, .RedirectStandardOutput = True, .UseShellExecute = False}
+        Using p As Process = Process.Start(info)
+            p.StandardInput.Write(query)
+            p.StandardInput.Close()
+            Dim result As String = p.StandardOutput.ReadToEnd().Trim()
+            p.WaitForExit()
+            Return result
+        End Using
+    End Function
+
+    ''' <summary>Shows a new main window on the database as it is, answering its dialogs in turn.</summary>
+    Private Shared Function Start(ByRef shown As List(Of String), ParamArray replies() As Action(Of Form)) As frmMain
+        ' An earlier window of this process still handles the device's events; the program has one.
+        GetType(VC1xx).GetField("VC1XXDataChangedEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        Using driver As New DialogDriver(replies)
+            Dim f As frmMain = P.MyProject.Forms.frmMain
+            f.Show()
+            MainWindow.Pump(500)
+            shown = driver.Shown
+            Return f
+        End Using
+    End Function
+
+    ''' <summary>A small picture as an SQL literal.</summary>
+    Private Shared Function Png() As String
+        Dim bytes As New IO.MemoryStream
+        Using bmp As New Drawing.Bitmap(2, 2)
+            bmp.Save(bytes, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Return "X'" & BitConverter.ToString(bytes.ToArray()).Replace("-", "") & "'"
+    End Function
+
+    ''' <summary>Types into a box as a user does: Mono writes a bound value only when the focus leaves it.</summary>
+    Private Shared Sub Fill(box As Control, text As String)
+        box.Focus()
+        MainWindow.Pump(30)
+        box.Text = text
+    End Sub
+
+    Private Shared Function Login(password As String) As Action(Of Form)
+        Return Sub(d)
+                   Dim l As frmLogin = CType(d, frmLogin)
+                   l.txtPassword.Text = password
+                   l.BeginInvoke(New MethodInvoker(AddressOf l.OK_Button.PerformClick))
+               End Sub
+    End Function
 
     <Fact>
     Public Sub FirstRunCreatesTheAdministratorAndLogsIn()
@@ -11,6 +63,301 @@ Public Class StartupTests
             Assert.True(f.bAdmin)
             Assert.Equal(1, f.VC1xxCDBDataSet.Users.Rows.Count)
             Assert.Equal("secret", f.VC1xxCDBDataSet.Users.Rows(0)("Password"))
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FirstRunPasswordMismatchCreatesTheAdministratorWithoutPassword()
+        Dim db As String = FreshDatabase()
+        Dim shown As List(Of String) = Nothing
+        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type("one"), DialogDriver.Type("two"), DialogDriver.Click("OK"), DialogDriver.Click("OK"))
+        Try
+            Assert.True(shown.Exists(Function(s) s.Contains(P.Resources.frmSettingsStrings.strNotSame) AndAlso s.Contains(P.Resources.frmSettingsStrings.strNoPWcreated)))
+            Assert.Equal("Administrator|", Sql(db, "SELECT Name || '|' || IFNULL(Password, '') FROM Users;"))
+            Assert.Equal("Administrator", f.strUser)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoginAtTheNextStartChecksThePassword()
+        MainWindow.Close(MainWindow.StartFresh("secret"))
+        Dim shown As List(Of String) = Nothing
+        ' Wrong password: Retry, then the right one.
+        Dim retry As Action(Of Form) = Sub(d)
+                                           d.DialogResult = DialogResult.Retry
+                                           Login("secret")(Application.OpenForms.OfType(Of frmLogin).First())
+                                       End Sub
+        Dim f = Start(shown, Login("bad"), retry, DialogDriver.Click("OK"))
+        Assert.True(shown.Exists(Function(s) s.Contains(P.Resources.frmSettingsStrings.strPWNotcorrect)))
+        Assert.Equal("Administrator", f.strUser)
+        Assert.True(f.tsbtnDeleteDevice.Visible)
+        MainWindow.Close(f)
+        ' Wrong password and Cancel closes the program.
+        f = Start(shown, Login("bad"), DialogDriver.Click("Cancel"))
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+        Assert.True(String.IsNullOrEmpty(f.strUser))
+        MainWindow.Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub TreeNodesMoveToTheirRecordOrTabWithoutRebuildingTheTree()
+        Dim db As String = FreshDatabase()
+        Dim pic As String = Png()
+        Sql(db, "INSERT INTO Customers (Name) VALUES ('Acme');" &
+            "INSERT INTO Sensortypes (Name, ClassID, Triaxial, Picture) VALUES ('KS76', 2, 0, " & pic & "), ('KS943', 2, 1, " & pic & ");" &
+            "INSERT INTO Sensors (SensortypeID, Serialnumber, AxisID, CustomerID) VALUES (1, '100', 2, 1), (2, '200', 0, 1), (2, '200', 1, 1), (2, '200', 2, 1), (NULL, '300', 2, 1);")
+        Dim shown As List(Of String) = Nothing
+        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type(""), DialogDriver.Type(""), DialogDriver.Click("OK"))
+        Try
+            Dim all As New List(Of TreeNode)
+            Dim walk As Action(Of TreeNodeCollection) = Sub(nodes)
+                                                            For Each n As TreeNode In nodes
+                                                                all.Add(n)
+                                                                walk(n.Nodes)
+                                                            Next
+                                                        End Sub
+            walk(f.tvMain.Nodes)
+            Assert.Equal(2, all.FindAll(Function(n) n.Text = P.Resources.frmMainStrings.strUnassignedSensors AndAlso n.Parent.Parent Is Nothing).Count)
+            Dim root As TreeNode = f.tvMain.Nodes(0)
+            For Each n As TreeNode In all
+                If n.Tag Is Nothing Then Continue For ' a triaxial sensor's serial node carries no record
+                Dim tag As String = CStr(n.Tag)
+                f.tvMain.SelectedNode = n
+                Assert.Same(root, f.tvMain.Nodes(0))
+                Dim expected As TabPage
+                Select Case True
+                    Case tag = P.Resources.strDevices OrElse tag.StartsWith("0-") : expected = f.tpDevices
+                    Case tag = P.Resources.strCustomers OrElse tag.StartsWith("1-") : expected = f.tpCustomers
+                    Case tag = P.Resources.strSensors OrElse tag.StartsWith("3-") : expected = f.tpSensors
+                    Case Else : expected = f.tpSensortypes
+                End Select
+                Assert.Same(expected, f.tcMain.SelectedTab)
+                If tag.StartsWith("1-") Then Assert.Equal(tag.Substring(2), CStr(f.bsCustomers.Current("No")))
+                If tag.StartsWith("2-") Then Assert.Equal(tag.Substring(2), CStr(f.bsSensortypes.Current("No")))
+                If tag.StartsWith("3-") Then Assert.Equal(tag.Substring(2), CStr(f.bsSensors.Current("No")))
+            Next
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExitSavesTheLayoutAndTheNextStartRestoresIt()
+        Sql(FreshDatabase(), "INSERT INTO Customers (Name) VALUES ('Acme');")
+        Dim shown As List(Of String) = Nothing
+        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type(""), DialogDriver.Type(""), DialogDriver.Click("OK"))
+        f.Size = New Drawing.Size(900, 700)
+        f.tvMain.Nodes(1).Expand()
+        f.tvMain.Nodes(3).Collapse()
+        f.tsmiExit.PerformClick()
+        f.Dispose()
+        P.MyProject.Forms.frmMain = Nothing
+        P.MySettings.Default.Save()
+        P.MySettings.Default.Reload()
+        f = Start(shown, Login(""), DialogDriver.Click("OK"))
+        Try
+            Assert.Equal(New Drawing.Size(900, 700), f.Size)
+            Assert.True(f.tvMain.Nodes(1).IsExpanded)
+            Assert.False(f.tvMain.Nodes(3).IsExpanded)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SettingsOpenOnTheirTabWithTheStoredValuesAndOKKeepsThemOverARestart()
+        Dim f = MainWindow.StartFresh()
+        Try
+            P.MySettings.Default.Company = "Old Lab"
+            Dim pages As New List(Of Integer)
+            Dim look As Action(Of Form) = Sub(d)
+                                              Dim s As frmSettings = CType(d, frmSettings)
+                                              pages.Add(s.tcSettings.SelectedIndex)
+                                              Assert.Equal("Old Lab", s.txtCompany.Text)
+                                              s.Cancel_Button.PerformClick()
+                                          End Sub
+            Using New DialogDriver(look, look, look, look, look)
+                For Each item In {f.tsmiGeneral, f.tsmiDatabase, f.tsmiMountings, f.tsmiTemplates, f.tsmiReportSettings}
+                    item.PerformClick()
+                Next
+            End Using
+            Assert.Equal({0, 1, 1, 2, 3}, pages)
+            ' Cancel drops a change, OK keeps it; the program language goes to ProgramLanguage.
+            Dim change As Func(Of String, Action(Of Form)) = Function(button) Sub(d)
+                                                                                  Dim s As frmSettings = CType(d, frmSettings)
+                                                                                  s.txtCompany.Text = "New Lab"
+                                                                                  s.rbLangGerman.Checked = True
+                                                                                  If button = "OK" Then s.OK_Button.PerformClick() Else s.Cancel_Button.PerformClick()
+                                                                              End Sub
+            Dim language As Integer = P.MySettings.Default.Language
+            Using New DialogDriver(change("Cancel"))
+                f.tsmiGeneral.PerformClick()
+            End Using
+            Assert.Equal("Old Lab", P.MySettings.Default.Company)
+            Using New DialogDriver(change("OK"))
+                f.tsmiGeneral.PerformClick()
+            End Using
+            Assert.Equal(1, P.MySettings.Default.ProgramLanguage)
+            Assert.Equal(language, P.MySettings.Default.Language)
+            P.MySettings.Default.CompanyStreet = ""
+            Dim connection As String = P.MySettings.Default.VC1xxCDBConnectionString
+            P.MySettings.Default.Save()
+            P.MySettings.Default.Reload()
+            Assert.Equal("New Lab", P.MySettings.Default.Company)
+            Assert.Equal("", P.MySettings.Default.CompanyStreet)
+            Assert.Equal(connection, P.MySettings.Default.VC1xxCDBConnectionString)
+            P.MySettings.Default.ProgramLanguage = 0
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReportTabCheckBoxesEnableTheirGroups()
+        Dim f = MainWindow.StartFresh()
+        Dim s As New frmSettings
+        Try
+            s.Show()
+            s.tcSettings.SelectedIndex = 3
+            s.chbxSweep.Checked = False
+            s.chbxFixedSweep.Checked = True
+            Assert.False(s.gbSweepSettings.Enabled)
+            Assert.True(s.gbFixedSweepSettings.Enabled)
+            s.chbxSweep.Checked = True
+            Assert.True(s.gbSweepSettings.Enabled)
+            s.rbListProtocol.Checked = True
+            Assert.False(s.chbxSweep.Enabled)
+            Assert.False(s.gbSweepSettings.Enabled)
+            s.rbSingleProtocol.Checked = True
+            Assert.True(s.chbxSweep.Enabled)
+            Assert.True(s.gbSweepSettings.Enabled)
+        Finally
+            s.Dispose()
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseTabAddsUsersChangesThePasswordAndSavesMountings()
+        Dim db As String = FreshDatabase()
+        Dim shown As List(Of String) = Nothing
+        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type("secret"), DialogDriver.Type("secret"), DialogDriver.Click("OK"))
+        ' Mono cannot show a user without a signature (DBNull to Image): the administrator gets one.
+        Sql(db, "UPDATE Users SET Sign = " & Png() & ";")
+        Dim s As New frmSettings With {.strUser = f.strUser, .bAdmin = f.bAdmin}
+        Try
+            s.Show()
+            s.tcSettings.SelectedIndex = 1
+            Using driver As New DialogDriver(DialogDriver.Type("Bob"), DialogDriver.Type("x"), DialogDriver.Type("y"), DialogDriver.Click("OK"),
+                                             DialogDriver.Type("bob"), DialogDriver.Click("OK"),
+                                             DialogDriver.Type("secret"), DialogDriver.Type("new"), DialogDriver.Type("new"), DialogDriver.Click("OK"))
+                s.bniUsersAdd.PerformClick()
+                s.bniUsersAdd.PerformClick()
+                s.bsUsers.Position = s.bsUsers.Find("Name", "Administrator")
+                s.btnChangePW.PerformClick()
+                Assert.True(driver.Shown.Exists(Function(t) t.Contains(P.Resources.frmSettingsStrings.strNotSame)))
+                Assert.True(driver.Shown.Exists(Function(t) t.Contains(P.Resources.frmSettingsStrings.strUserExist)))
+                Assert.True(driver.Shown.Exists(Function(t) t.Contains(P.Resources.frmSettingsStrings.strPWChanged)))
+            End Using
+            Assert.Equal("Administrator|new" & vbLf & "Bob|", Sql(db, "SELECT Name || '|' || IFNULL(Password, '') FROM Users ORDER BY No;").Replace(vbCr, ""))
+            s.bniMountingsAdd.PerformClick()
+            Fill(s.txtMountingsDescription, "Magnet")
+            Fill(s.txtUsersName, "Administrator")
+            s.tsbtnMountingsSave.PerformClick()
+            Assert.Equal("Magnet", Sql(db, "SELECT Description FROM Mountings;"))
+        Finally
+            s.Dispose()
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TemplatesTabValidatesTheSweepAndSavesTheTemplate()
+        Dim f = MainWindow.StartFresh()
+        Dim s As New frmSettings
+        Try
+            s.Show()
+            s.tcSettings.SelectedIndex = 2
+            s.BindingNavigatorAddNewItem.PerformClick()
+            Fill(s.txtTemplatesDescription, "Sweep 100 Hz")
+            s.cbxMeasuringMode.Focus()
+            s.cbxMeasuringMode.SelectedIndex = 0
+            s.cbxTemplatesPoints.Focus()
+            s.cbxTemplatesPoints.SelectedIndex = 1
+            Dim check = Function(start As String, flip As String, [stop] As String) As Boolean
+                            Fill(s.txtTemplatesSweepStartFrequency, start)
+                            Fill(s.txtTemplatesSweepFlipFrequency, flip)
+                            Fill(s.txtTemplatesSweepStopFrequency, [stop])
+                            s.chbxTemplatesSweep.Focus()
+                            s.chbxTemplatesSweep.Checked = False
+                            s.chbxTemplatesSweep.Checked = True
+                            Return s.epSettings.GetError(s.gbTemplatesSweep) = "" AndAlso f.epMain.GetError(s.txtTemplatesSweepStartFrequency) = ""
+                        End Function
+            Assert.False(check("-", "", ""))
+            Assert.False(check("-", "200", "5000"))
+            Assert.False(check("100", "", "5000"))
+            Assert.False(check("100", "200", ""))
+            Assert.False(check("5000", "6000", "100"))
+            Assert.True(check("100", "200", "5000"))
+            Assert.False(check("50", "200", "5000"))
+            Assert.False(check("", "200", "5000"))
+            Assert.True(check("100", "200", "5000"))
+            s.txtTemplatesDescription.Focus()
+            s.TemplatesBindingNavigatorSaveItem.PerformClick()
+            Dim file As String = P.MySettings.Default.VC1xxCDBConnectionString.Split({"="c, ";"c})(1)
+            Assert.Equal("Sweep 100 Hz|100|200|5000", Sql(file, "SELECT Description || '|' || StartFrequency || '|' || FlipFrequency || '|' || StopFrequency FROM Templates;"))
+        Finally
+            s.Dispose()
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SearchFindsWithWildcardsAndOpensTheHit()
+        Dim db As String = FreshDatabase()
+        Sql(db, "INSERT INTO Customers (Name, CustID) VALUES ('Acme', 'C1'), ('Zeta', 'C2');")
+        Dim shown As List(Of String) = Nothing
+        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type(""), DialogDriver.Type(""), DialogDriver.Click("OK"))
+        Dim s As frmSearch = P.MyProject.Forms.frmSearch
+        Try
+            s.Show()
+            s.rbCustomers.Checked = True
+            Using driver As New DialogDriver(DialogDriver.Click("OK"))
+                s.txtSearchString.Text = ""
+                s.btnSearch.PerformClick()
+                MainWindow.Pump(200)
+                Assert.True(driver.Shown.Exists(Function(t) t.Contains(P.Resources.frmSearchStrings.strCriteria)))
+            End Using
+            s.txtSearchString.Text = "*et*"
+            s.btnSearch.PerformClick()
+            Assert.Equal(1, s.dgvSearchResult.RowCount)
+            Assert.Equal("Zeta", CStr(s.dgvSearchResult.Rows(0).Cells(1).Value))
+            Dim onCellClick = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            onCellClick.Invoke(s.dgvSearchResult, {New DataGridViewCellEventArgs(9, 0)})
+            Assert.Same(f.tpCustomers, f.tcMain.SelectedTab)
+            Assert.Equal("Zeta", CStr(f.bsCustomers.Current("Name")))
+        Finally
+            s.Close()
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersion()
+        Dim f = MainWindow.StartFresh()
+        Try
+            Dim version As String = Nothing
+            Using New DialogDriver(Sub(d)
+                                       version = CType(d, frmAbout).LabelVersion.Text
+                                       CType(d, frmAbout).btnOK.PerformClick()
+                                   End Sub)
+                f.AboutToolStripMenuItem.PerformClick()
+            End Using
+            Assert.StartsWith("Version: ", version)
         Finally
             MainWindow.Close(f)
         End Try
