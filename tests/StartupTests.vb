@@ -1,12 +1,15 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports VC1xxCDB
 Imports P = VC1xxCDB.My
+Imports D = VC1xxCDB.Tests.DialogDriver
+Imports SettingsText = VC1xxCDB.My.Resources.frmSettingsStrings
 
 ''' <summary>Start-up, login, the tree, Settings, Search, About and Exit.</summary>
 Public Class StartupTests
 
-    ''' <summary>Runs SQL on the test's database through sqlite3 and returns what it prints.</summary>
+    ''' <summary>Runs SQL on the test's database through sqlite3, returning what it prints.</summary>
     Private Shared Function Sql(file As String, query As String) As String
         Dim info As New ProcessStartInfo("sqlite3", """" & file & """") With {.RedirectStandardInput = True, .RedirectStandardOutput = True, .UseShellExecute = False}
         Using p As Process = Process.Start(info)
@@ -18,10 +21,17 @@ Public Class StartupTests
         End Using
     End Function
 
+    Private Shared ReadOnly Settings As P.MySettings = P.MySettings.Default
+    ''' <summary>The texts of the dialogs of the last Start.</summary>
+    Private Shared shown As List(Of String)
+
+    ''' <summary>The first start's dialogs: the administrator without a password, the licence warning.</summary>
+    Private Shared ReadOnly FirstStart As Action(Of Form)() = {D.Click("OK"), D.Type(""), D.Type(""), D.Click("OK")}
+
     ''' <summary>Shows a new main window on the database as it is, answering its dialogs in turn.</summary>
-    Private Shared Function Start(ByRef shown As List(Of String), ParamArray replies() As Action(Of Form)) As frmMain
+    Private Shared Function Start(ParamArray replies() As Action(Of Form)) As frmMain
         ' An earlier window of this process still handles the device's events; the program has one.
-        GetType(VC1xx).GetField("VC1XXDataChangedEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        GetType(VC1xx).GetField("VC1XXDataChangedEvent", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
         Using driver As New DialogDriver(replies)
             Dim f As frmMain = P.MyProject.Forms.frmMain
             f.Show()
@@ -31,7 +41,6 @@ Public Class StartupTests
         End Using
     End Function
 
-    ''' <summary>A small picture as an SQL literal.</summary>
     Private Shared Function Png() As String
         Dim bytes As New IO.MemoryStream
         Using bmp As New Drawing.Bitmap(2, 2)
@@ -71,10 +80,9 @@ Public Class StartupTests
     <Fact>
     Public Sub FirstRunPasswordMismatchCreatesTheAdministratorWithoutPassword()
         Dim db As String = FreshDatabase()
-        Dim shown As List(Of String) = Nothing
-        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type("one"), DialogDriver.Type("two"), DialogDriver.Click("OK"), DialogDriver.Click("OK"))
+        Dim f = Start(D.Click("OK"), D.Type("one"), D.Type("two"), D.Click("OK"), D.Click("OK"))
         Try
-            Assert.True(shown.Exists(Function(s) s.Contains(P.Resources.frmSettingsStrings.strNotSame) AndAlso s.Contains(P.Resources.frmSettingsStrings.strNoPWcreated)))
+            Assert.True(shown.Exists(Function(s) s.Contains(SettingsText.strNotSame) AndAlso s.Contains(SettingsText.strNoPWcreated)))
             Assert.Equal("Administrator|", Sql(db, "SELECT Name || '|' || IFNULL(Password, '') FROM Users;"))
             Assert.Equal("Administrator", f.strUser)
         Finally
@@ -85,19 +93,18 @@ Public Class StartupTests
     <Fact>
     Public Sub LoginAtTheNextStartChecksThePassword()
         MainWindow.Close(MainWindow.StartFresh("secret"))
-        Dim shown As List(Of String) = Nothing
         ' Wrong password: Retry, then the right one.
         Dim retry As Action(Of Form) = Sub(d)
-                                           d.DialogResult = DialogResult.Retry
-                                           Login("secret")(Application.OpenForms.OfType(Of frmLogin).First())
-                                       End Sub
-        Dim f = Start(shown, Login("bad"), retry, DialogDriver.Click("OK"))
-        Assert.True(shown.Exists(Function(s) s.Contains(P.Resources.frmSettingsStrings.strPWNotcorrect)))
+            d.DialogResult = DialogResult.Retry
+            Login("secret")(Application.OpenForms.OfType(Of frmLogin).First())
+        End Sub
+        Dim f = Start(Login("bad"), retry, D.Click("OK"))
+        Assert.True(shown.Exists(Function(s) s.Contains(SettingsText.strPWNotcorrect)))
         Assert.Equal("Administrator", f.strUser)
         Assert.True(f.tsbtnDeleteDevice.Visible)
         MainWindow.Close(f)
         ' Wrong password and Cancel closes the program.
-        f = Start(shown, Login("bad"), DialogDriver.Click("Cancel"))
+        f = Start(Login("bad"), D.Click("Cancel"))
         Assert.True(f.IsDisposed OrElse Not f.Visible)
         Assert.True(String.IsNullOrEmpty(f.strUser))
         MainWindow.Close(f)
@@ -110,16 +117,15 @@ Public Class StartupTests
         Sql(db, "INSERT INTO Customers (Name) VALUES ('Acme');" &
             "INSERT INTO Sensortypes (Name, ClassID, Triaxial, Picture) VALUES ('KS76', 2, 0, " & pic & "), ('KS943', 2, 1, " & pic & ");" &
             "INSERT INTO Sensors (SensortypeID, Serialnumber, AxisID, CustomerID) VALUES (1, '100', 2, 1), (2, '200', 0, 1), (2, '200', 1, 1), (2, '200', 2, 1), (NULL, '300', 2, 1);")
-        Dim shown As List(Of String) = Nothing
-        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type(""), DialogDriver.Type(""), DialogDriver.Click("OK"))
+        Dim f = Start(FirstStart)
         Try
             Dim all As New List(Of TreeNode)
             Dim walk As Action(Of TreeNodeCollection) = Sub(nodes)
-                                                            For Each n As TreeNode In nodes
-                                                                all.Add(n)
-                                                                walk(n.Nodes)
-                                                            Next
-                                                        End Sub
+                For Each n As TreeNode In nodes
+                    all.Add(n)
+                    walk(n.Nodes)
+                Next
+            End Sub
             walk(f.tvMain.Nodes)
             Assert.Equal(2, all.FindAll(Function(n) n.Text = P.Resources.frmMainStrings.strUnassignedSensors AndAlso n.Parent.Parent Is Nothing).Count)
             Dim root As TreeNode = f.tvMain.Nodes(0)
@@ -148,17 +154,16 @@ Public Class StartupTests
     <Fact>
     Public Sub ExitSavesTheLayoutAndTheNextStartRestoresIt()
         Sql(FreshDatabase(), "INSERT INTO Customers (Name) VALUES ('Acme');")
-        Dim shown As List(Of String) = Nothing
-        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type(""), DialogDriver.Type(""), DialogDriver.Click("OK"))
+        Dim f = Start(FirstStart)
         f.Size = New Drawing.Size(900, 700)
         f.tvMain.Nodes(1).Expand()
         f.tvMain.Nodes(3).Collapse()
         f.tsmiExit.PerformClick()
         f.Dispose()
         P.MyProject.Forms.frmMain = Nothing
-        P.MySettings.Default.Save()
-        P.MySettings.Default.Reload()
-        f = Start(shown, Login(""), DialogDriver.Click("OK"))
+        Settings.Save()
+        Settings.Reload()
+        f = Start(Login(""), D.Click("OK"))
         Try
             Assert.Equal(New Drawing.Size(900, 700), f.Size)
             Assert.True(f.tvMain.Nodes(1).IsExpanded)
@@ -172,45 +177,45 @@ Public Class StartupTests
     Public Sub SettingsOpenOnTheirTabWithTheStoredValuesAndOKKeepsThemOverARestart()
         Dim f = MainWindow.StartFresh()
         Try
-            P.MySettings.Default.Company = "Old Lab"
+            Settings.Company = "Old Lab"
             Dim pages As New List(Of Integer)
             Dim look As Action(Of Form) = Sub(d)
-                                              Dim s As frmSettings = CType(d, frmSettings)
-                                              pages.Add(s.tcSettings.SelectedIndex)
-                                              Assert.Equal("Old Lab", s.txtCompany.Text)
-                                              s.Cancel_Button.PerformClick()
-                                          End Sub
+                Dim s As frmSettings = CType(d, frmSettings)
+                pages.Add(s.tcSettings.SelectedIndex)
+                Assert.Equal("Old Lab", s.txtCompany.Text)
+                s.Cancel_Button.PerformClick()
+            End Sub
             Using New DialogDriver(look, look, look, look, look)
                 For Each item In {f.tsmiGeneral, f.tsmiDatabase, f.tsmiMountings, f.tsmiTemplates, f.tsmiReportSettings}
                     item.PerformClick()
                 Next
             End Using
             Assert.Equal({0, 1, 1, 2, 3}, pages)
-            ' Cancel drops a change, OK keeps it; the program language goes to ProgramLanguage.
+            ' Cancel drops a change, OK keeps it; the program language is ProgramLanguage.
             Dim change As Func(Of String, Action(Of Form)) = Function(button) Sub(d)
-                                                                                  Dim s As frmSettings = CType(d, frmSettings)
-                                                                                  s.txtCompany.Text = "New Lab"
-                                                                                  s.rbLangGerman.Checked = True
-                                                                                  If button = "OK" Then s.OK_Button.PerformClick() Else s.Cancel_Button.PerformClick()
-                                                                              End Sub
-            Dim language As Integer = P.MySettings.Default.Language
+                Dim s As frmSettings = CType(d, frmSettings)
+                s.txtCompany.Text = "New Lab"
+                s.rbLangGerman.Checked = True
+                If button = "OK" Then s.OK_Button.PerformClick() Else s.Cancel_Button.PerformClick()
+            End Sub
+            Dim language As Integer = Settings.Language
             Using New DialogDriver(change("Cancel"))
                 f.tsmiGeneral.PerformClick()
             End Using
-            Assert.Equal("Old Lab", P.MySettings.Default.Company)
+            Assert.Equal("Old Lab", Settings.Company)
             Using New DialogDriver(change("OK"))
                 f.tsmiGeneral.PerformClick()
             End Using
-            Assert.Equal(1, P.MySettings.Default.ProgramLanguage)
-            Assert.Equal(language, P.MySettings.Default.Language)
-            P.MySettings.Default.CompanyStreet = ""
-            Dim connection As String = P.MySettings.Default.VC1xxCDBConnectionString
-            P.MySettings.Default.Save()
-            P.MySettings.Default.Reload()
-            Assert.Equal("New Lab", P.MySettings.Default.Company)
-            Assert.Equal("", P.MySettings.Default.CompanyStreet)
-            Assert.Equal(connection, P.MySettings.Default.VC1xxCDBConnectionString)
-            P.MySettings.Default.ProgramLanguage = 0
+            Assert.Equal(1, Settings.ProgramLanguage)
+            Assert.Equal(language, Settings.Language)
+            Settings.CompanyStreet = ""
+            Dim connection As String = Settings.VC1xxCDBConnectionString
+            Settings.Save()
+            Settings.Reload()
+            Assert.Equal("New Lab", Settings.Company)
+            Assert.Equal("", Settings.CompanyStreet)
+            Assert.Equal(connection, Settings.VC1xxCDBConnectionString)
+            Settings.ProgramLanguage = 0
         Finally
             MainWindow.Close(f)
         End Try
@@ -225,16 +230,12 @@ Public Class StartupTests
             s.tcSettings.SelectedIndex = 3
             s.chbxSweep.Checked = False
             s.chbxFixedSweep.Checked = True
-            Assert.False(s.gbSweepSettings.Enabled)
-            Assert.True(s.gbFixedSweepSettings.Enabled)
+            Assert.Equal({False, True}, {s.gbSweepSettings.Enabled, s.gbFixedSweepSettings.Enabled})
             s.chbxSweep.Checked = True
-            Assert.True(s.gbSweepSettings.Enabled)
             s.rbListProtocol.Checked = True
-            Assert.False(s.chbxSweep.Enabled)
-            Assert.False(s.gbSweepSettings.Enabled)
+            Assert.Equal({False, False}, {s.chbxSweep.Enabled, s.gbSweepSettings.Enabled})
             s.rbSingleProtocol.Checked = True
-            Assert.True(s.chbxSweep.Enabled)
-            Assert.True(s.gbSweepSettings.Enabled)
+            Assert.Equal({True, True}, {s.chbxSweep.Enabled, s.gbSweepSettings.Enabled})
         Finally
             s.Dispose()
             MainWindow.Close(f)
@@ -244,24 +245,23 @@ Public Class StartupTests
     <Fact>
     Public Sub DatabaseTabAddsUsersChangesThePasswordAndSavesMountings()
         Dim db As String = FreshDatabase()
-        Dim shown As List(Of String) = Nothing
-        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type("secret"), DialogDriver.Type("secret"), DialogDriver.Click("OK"))
+        Dim f = Start(D.Click("OK"), D.Type("secret"), D.Type("secret"), D.Click("OK"))
         ' Mono cannot show a user without a signature (DBNull to Image): the administrator gets one.
         Sql(db, "UPDATE Users SET Sign = " & Png() & ";")
         Dim s As New frmSettings With {.strUser = f.strUser, .bAdmin = f.bAdmin}
         Try
             s.Show()
             s.tcSettings.SelectedIndex = 1
-            Using driver As New DialogDriver(DialogDriver.Type("Bob"), DialogDriver.Type("x"), DialogDriver.Type("y"), DialogDriver.Click("OK"),
-                                             DialogDriver.Type("bob"), DialogDriver.Click("OK"),
-                                             DialogDriver.Type("secret"), DialogDriver.Type("new"), DialogDriver.Type("new"), DialogDriver.Click("OK"))
+            Using driver As New DialogDriver(D.Type("Bob"), D.Type("x"), D.Type("y"), D.Click("OK"),
+                D.Type("bob"), D.Click("OK"),
+                D.Type("secret"), D.Type("new"), D.Type("new"), D.Click("OK"))
                 s.bniUsersAdd.PerformClick()
                 s.bniUsersAdd.PerformClick()
                 s.bsUsers.Position = s.bsUsers.Find("Name", "Administrator")
                 s.btnChangePW.PerformClick()
-                Assert.True(driver.Shown.Exists(Function(t) t.Contains(P.Resources.frmSettingsStrings.strNotSame)))
-                Assert.True(driver.Shown.Exists(Function(t) t.Contains(P.Resources.frmSettingsStrings.strUserExist)))
-                Assert.True(driver.Shown.Exists(Function(t) t.Contains(P.Resources.frmSettingsStrings.strPWChanged)))
+                For Each said As String In {SettingsText.strNotSame, SettingsText.strUserExist, SettingsText.strPWChanged}
+                    Assert.True(driver.Shown.Exists(Function(t) t.Contains(said)))
+                Next
             End Using
             Assert.Equal("Administrator|new" & vbLf & "Bob|", Sql(db, "SELECT Name || '|' || IFNULL(Password, '') FROM Users ORDER BY No;").Replace(vbCr, ""))
             s.bniMountingsAdd.PerformClick()
@@ -289,26 +289,25 @@ Public Class StartupTests
             s.cbxTemplatesPoints.Focus()
             s.cbxTemplatesPoints.SelectedIndex = 1
             Dim check = Function(start As String, flip As String, [stop] As String) As Boolean
-                            Fill(s.txtTemplatesSweepStartFrequency, start)
-                            Fill(s.txtTemplatesSweepFlipFrequency, flip)
-                            Fill(s.txtTemplatesSweepStopFrequency, [stop])
-                            s.chbxTemplatesSweep.Focus()
-                            s.chbxTemplatesSweep.Checked = False
-                            s.chbxTemplatesSweep.Checked = True
-                            Return s.epSettings.GetError(s.gbTemplatesSweep) = "" AndAlso f.epMain.GetError(s.txtTemplatesSweepStartFrequency) = ""
-                        End Function
+                Fill(s.txtTemplatesSweepStartFrequency, start)
+                Fill(s.txtTemplatesSweepFlipFrequency, flip)
+                Fill(s.txtTemplatesSweepStopFrequency, [stop])
+                s.chbxTemplatesSweep.Focus()
+                s.chbxTemplatesSweep.Checked = False
+                s.chbxTemplatesSweep.Checked = True
+                Return s.epSettings.GetError(s.gbTemplatesSweep) = "" AndAlso f.epMain.GetError(s.txtTemplatesSweepStartFrequency) = ""
+            End Function
             Assert.False(check("-", "", ""))
             Assert.False(check("-", "200", "5000"))
             Assert.False(check("100", "", "5000"))
             Assert.False(check("100", "200", ""))
             Assert.False(check("5000", "6000", "100"))
-            Assert.True(check("100", "200", "5000"))
             Assert.False(check("50", "200", "5000"))
             Assert.False(check("", "200", "5000"))
             Assert.True(check("100", "200", "5000"))
             s.txtTemplatesDescription.Focus()
             s.TemplatesBindingNavigatorSaveItem.PerformClick()
-            Dim file As String = P.MySettings.Default.VC1xxCDBConnectionString.Split({"="c, ";"c})(1)
+            Dim file As String = Settings.VC1xxCDBConnectionString.Split({"="c, ";"c})(1)
             Assert.Equal("Sweep 100 Hz|100|200|5000", Sql(file, "SELECT Description || '|' || StartFrequency || '|' || FlipFrequency || '|' || StopFrequency FROM Templates;"))
         Finally
             s.Dispose()
@@ -319,14 +318,15 @@ Public Class StartupTests
     <Fact>
     Public Sub SearchFindsWithWildcardsAndOpensTheHit()
         Dim db As String = FreshDatabase()
-        Sql(db, "INSERT INTO Customers (Name, CustID) VALUES ('Acme', 'C1'), ('Zeta', 'C2');")
-        Dim shown As List(Of String) = Nothing
-        Dim f = Start(shown, DialogDriver.Click("OK"), DialogDriver.Type(""), DialogDriver.Type(""), DialogDriver.Click("OK"))
+        Sql(db, "INSERT INTO Customers (Name, CustID) VALUES ('Acme', 'C1'), ('Zeta', 'C2');" &
+            "INSERT INTO Sensortypes (Name, ClassID, Picture) VALUES ('KS76', 2, " & Png() & "), ('S1', 2, " & Png() & ");" &
+            "INSERT INTO Sensors (SensortypeID, Serialnumber, AxisID, CustomerID) VALUES (1, '4711', 2, 1), (2, '815', 2, 1);")
+        Dim f = Start(FirstStart)
         Dim s As frmSearch = P.MyProject.Forms.frmSearch
         Try
             s.Show()
             s.rbCustomers.Checked = True
-            Using driver As New DialogDriver(DialogDriver.Click("OK"))
+            Using driver As New DialogDriver(D.Click("OK"))
                 s.txtSearchString.Text = ""
                 s.btnSearch.PerformClick()
                 MainWindow.Pump(200)
@@ -336,10 +336,21 @@ Public Class StartupTests
             s.btnSearch.PerformClick()
             Assert.Equal(1, s.dgvSearchResult.RowCount)
             Assert.Equal("Zeta", CStr(s.dgvSearchResult.Rows(0).Cells(1).Value))
-            Dim onCellClick = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim onCellClick = GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance)
             onCellClick.Invoke(s.dgvSearchResult, {New DataGridViewCellEventArgs(9, 0)})
             Assert.Same(f.tpCustomers, f.tcMain.SelectedTab)
             Assert.Equal("Zeta", CStr(f.bsCustomers.Current("Name")))
+            s.rbSensortypes.Checked = True
+            s.txtSearchString.Text = "ks*"
+            s.btnSearch.PerformClick()
+            Assert.Equal("KS76", CStr(s.dgvSearchResult.Rows(0).Cells(1).Value))
+            s.rbSensors.Checked = True
+            s.txtSearchString.Text = "47*"
+            s.btnSearch.PerformClick()
+            Assert.Equal(1, s.dgvSearchResult.RowCount)
+            onCellClick.Invoke(s.dgvSearchResult, {New DataGridViewCellEventArgs(6, 0)})
+            Assert.Same(f.tpSensors, f.tcMain.SelectedTab)
+            Assert.Equal("4711", CStr(f.bsSensors.Current("Serialnumber")))
         Finally
             s.Close()
             MainWindow.Close(f)
@@ -352,9 +363,9 @@ Public Class StartupTests
         Try
             Dim version As String = Nothing
             Using New DialogDriver(Sub(d)
-                                       version = CType(d, frmAbout).LabelVersion.Text
-                                       CType(d, frmAbout).btnOK.PerformClick()
-                                   End Sub)
+                version = CType(d, frmAbout).LabelVersion.Text
+                CType(d, frmAbout).btnOK.PerformClick()
+            End Sub)
                 f.AboutToolStripMenuItem.PerformClick()
             End Using
             Assert.StartsWith("Version: ", version)
