@@ -215,6 +215,16 @@ Public Class StartupTests
             Assert.Equal("New Lab", Settings.Company)
             Assert.Equal("", Settings.CompanyStreet)
             Assert.Equal(connection, Settings.VC1xxCDBConnectionString)
+            ' A new user's defaults are there again after a restart as well.
+            For Each file In IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories)
+                If IO.File.ReadAllText(file).Contains("MySettings") Then IO.File.Delete(file)
+            Next
+            Settings.Reload()
+            Dim defaults As String = Settings.VC1xxCDBConnectionString
+            Settings.Save()
+            Settings.Reload()
+            Assert.Equal(defaults, Settings.VC1xxCDBConnectionString)
+            Settings.VC1xxCDBConnectionString = connection
             Settings.ProgramLanguage = 0
         Finally
             MainWindow.Close(f)
