@@ -1204,7 +1204,7 @@ Partial Class frmSettings
         '
         Me.pbSign.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pbSign.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.pbSign.DataBindings.Add(New System.Windows.Forms.Binding("Image", Me.bsUsers, "Sign", True))
+        Me.pbSign.DataBindings.Add(New System.Windows.Forms.Binding("Image", Me.bsUsers, "Sign", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, New System.Drawing.Bitmap(1, 1)))
         resources.ApplyResources(Me.pbSign, "pbSign")
         Me.pbSign.Name = "pbSign"
         Me.pbSign.TabStop = False

@@ -256,8 +256,6 @@ Public Class StartupTests
     Public Sub DatabaseTabAddsUsersChangesThePasswordAndSavesMountings()
         Dim db As String = FreshDatabase()
         Dim f = Start(D.Click("OK"), D.Type("secret"), D.Type("secret"), D.Click("OK"))
-        ' Mono cannot show a user without a signature (DBNull to Image): the administrator gets one.
-        Sql(db, "UPDATE Users SET Sign = " & Png() & ";")
         Dim s As New frmSettings With {.strUser = f.strUser, .bAdmin = f.bAdmin}
         Try
             s.Show()
@@ -273,7 +271,7 @@ Public Class StartupTests
                     Assert.True(driver.Shown.Exists(Function(t) t.Contains(said)))
                 Next
             End Using
-            Assert.Equal("Administrator|new" & vbLf & "Bob|", Sql(db, "SELECT Name || '|' || IFNULL(Password, '') FROM Users ORDER BY No;").Replace(vbCr, ""))
+            Assert.Equal("Administrator|new|0" & vbLf & "Bob||0", Sql(db, "SELECT Name || '|' || IFNULL(Password, '') || '|' || IFNULL(LENGTH(Sign), 0) FROM Users ORDER BY No;").Replace(vbCr, ""))
             s.bniMountingsAdd.PerformClick()
             Fill(s.txtMountingsDescription, "Magnet")
             Fill(s.txtUsersName, "Administrator")
