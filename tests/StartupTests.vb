@@ -28,7 +28,7 @@ Public Class StartupTests
     ''' <summary>The first start's dialogs: the administrator without a password, the licence warning.</summary>
     Private Shared ReadOnly FirstStart As Action(Of Form)() = {D.Click("OK"), D.Type(""), D.Type(""), D.Click("OK")}
 
-    ''' <summary>Shows a new main window on the database as it is, answering its dialogs in turn.</summary>
+    ''' <summary>Shows a new main window on the database as it is.</summary>
     Private Shared Function Start(ParamArray replies() As Action(Of Form)) As frmMain
         ' An earlier window of this process still handles the device's events; the program has one.
         GetType(VC1xx).GetField("VC1XXDataChangedEvent", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
@@ -49,7 +49,7 @@ Public Class StartupTests
         Return "X'" & BitConverter.ToString(bytes.ToArray()).Replace("-", "") & "'"
     End Function
 
-    ''' <summary>Types into a box as a user does: Mono writes a bound value only when the focus leaves it.</summary>
+    ''' <summary>Mono writes a bound value only when the focus leaves its box.</summary>
     Private Shared Sub Fill(box As Control, text As String)
         box.Focus()
         MainWindow.Pump(30)
@@ -174,15 +174,24 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub SettingsOpenOnTheirTabWithTheStoredValuesAndOKKeepsThemOverARestart()
+    Public Sub SettingsShowTheStoredValuesAndOKKeepsThemOverARestart()
         Dim f = MainWindow.StartFresh()
         Try
             Settings.Company = "Old Lab"
-            Dim pages As New List(Of Integer)
+            Dim seen As New List(Of String)
             Dim look As Action(Of Form) = Sub(d)
                 Dim s As frmSettings = CType(d, frmSettings)
-                pages.Add(s.tcSettings.SelectedIndex)
-                Assert.Equal("Old Lab", s.txtCompany.Text)
+                seen.Add(s.tcSettings.SelectedIndex & s.txtCompany.Text)
+                If seen.Count = 5 Then ' the report tab's check boxes enable their groups
+                    s.chbxSweep.Checked = False
+                    s.chbxFixedSweep.Checked = True
+                    seen.Add(s.gbSweepSettings.Enabled & " " & s.gbFixedSweepSettings.Enabled)
+                    s.chbxSweep.Checked = True
+                    s.rbListProtocol.Checked = True
+                    seen.Add(s.chbxSweep.Enabled & " " & s.gbSweepSettings.Enabled)
+                    s.rbSingleProtocol.Checked = True
+                    seen.Add(s.chbxSweep.Enabled & " " & s.gbSweepSettings.Enabled)
+                End If
                 s.Cancel_Button.PerformClick()
             End Sub
             Using New DialogDriver(look, look, look, look, look)
@@ -190,7 +199,7 @@ Public Class StartupTests
                     item.PerformClick()
                 Next
             End Using
-            Assert.Equal({0, 1, 1, 2, 3}, pages)
+            Assert.Equal({"0Old Lab", "1Old Lab", "1Old Lab", "2Old Lab", "3Old Lab", "False True", "False False", "True True"}, seen)
             ' Cancel drops a change, OK keeps it; the program language is ProgramLanguage.
             Dim change As Func(Of String, Action(Of Form)) = Function(button) Sub(d)
                 Dim s As frmSettings = CType(d, frmSettings)
@@ -227,27 +236,6 @@ Public Class StartupTests
             Settings.VC1xxCDBConnectionString = connection
             Settings.ProgramLanguage = 0
         Finally
-            MainWindow.Close(f)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ReportTabCheckBoxesEnableTheirGroups()
-        Dim f = MainWindow.StartFresh()
-        Dim s As New frmSettings
-        Try
-            s.Show()
-            s.tcSettings.SelectedIndex = 3
-            s.chbxSweep.Checked = False
-            s.chbxFixedSweep.Checked = True
-            Assert.Equal({False, True}, {s.gbSweepSettings.Enabled, s.gbFixedSweepSettings.Enabled})
-            s.chbxSweep.Checked = True
-            s.rbListProtocol.Checked = True
-            Assert.Equal({False, False}, {s.chbxSweep.Enabled, s.gbSweepSettings.Enabled})
-            s.rbSingleProtocol.Checked = True
-            Assert.Equal({True, True}, {s.chbxSweep.Enabled, s.gbSweepSettings.Enabled})
-        Finally
-            s.Dispose()
             MainWindow.Close(f)
         End Try
     End Sub
