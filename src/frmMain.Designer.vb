@@ -915,7 +915,7 @@ Partial Class frmMain
         '
         Me.pbPicture.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pbPicture.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.pbPicture.DataBindings.Add(New System.Windows.Forms.Binding("Image", Me.bsSensortypes, "Picture", True))
+        Me.pbPicture.DataBindings.Add(New System.Windows.Forms.Binding("Image", Me.bsSensortypes, "Picture", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, New System.Drawing.Bitmap(1, 1)))
         resources.ApplyResources(Me.pbPicture, "pbPicture")
         Me.pbPicture.Name = "pbPicture"
         Me.pbPicture.TabStop = False

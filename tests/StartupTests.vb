@@ -113,9 +113,8 @@ Public Class StartupTests
     <Fact>
     Public Sub TreeNodesMoveToTheirRecordOrTabWithoutRebuildingTheTree()
         Dim db As String = FreshDatabase()
-        Dim pic As String = Png()
         Sql(db, "INSERT INTO Customers (Name) VALUES ('Acme');" &
-            "INSERT INTO Sensortypes (Name, ClassID, Triaxial, Picture) VALUES ('KS76', 2, 0, " & pic & "), ('KS943', 2, 1, " & pic & ");" &
+            "INSERT INTO Sensortypes (Name, ClassID, Triaxial, Picture) VALUES ('KS76', 2, 0, " & Png() & "), ('KS943', 2, 1, NULL);" &
             "INSERT INTO Sensors (SensortypeID, Serialnumber, AxisID, CustomerID) VALUES (1, '100', 2, 1), (2, '200', 0, 1), (2, '200', 1, 1), (2, '200', 2, 1), (NULL, '300', 2, 1);")
         Dim f = Start(FirstStart)
         Try
