@@ -42,6 +42,11 @@ Partial Public Class frmNewSensor
         If (My.Settings.LastCustomerString <> "") Then
             Me.bsCustomers.Position = bsCustomers.Find("Name", My.Settings.LastCustomerString)
         End If
+        ' Under Mono the bound combo boxes stay unselected after the fill, and the dialog's ShowDialog
+        ' disables frmMain, whose device panel and buttons the calibration uses: both as on Windows.
+        cbxSensortyp.SelectedIndex = bsSensortypes.Position
+        cbxCustomer.SelectedIndex = bsCustomers.Position
+        frmMain.Enabled = True
 
         ' The stored index must be valid for the loaded template list.
         Me.cbxTemplate.SelectedIndex = My.Settings.LastTemplateOnNewSensor

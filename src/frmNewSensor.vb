@@ -35,6 +35,14 @@ Partial Public Class frmNewSensor
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono's ShowDialog disables the other open forms through Enabled, where Windows only blocks their
+    ''' input. This form stays enabled, so a message box does not run the groups' EnabledChanged steps.
+    ''' </summary>
+    Protected Overrides Sub OnEnabledChanged(ByVal e As System.EventArgs)
+        If Not Enabled Then Enabled = True
+    End Sub
+
     'Wird vom Windows Form-Designer benötigt.
     Private components As System.ComponentModel.IContainer
 
