@@ -129,7 +129,7 @@ Partial Public Class frmNewSensor
                 ' For example, "Sensitivity" CR LF "[mV/g]" gives the unit "[mV/g]". "0.###" keeps
                 ' up to three decimals, so 1.23456 shows as 1.235 and 2 as 2.
                 e.Text = My.Resources.Resources.strFrequency & ": " & dp.XValue & " Hz | " & strYAxisTitle(0) & ": " & Format(dp.YValues(0), "0.###") & " " & strYAxisTitle(1).Substring(strYAxisTitle(1).IndexOf("["))
-            ElseIf rbLogarithmic.Checked Then
+            ElseIf rbDB.Checked Then
                 e.Text = My.Resources.Resources.strFrequency & ": " & dp.XValue & " Hz | " & My.Resources.Resources.strDeviation & ": " & Format(dp.YValues(0), "0.###") & " dB"
             ElseIf rbProzent.Checked Then
                 e.Text = My.Resources.Resources.strFrequency & ": " & dp.XValue & " Hz | " & My.Resources.Resources.strDeviation & ": " & Format(dp.YValues(0), "0.###") & " %"
