@@ -12,17 +12,12 @@ Public Class NewSensorTests
 
     Private Const Types As String =
         "INSERT INTO Sensortypes (Name, ClassID, Unit, Triaxial, ReferenceFrequencyA, ReferenceSensitivityA, RSATolerance) VALUES ('KS78', 1, 1, 0, 160, 9.87, 5);" &
+        "INSERT INTO Sensortypes (Name, ClassID, Unit, Triaxial, ReferenceFrequencyA, ReferenceSensitivityA, RSATolerance) VALUES ('KS80', 1, 1, 0, 160, 5, 5);" &
         "INSERT INTO Sensortypes (Name, ClassID, Unit, Triaxial) VALUES ('KS943B', 2, 1, 1);" &
+        "INSERT INTO Templates (Description, MeasuringModeID, ReferencePoints, Gain, Accuracy, N) VALUES ('Reference only', 0, 1, 0, 0, 1);" &
         "INSERT INTO Sensortypes (Name, ClassID, Unit, Triaxial) VALUES ('NoClass', NULL, 1, 0);" &
         "INSERT INTO Templates (Description, MeasuringModeID, Sweep, StartFrequency, FlipFrequency, StopFrequency, Increase, Points, Gain, Accuracy, N) " &
         "VALUES ('Sweep only', 0, 1, 500, 500, 1000, 1, 10, 0, 0, 1)"
-
-    Friend Shared Sub Exec(sql As String)
-        Using con As New SqlCeConnection(VC1xxCDB.My.MySettings.Default.VC1xxCDBConnectionString), cmd As New SqlCeCommand(sql, con)
-            con.Open()
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
 
     Friend Shared Function Scalar(sql As String) As Object
         Using con As New SqlCeConnection(VC1xxCDB.My.MySettings.Default.VC1xxCDBConnectionString), cmd As New SqlCeCommand(sql, con)
@@ -42,29 +37,29 @@ Public Class NewSensorTests
         Next
         fi.SetValue(Nothing, handlers)
         For Each stmt In Types.Split(";"c)
-            Exec(stmt)
+            Scalar(stmt)
         Next
         main.pDeviceControl.Enabled = True
         main.gbDevices_Other.Enabled = True
         Return main
     End Function
 
-    ''' <summary>Opens frmNewSensor from the Sensors tab's button; work drives it, replies answer its message boxes.</summary>
-    Friend Shared Function Run(main As frmMain, work As Action(Of frmNewSensor), ParamArray replies() As Action(Of Form)) As List(Of String)
+    ''' <summary>Opens frmNewSensor by the given click; work drives it, replies answer its message boxes.</summary>
+    Friend Shared Function Run(open As Action, work As Action(Of frmNewSensor), ParamArray replies() As Action(Of Form)) As List(Of String)
         ' The work runs from a timer of its own, so the driver's timer answers the message boxes it opens.
         Dim ns As frmNewSensor = Nothing
         Dim t As New Timer With {.Interval = 10}
         AddHandler t.Tick, Sub()
-                               t.Stop()
-                               work(ns)
-                           End Sub
+            t.Stop()
+            work(ns)
+        End Sub
         Dim answers As New List(Of Action(Of Form)) From {Sub(f)
-                                                              ns = CType(f, frmNewSensor)
-                                                              t.Start()
-                                                          End Sub}
+            ns = CType(f, frmNewSensor)
+            t.Start()
+        End Sub}
         answers.AddRange(replies)
         Using driver As New DialogDriver(answers.ToArray())
-            main.tsbtnSensorsAddNewSensor.PerformClick()
+            open()
             t.Dispose()
             Return driver.Shown
         End Using
@@ -123,7 +118,7 @@ Public Class NewSensorTests
         Dim main = Start()
         Try
             Dim sweepDone As Boolean
-            Run(main, Sub(ns)
+            Run(AddressOf main.tsbtnSensorsAddNewSensor.PerformClick, Sub(ns)
                           ns.cbxTemperature.SelectedIndex = 35
                           Add(ns, "KS78", "A1001", "Sweep only")
                           WaitFor(Function() ns.btnOK.Enabled, 30)
@@ -146,18 +141,43 @@ Public Class NewSensorTests
     End Sub
 
     <Fact>
+    Public Sub StoringAFailedReferencePointAsksFirst()
+        Dim main = Start()
+        Try
+            Dim failed As String = Nothing
+            Dim shown = Run(AddressOf main.tsbtnSensorsAddNewSensor.PerformClick, Sub(ns)
+                    Add(ns, "KS80", "F8008", "Reference only")
+                    WaitFor(Function() ns.btnOK.Enabled, 30)
+                    failed = ns.lblRef1Done.Text
+                    ns.btnOK.PerformClick()
+                    ns.btnOK.PerformClick()
+                    ns.Cancel_Button.PerformClick()
+                End Sub, DialogDriver.Click("Retry"), DialogDriver.Click("Ignore"), DialogDriver.Click("Yes"))
+            ' About 10 mV/(m/s²) measured where the type gives 5 ± 5 %.
+            Assert.Equal(VC1xxCDB.My.Resources.Resources.strFailed, failed)
+            Dim invalid = VC1xxCDB.My.Resources.Resources.strInvalidValuesDetected
+            Assert.Equal({"New sensor", invalid, invalid, VC1xxCDB.My.Resources.Resources.strStoreAnyway}, shown)
+            Dim sensor = CInt(Scalar("SELECT No FROM Sensors WHERE Serialnumber = 'F8008'"))
+            Assert.Equal(1, Count("CalibrationSet WHERE SensorID = " & sensor))
+            Assert.InRange(CDbl(Scalar("SELECT Measurement FROM Measurements WHERE MeasuringTypeID = 1 AND Frequency = 160 AND SensorID = " & sensor)), 9.8, 10.2)
+        Finally
+            MainWindow.Close(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AddSensorChecksTheTemplateTheSerialAndTriaxialTypes()
         Dim main = Start()
         Try
             Dim serialKept As String = Nothing, flowStarted As Boolean = True
-            Dim shown = Run(main, Sub(ns)
-                                      Add(ns, "KS78", "C3003", Nothing)
-                                      serialKept = ns.txtSerialnumber.Text
-                                      Add(ns, "KS78", "", "Sweep only")
-                                      Add(ns, "KS943B", "T4004", "Sweep only")
-                                      flowStarted = ns.gbTemplateFlow.Enabled
-                                      ns.Cancel_Button.PerformClick()
-                                  End Sub, DialogDriver.Click("OK"), DialogDriver.Click("OK"), DialogDriver.Click("OK"))
+            Dim shown = Run(AddressOf main.tsbtnSensorsAddNewSensor.PerformClick, Sub(ns)
+                    Add(ns, "KS78", "C3003", Nothing)
+                    serialKept = ns.txtSerialnumber.Text
+                    Add(ns, "KS78", "", "Sweep only")
+                    Add(ns, "KS943B", "T4004", "Sweep only")
+                    flowStarted = ns.gbTemplateFlow.Enabled
+                    ns.Cancel_Button.PerformClick()
+                End Sub, DialogDriver.Click("OK"), DialogDriver.Click("OK"), DialogDriver.Click("OK"))
             Assert.Equal({"New sensor", NS.strChooseTemplate, NS.strTypeSerialnumber, NS.strTriaxialSensor}, shown)
             Assert.Equal("C3003", serialKept)
             Assert.Equal(0, Count("Sensors WHERE Serialnumber IN ('C3003', '')"))
@@ -174,15 +194,15 @@ Public Class NewSensorTests
         Dim main = Start()
         Try
             Dim stopped As New List(Of Boolean)
-            Dim shown = Run(main, Sub(ns)
-                                      For i = 1 To 2
-                                          Add(ns, "NoClass", "N5005", "Sweep only")
-                                          WaitFor(Function() main.btnStartSweep.Text = VC1xxCDB.My.Resources.frmMainStrings.strStopSweep, 10)
-                                          ns.btnCancel.PerformClick()
-                                          stopped.Add(main.btnStartSweep.Text = VC1xxCDB.My.Resources.frmMainStrings.strStartSweep AndAlso ns.gbAddSensor.Enabled AndAlso Not ns.gbTemplateFlow.Enabled)
-                                      Next
-                                      ns.Cancel_Button.PerformClick()
-                                  End Sub, DialogDriver.Click("OK"), DialogDriver.Click("OK"))
+            Dim shown = Run(AddressOf main.tsbtnSensorsAddNewSensor.PerformClick, Sub(ns)
+                    For i = 1 To 2
+                        Add(ns, "NoClass", "N5005", "Sweep only")
+                        WaitFor(Function() main.btnStartSweep.Text = VC1xxCDB.My.Resources.frmMainStrings.strStopSweep, 10)
+                        ns.btnCancel.PerformClick()
+                        stopped.Add(main.btnStartSweep.Text = VC1xxCDB.My.Resources.frmMainStrings.strStartSweep AndAlso ns.gbAddSensor.Enabled AndAlso Not ns.gbTemplateFlow.Enabled)
+                    Next
+                    ns.Cancel_Button.PerformClick()
+                End Sub, DialogDriver.Click("OK"), DialogDriver.Click("OK"))
             ' A sensortype without a class is calibrated as class 0, after a warning.
             Dim noClass = NS.strNoSensorclass
             Assert.Equal({"New sensor", noClass, noClass}, shown)
@@ -198,17 +218,20 @@ Public Class NewSensorTests
     Public Sub CloseKeepsTheCommentsAndTheLastSensortype()
         Dim main = Start()
         Try
-            Run(main, Sub(ns)
+            Dim first As String = Nothing
+            Run(AddressOf main.tsbtnSensorsAddNewSensor.PerformClick, Sub(ns)
+                          first = ns.cbxSensortyp.Text
                           ns.cbxSensortyp.SelectedIndex = ns.cbxSensortyp.FindStringExact("NoClass")
                           ns.txtComment.Text = "on magnet"
                           ns.txtMeasurementComment.Text = "after repair"
                           ns.Cancel_Button.PerformClick()
                       End Sub)
             Dim reopened As String = Nothing
-            Run(main, Sub(ns)
+            Run(AddressOf main.tsbtnSensorsAddNewSensor.PerformClick, Sub(ns)
                           reopened = ns.cbxSensortyp.Text & "|" & ns.txtComment.Text & "|" & ns.txtMeasurementComment.Text
                           ns.Cancel_Button.PerformClick()
                       End Sub)
+            Assert.Equal("KS78", first)
             Assert.Equal("NoClass|on magnet|after repair", reopened)
         Finally
             MainWindow.Close(main)
@@ -221,7 +244,7 @@ Public Class NewSensorTests
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
         Try
             Dim dB As Double = -1, titles As New List(Of String)
-            Run(main, Sub(ns)
+            Run(AddressOf main.tsbtnSensorsAddNewSensor.PerformClick, Sub(ns)
                           Add(ns, "KS78", "D6006", "Sweep only")
                           WaitFor(Function() ns.btnOK.Enabled, 30)
                           ns.rbDisplaySweep.Checked = True
@@ -251,25 +274,16 @@ Public Class NewSensorTests
     Public Sub TemplateMeasurementOfAStoredSensorStoresItsCalibration()
         Dim main = Start()
         Try
-            Exec("INSERT INTO Sensors (SensortypeID, Serialnumber, TemplateID, AxisID) SELECT s.No, 'E7007', t.No, 2 FROM Sensortypes s, Templates t WHERE s.Name = 'KS78'")
+            Scalar("INSERT INTO Sensors (SensortypeID, Serialnumber, TemplateID, AxisID) SELECT s.No, 'E7007', t.No, 2 FROM Sensortypes s, Templates t WHERE s.Name = 'KS78' AND t.Description = 'Sweep only'")
             main.taSensortypes.Fill(main.VC1xxCDBDataSet.Sensortypes)
             main.taTemplates.Fill(main.VC1xxCDBDataSet.Templates)
             main.tcMain.SelectedTab = main.tpSensors
             MainWindow.Pump(300)
-            Dim answer As Action(Of Form) = Sub(f)
-                                                 Dim ns = CType(f, frmNewSensor)
-                                                 Dim t As New Timer With {.Interval = 10}
-                                                 AddHandler t.Tick, Sub()
-                                                                        t.Stop()
-                                                                        WaitFor(Function() ns.btnOK.Enabled, 30)
-                                                                        ns.btnOK.PerformClick()
-                                                                        ns.Cancel_Button.PerformClick()
-                                                                    End Sub
-                                                 t.Start()
-                                             End Sub
-            Using driver As New DialogDriver(answer)
-                main.btnSensorsTemplateMeasurement.PerformClick()
-            End Using
+            Run(AddressOf main.btnSensorsTemplateMeasurement.PerformClick, Sub(ns)
+                    WaitFor(Function() ns.btnOK.Enabled, 30)
+                    ns.btnOK.PerformClick()
+                    ns.Cancel_Button.PerformClick()
+                End Sub)
             Dim sensor = CInt(Scalar("SELECT No FROM Sensors WHERE Serialnumber = 'E7007'"))
             Assert.Equal(CInt(Scalar("SELECT No FROM CalibrationSet WHERE SensorID = " & sensor)), CInt(Scalar("SELECT LastCalibrationSetID FROM Sensors WHERE No = " & sensor)))
             Assert.Equal(5, Count("Measurements WHERE MeasuringTypeID = 2 AND SensorID = " & sensor))
