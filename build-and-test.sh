@@ -7,10 +7,10 @@ cd tests/bin/Debug/net48
 # The program's settings go to a fresh folder, so each run starts from the defaults.
 export XDG_DATA_HOME="$(mktemp -d)"
 set +e
-MONO_IOMAP=all xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" VC1xxCDB.Tests.dll -noappdomain | tee /tmp/xunit-out.txt
+MONO_IOMAP=all timeout 1800 xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" VC1xxCDB.Tests.dll -noappdomain | tee /tmp/xunit-out.txt
 rc=${PIPESTATUS[0]}
 set -e
-line=$(grep -Eo 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' /tmp/xunit-out.txt | tail -1)
+line=$(grep -aEo 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' /tmp/xunit-out.txt | tail -1)
 if [ -n "$line" ]; then
   t=$(echo "$line" | sed -E 's/Total: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
   f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); s=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')

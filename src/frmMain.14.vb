@@ -89,8 +89,14 @@ Partial Public Class frmMain
     ''' would not see those edits. Any save error is swallowed without a message.
     ''' </summary>
     Friend Sub SensorUpdate()
-        ' Update Database (the split container's children, as Mono's Validate skips the focused box)
-        scSensors.ValidateChildren()
+        ' Update Database
+        Me.Validate()
+        ' Mono's Validate writes nothing: the focused box's value is written here, as Validate does on Windows.
+        Dim ctrlFocused As Control = Me.ActiveControl
+        Do While TypeOf ctrlFocused Is ContainerControl AndAlso DirectCast(ctrlFocused, ContainerControl).ActiveControl IsNot Nothing
+            ctrlFocused = DirectCast(ctrlFocused, ContainerControl).ActiveControl
+        Loop
+        If ctrlFocused IsNot Nothing Then ctrlFocused.DataBindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.WriteValue())
         Me.bsSensors.EndEdit()
         Me.bsSensors_FrequencyResponses.EndEdit()
         Me.bsSensortypesFrequencyResponses.EndEdit()

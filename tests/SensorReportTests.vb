@@ -132,6 +132,7 @@ Public Class SensorReportTests
     <Fact>
     Public Sub SavingAndLeavingStoreTheEditsAndDropResponsesWithoutMeasurements()
         SelectSensor(2)
+        f.CommentTextBox.Focus()
         f.CommentTextBox.Text = "checked"
         f.tsbtnSensorsSpeichern.PerformClick()
         Assert.Equal("checked", Sql("SELECT Comment FROM Sensors WHERE No = 2"))
@@ -170,10 +171,12 @@ Public Class SensorReportTests
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Second Lab")
         Assert.Equal(1L, Num("SELECT CustomerID FROM Sensors WHERE No = 1"))
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Example Dynamics Lab")
+        f.cbxSensors_Templates.Focus()
         CallPrivate(f, "cbxSensors_Templates_MouseUp", f.cbxSensors_Templates, Nothing)
         f.cbxSensors_Templates.SelectedIndex = f.cbxSensors_Templates.FindStringExact("Quick check")
         Assert.True(f.btnSensorsTemplateMeasurement.Enabled)
         Assert.Equal(2L, Num("SELECT TemplateID FROM Sensors WHERE No = 1"))
+        f.cbxSensors_Customer.Focus()
         CallPrivate(f, "cbxSensors_Customer_MouseUp", f.cbxSensors_Customer, Nothing)
         f.cbxSensors_Customer.SelectedIndex = f.cbxSensors_Customer.FindStringExact("Second Lab")
         Assert.Equal(2L, Num("SELECT CustomerID FROM Sensors WHERE No = 1"))

@@ -78,11 +78,17 @@ Public Class DialogDriver
             If f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f) Then
                 handled.Add(f)
                 Shown.Add(DialogText(f))
-                If answers.Count = 0 Then
+                Try
+                    If answers.Count = 0 Then
+                        f.DialogResult = DialogResult.Cancel
+                    Else
+                        answers.Dequeue()(f)
+                    End If
+                Catch ex As Exception
+                    ' An answer that does not fit ends the dialog, so the test fails rather than waits.
+                    Shown.Add(ex.Message)
                     f.DialogResult = DialogResult.Cancel
-                Else
-                    answers.Dequeue()(f)
-                End If
+                End Try
                 Return
             End If
         Next
