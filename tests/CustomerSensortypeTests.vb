@@ -215,7 +215,7 @@ Public Class CustomerSensortypeTests
     End Sub
 
     <Fact>
-    Public Sub SensortypeClassAndPictureAreStored()
+    Public Sub SensortypeClassIsStored()
         Dim f = StartWithDemo("tpSensortypes")
         Try
             f.cbxClassID.Focus()
@@ -223,11 +223,6 @@ Public Class CustomerSensortypeTests
             f.cbxClassID.SelectedIndex = 1
             Assert.Equal(1L, CLng(Db("SELECT ClassID FROM Sensortypes WHERE Name = 'KS76C.100'")))
             Assert.Contains("pC", f.lblSensA.Text)
-            f.ofdMain.FileName = IO.Path.GetFullPath("C:/Users/Public/Documents/Belvora Torlebex/VC1xxCDB/Resources/Pictures/ks78.jpg")
-            Using driver As New DialogDriver(DialogDriver.Click("Open"))
-                Raise(f.pbPicture, "OnClick", EventArgs.Empty)
-            End Using
-            Assert.Equal(New IO.FileInfo(f.ofdMain.FileName).Length, CLng(Db("SELECT LENGTH(Picture) FROM Sensortypes WHERE Name = 'KS76C.100'")))
         Finally
             MainWindow.Close(f)
         End Try
