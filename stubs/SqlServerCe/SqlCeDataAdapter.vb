@@ -1,4 +1,4 @@
-' Stand-in for SQL Server Compact's SqlCeDataAdapter: fills and updates DataTables through the
+' Stand-in for SQL Server Compact's SqlCeDataAdapter: fills DataTables through the
 ' stand-in's SqlCeCommands.
 
 Namespace System.Data.SqlServerCe
@@ -19,33 +19,6 @@ Namespace System.Data.SqlServerCe
             End Get
             Set(value As SqlCeCommand)
                 MyBase.SelectCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property InsertCommand As SqlCeCommand
-            Get
-                Return DirectCast(MyBase.InsertCommand, SqlCeCommand)
-            End Get
-            Set(value As SqlCeCommand)
-                MyBase.InsertCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property UpdateCommand As SqlCeCommand
-            Get
-                Return DirectCast(MyBase.UpdateCommand, SqlCeCommand)
-            End Get
-            Set(value As SqlCeCommand)
-                MyBase.UpdateCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property DeleteCommand As SqlCeCommand
-            Get
-                Return DirectCast(MyBase.DeleteCommand, SqlCeCommand)
-            End Get
-            Set(value As SqlCeCommand)
-                MyBase.DeleteCommand = value
             End Set
         End Property
 
