@@ -188,9 +188,8 @@ Partial Public Class frmMain
     Private Sub CustomersUpdate()
         Try
             ' Validate pushes pending control edits into the bound row before EndEdit commits
-            ' them (the split container's children, as Mono's Validate skips the focused box). A
-            ' pending edit in the sensor grid is discarded, not saved.
-            scCustomers.ValidateChildren()
+            ' them. A pending edit in the sensor grid is discarded, not saved.
+            ValidateFocused(Me)
             bsCustomers.EndEdit()
             bsCustomers_Sensors.CancelEdit()
 

@@ -640,8 +640,8 @@ Partial Public Class frmMain
         Try
 
             ' Validate pushes the value still being typed in the focused control into its binding
-            ' first (the split container's children, as Mono's Validate skips the focused box).
-            scSensortypes.ValidateChildren()
+            ' first.
+            ValidateFocused(Me)
 
             ' Sensortypes and frequency responses are committed, while pending edits on both
             ' sensor bindings are discarded before saving.

@@ -90,13 +90,7 @@ Partial Public Class frmMain
     ''' </summary>
     Friend Sub SensorUpdate()
         ' Update Database
-        Me.Validate()
-        ' Mono's Validate writes nothing: the focused box's value is written here, as Validate does on Windows.
-        Dim ctrlFocused As Control = Me.ActiveControl
-        Do While TypeOf ctrlFocused Is ContainerControl AndAlso DirectCast(ctrlFocused, ContainerControl).ActiveControl IsNot Nothing
-            ctrlFocused = DirectCast(ctrlFocused, ContainerControl).ActiveControl
-        Loop
-        If ctrlFocused IsNot Nothing Then ctrlFocused.DataBindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.WriteValue())
+        ValidateFocused(Me)
         Me.bsSensors.EndEdit()
         Me.bsSensors_FrequencyResponses.EndEdit()
         Me.bsSensortypesFrequencyResponses.EndEdit()

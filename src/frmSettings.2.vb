@@ -502,7 +502,7 @@ Partial Public Class frmSettings
         ' database if an error is shown
         If Me.epSettings.GetError(gbTemplatesSweep) = "" Then
             Try
-                Me.Validate()
+                ValidateFocused(Me)
                 Me.bsTemplates.EndEdit()
                 Me.taTemplates.Update(Me.VC1xxCDBDataSet.Templates)
                 Me.TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)

@@ -224,7 +224,7 @@ Partial Public Class frmSettings
         End If
 
         Try
-            Me.Validate()
+            ValidateFocused(Me)
             Me.bsUsers.EndEdit()
             Me.taUsers.Update(Me.VC1xxCDBDataSet.Users)
             Me.TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)
@@ -334,7 +334,7 @@ Partial Public Class frmSettings
         End If
 
         Try
-            Me.Validate()
+            ValidateFocused(Me)
             Me.bsMountings.EndEdit()
             Me.taMountings.Update(Me.VC1xxCDBDataSet.Mountings)
             Me.TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)

@@ -261,7 +261,6 @@ Public Class StartupTests
             Assert.Equal("Administrator|new|0" & vbLf & "Bob||0", Sql(db, "SELECT Name || '|' || IFNULL(Password, '') || '|' || IFNULL(LENGTH(Sign), 0) FROM Users ORDER BY No;").Replace(vbCr, ""))
             s.bniMountingsAdd.PerformClick()
             Fill(s.txtMountingsDescription, "Magnet")
-            Fill(s.txtUsersName, "Administrator")
             s.tsbtnMountingsSave.PerformClick()
             Assert.Equal("Magnet", Sql(db, "SELECT Description FROM Mountings;"))
         Finally
