@@ -4,11 +4,20 @@ set -eu
 cd "$(dirname "$0")"
 dotnet build tests/VC1xxCDB.Tests.vbproj -nologo -v q
 cd tests/bin/Debug/net48
-# The program's settings go to a fresh folder, so each run starts from the defaults.
-export XDG_DATA_HOME="$(mktemp -d)"
+run_tests() {
+  # The program's settings go to a fresh folder, so each run starts from the defaults.
+  export XDG_DATA_HOME="$(mktemp -d)"
+  MONO_IOMAP=all timeout -k 30 900 xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" VC1xxCDB.Tests.dll -noappdomain | tee /tmp/xunit-out.txt
+  return ${PIPESTATUS[0]}
+}
 set +e
-MONO_IOMAP=all timeout 1800 xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" VC1xxCDB.Tests.dll -noappdomain | tee /tmp/xunit-out.txt
-rc=${PIPESTATUS[0]}
+run_tests; rc=$?
+# Mono now and then aborts inside libgdiplus (freeing a font) and then spins instead of exiting
+# until the time limit ends it; such a run is repeated once.
+if grep -aq "Native Crash Reporting" /tmp/xunit-out.txt; then
+  echo "Mono crashed in native code; the tests run once more."
+  run_tests; rc=$?
+fi
 set -e
 line=$(grep -aEo 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' /tmp/xunit-out.txt | tail -1)
 if [ -n "$line" ]; then

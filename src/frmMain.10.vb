@@ -590,6 +590,11 @@ Partial Public Class frmMain
 
         End Try
     End Sub
+
+    Private Sub bsNewRow_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles bsCustomers.ListChanged, bsSensortypes.ListChanged
+        ShowNewRow(sender, e)
+    End Sub
+
     ''' <summary>
     ''' The details group, delete button and add-sensor button all follow the navigator's delete
     ''' button.

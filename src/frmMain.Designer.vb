@@ -915,7 +915,7 @@ Partial Class frmMain
         '
         Me.pbPicture.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pbPicture.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.pbPicture.DataBindings.Add(New System.Windows.Forms.Binding("Image", Me.bsSensortypes, "Picture", True))
+        Me.pbPicture.DataBindings.Add(New System.Windows.Forms.Binding("Image", Me.bsSensortypes, "Picture", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, New System.Drawing.Bitmap(1, 1)))
         resources.ApplyResources(Me.pbPicture, "pbPicture")
         Me.pbPicture.Name = "pbPicture"
         Me.pbPicture.TabStop = False
@@ -4094,8 +4094,6 @@ Partial Class frmMain
 
         ' Under Mono, BindingSource.Sort throws until the binding source is initialized, and on a relation while the parent
         ' list is empty, so the sorts are set here, and the relation views (frequency responses, measurements) stay unsorted.
-        Me.bsCustomers.Sort = "No"
-        Me.bsSensortypes.Sort = "No"
         Me.bsMountings.Sort = "Description"
         Me.bsSensors_Customers.Sort = "Name"
         Me.bsTemplates.Sort = "Description"

@@ -243,6 +243,10 @@ Partial Public Class frmSettings
 
     End Sub
 
+    Private Sub bsNewRow_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles bsMountings.ListChanged, bsTemplates.ListChanged
+        ShowNewRow(sender, e)
+    End Sub
+
     Private Sub bniMountingsDelete_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles bniMountingsDelete.EnabledChanged
 
         gbMountingsDetails.Enabled = bniMountingsDelete.Enabled

@@ -59,13 +59,12 @@ Public Class CustomerSensortypeTests
 
     <Fact>
     Public Sub NewCustomerIsSavedByEnterInTheNameBox()
-        Dim f = MainWindow.StartFresh()
+        Dim f = StartWithDemo("tpCustomers")
         Try
-            f.tcMain.SelectedTab = f.tpCustomers
-            MainWindow.Pump(200)
             f.bnCustomersAddNewItem.PerformClick()
             Enter(f.txtCustomersName, "ACME")
-            Assert.Equal("ACME", Db("SELECT Name FROM Customers"))
+            ' The new record is the one typed into; the one shown before keeps its name.
+            Assert.Equal("Example Dynamics Lab|ACME", Db("SELECT GROUP_CONCAT(Name, '|') FROM Customers"))
             Assert.True(f.bnCustomersAddNewItem.Enabled)
         Finally
             MainWindow.Close(f)
@@ -201,13 +200,14 @@ Public Class CustomerSensortypeTests
     End Sub
     <Fact>
     Public Sub NewSensortypeIsSavedByEnterInTheNameBox()
-        Dim f = MainWindow.StartFresh()
+        Dim f = StartWithDemo("tpSensortypes")
         Try
-            f.tcMain.SelectedTab = f.tpSensortypes
-            MainWindow.Pump(200)
             f.bnSensortypesAddNewItem.PerformClick()
+            ' The new record, which has no picture, is shown.
+            Assert.Equal("", f.txtSensortypesName.Text)
             Enter(f.txtSensortypesName, "T100")
-            Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'T100'")))
+            Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'T100' AND Picture IS NULL")))
+            Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'KS76C.100'")))
             Assert.True(f.bnSensortypesAddNewItem.Enabled)
         Finally
             MainWindow.Close(f)

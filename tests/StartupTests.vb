@@ -262,7 +262,10 @@ Public Class StartupTests
             s.bniMountingsAdd.PerformClick()
             Fill(s.txtMountingsDescription, "Magnet")
             s.tsbtnMountingsSave.PerformClick()
-            Assert.Equal("Magnet", Sql(db, "SELECT Description FROM Mountings;"))
+            s.bniMountingsAdd.PerformClick()
+            Fill(s.txtMountingsDescription, "Stud")
+            s.tsbtnMountingsSave.PerformClick()
+            Assert.Equal("Magnet|Stud", Sql(db, "SELECT GROUP_CONCAT(Description, '|') FROM Mountings;"))
         Finally
             s.Dispose()
             MainWindow.Close(f)

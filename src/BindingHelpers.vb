@@ -1,0 +1,30 @@
+''' <summary>
+''' Where Mono's Windows Forms bindings differ from those on Windows, the forms go through these, so
+''' that they work as they do there.
+''' </summary>
+Friend Module BindingHelpers
+
+    ''' <summary>
+    ''' Mono's ContainerControl.Validate is a stub that writes nothing. The forms call this where they
+    ''' validate before saving: it writes the focused control's bindings, as Validate does on Windows.
+    ''' </summary>
+    Friend Function ValidateFocused(ByVal frm As ContainerControl) As Boolean
+        Dim ctrlFocused As Control = frm.ActiveControl
+        Do While TypeOf ctrlFocused Is ContainerControl AndAlso DirectCast(ctrlFocused, ContainerControl).ActiveControl IsNot Nothing
+            ctrlFocused = DirectCast(ctrlFocused, ContainerControl).ActiveControl
+        Loop
+        If ctrlFocused IsNot Nothing Then ctrlFocused.DataBindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.WriteValue())
+        Return frm.Validate()
+    End Function
+
+    ''' <summary>
+    ''' Mono's BindingSource.AddNew leaves the position where it was, so what was typed for a new
+    ''' record went into the one shown before. The forms hand the ListChanged of the binding sources
+    ''' their navigators add to here, and the new row is made the current one, as on Windows.
+    ''' </summary>
+    Friend Sub ShowNewRow(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
+        Dim bs As BindingSource = DirectCast(sender, BindingSource)
+        If e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso DirectCast(bs(e.NewIndex), DataRowView).IsNew Then bs.Position = e.NewIndex
+    End Sub
+
+End Module
