@@ -19,12 +19,15 @@ Friend Module BindingHelpers
 
     ''' <summary>
     ''' Mono's BindingSource.AddNew leaves the position where it was, so what was typed for a new
-    ''' record went into the one shown before. The forms hand the ListChanged of the binding sources
-    ''' their navigators add to here, and the new row is made the current one, as on Windows.
+    ''' record went into the one shown before, and Mono shows no change to the current row made outside
+    ''' an edit (the No a saved new row gets). The forms hand the ListChanged of the binding sources
+    ''' their navigators add to here: the new row is made the current one, and a change to the current
+    ''' row is shown, as on Windows.
     ''' </summary>
     Friend Sub ShowNewRow(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
         Dim bs As BindingSource = DirectCast(sender, BindingSource)
         If e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso DirectCast(bs(e.NewIndex), DataRowView).IsNew Then bs.Position = e.NewIndex
+        If e.ListChangedType = System.ComponentModel.ListChangedType.ItemChanged AndAlso e.NewIndex = bs.Position AndAlso Not DirectCast(bs.Current, DataRowView).IsEdit Then bs.CurrencyManager.Bindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.ReadValue())
     End Sub
 
 End Module

@@ -65,6 +65,9 @@ Public Class CustomerSensortypeTests
             Enter(f.txtCustomersName, "ACME")
             ' The new record is the one typed into; the one shown before keeps its name.
             Assert.Equal("Example Dynamics Lab|ACME", Db("SELECT GROUP_CONCAT(Name, '|') FROM Customers"))
+            ' The box moved on to shows the No the database gave, so the name is not flagged as taken.
+            Assert.Equal(CStr(Db("SELECT No FROM Customers WHERE Name = 'ACME'")), f.txtCustomersNo.Text)
+            Assert.Equal("", f.epMain.GetError(f.txtCustomersName))
             Assert.True(f.bnCustomersAddNewItem.Enabled)
         Finally
             MainWindow.Close(f)
@@ -208,6 +211,8 @@ Public Class CustomerSensortypeTests
             Enter(f.txtSensortypesName, "T100")
             Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'T100' AND Picture IS NULL")))
             Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            Assert.Equal(CStr(Db("SELECT No FROM Sensortypes WHERE Name = 'T100'")), f.txtSensortypeNo.Text)
+            Assert.Equal("", f.epMain.GetError(f.txtSensortypesName))
             Assert.True(f.bnSensortypesAddNewItem.Enabled)
         Finally
             MainWindow.Close(f)
