@@ -130,6 +130,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tpSensorsFrequencyResponse_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tpSensorsFrequencyResponse.Enter
+        ' Under Mono the bound combo box stays unselected, where Windows selects the current item.
+        cbxSensorsFrequencyResponses.SelectedIndex = bsSensors_FrequencyResponses.Position
         UpdateSensorResponse()
     End Sub
 
@@ -620,6 +622,9 @@ Partial Public Class frmMain
             End Using
         End If
 
+        ' Mono's BindingSource keeps a position beyond the rows a filter leaves, where Windows moves it
+        ' onto the last one, and the grid throws when bound to it again: the filter starts on the first.
+        bsSensors.Position = 0
         bsSensors.Filter = Filterstring
         dgvSensors.DataSource = bsSensors
         objConn.Dispose()
@@ -651,6 +656,18 @@ Partial Public Class frmMain
 
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's combo box cells show their value, the record's No, where Windows shows the DisplayMember
+    ''' of the list item with that ValueMember: the combo columns of both sensor grids look it up here.
+    ''' </summary>
+    Private Sub SensorGrids_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvSensors.CellFormatting, dgvCustomers_Sensors.CellFormatting
+        Dim col As DataGridViewComboBoxColumn = TryCast(CType(sender, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If col Is Nothing OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Exit Sub
+        Dim bs As BindingSource = col.DataSource
+        Dim i As Integer = bs.Find(col.ValueMember, e.Value)
+        If i > -1 Then e.Value = CType(bs(i), DataRowView)(col.DisplayMember)
     End Sub
 
     Private Sub dgvSensors_CellMouseEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSensors.CellMouseEnter

@@ -297,6 +297,12 @@ Partial Public Class frmMain
                 UpdateSensorResponse()
         End Select
     End Sub
+
+    Private Sub tsmiScaleChart_Click(sender As Object, e As EventArgs) Handles tsmiScaleChart.Click
+        ' Mono's ToolStripMenuItem with a submenu only opens it on a click and leaves CheckOnClick
+        ' undone, where Windows checks the item before the click.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then tsmiScaleChart.Checked = Not tsmiScaleChart.Checked
+    End Sub
     ''' <summary>
     ''' For example, Setvalue 12.34 with Tolerance 0.1 gives an axis from 11.1 to 13.6.
     ''' </summary>

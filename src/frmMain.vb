@@ -7,6 +7,7 @@ Imports Microsoft.Win32
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
+    Implements IMessageFilter
 
     ''' <summary>
     ''' This is the container for the form's non-visual components. Disposing it disposes every
@@ -41,4 +42,20 @@ Partial Public Class frmMain
     ''' </summary>
     Private dblUpperLimit As Double
     Private dblLowerLimit As Double
+
+    ''' <summary>
+    ''' Mono's ShowDialog disables the other open forms through Enabled, which raises EnabledChanged in
+    ''' all their controls and tool-strip items, where Windows only blocks their input. This form hands
+    ''' the change on to none of them and, as Windows does, drops the mouse and key input to its
+    ''' controls while it is disabled.
+    ''' </summary>
+    Protected Overrides Sub OnEnabledChanged(ByVal e As System.EventArgs)
+        If Enabled Then Application.RemoveMessageFilter(Me) Else Application.AddMessageFilter(Me)
+    End Sub
+
+    Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        ' WM_KEYDOWN to WM_UNICHAR and WM_MOUSEMOVE to WM_MOUSEHWHEEL.
+        Dim c As Control = Control.FromChildHandle(m.HWnd)
+        Return (m.Msg >= &H100 AndAlso m.Msg <= &H109 OrElse m.Msg >= &H200 AndAlso m.Msg <= &H20E) AndAlso c IsNot Nothing AndAlso c.TopLevelControl Is Me
+    End Function
 End Class

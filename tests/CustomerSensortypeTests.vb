@@ -142,6 +142,7 @@ Public Class CustomerSensortypeTests
         Dim f = StartWithDemo("tpCustomers")
         Try
             Assert.Equal(6, f.dgvCustomers_Sensors.Rows.Count)
+            Assert.Equal("KS943B.100", f.dgvCustomers_Sensors.Rows(3).Cells(1).FormattedValue)
             Raise(f.dgvCustomers_Sensors, "OnCellContentClick", New DataGridViewCellEventArgs(1, 3))
             MainWindow.Pump(200)
             Assert.Same(f.tpSensortypes, f.tcMain.SelectedTab)
@@ -293,7 +294,7 @@ Public Class CustomerSensortypeTests
             Assert.NotEqual(0, chart.Series(0).Points.Count)
             f.tsmiHideDataPonits.PerformClick()
             Assert.Equal(DataVisualization.Charting.MarkerStyle.None, chart.Series(1).MarkerStyle)
-            f.tsmiScaleChart.Checked = True
+            f.tsmiScaleChart.PerformClick()
             Using driver As New DialogDriver(DialogDriver.Type("5"), DialogDriver.Type("-5"))
                 f.UpperLimitToolStripMenuItem.PerformClick()
                 f.LowerLimitToolStripMenuItem.PerformClick()

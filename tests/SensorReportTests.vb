@@ -81,6 +81,8 @@ Public Class SensorReportTests
     Public Sub TheFilterNarrowsTheGridByTypeSerialAndCustomerAndUncheckingShowsAllAgain()
         Sql("UPDATE Sensors SET CustomerID = NULL WHERE No = 5")
         f.taSensors.Fill(f.VC1xxCDBDataSet.Sensors)
+        ' The last row is selected, beyond the rows the filter leaves.
+        SelectSensor(6)
         f.chbxSensorsFilter.Checked = True
         f.cbxSensors_SensortypeSelector.SelectedItem = "KS943B.100"
         Assert.Equal(3, f.bsSensors.Count)
@@ -200,7 +202,6 @@ Public Class SensorReportTests
         f.tsmiReferenceFrequencyResponse.Checked = True
         f.tsmiFrequencyRange.Checked = True
         f.tcSensors.SelectedTab = f.tpSensorsFrequencyResponse
-        f.cbxSensorsFrequencyResponses.SelectedIndex = 0
         Assert.Equal(22, f.msccSensorsResponse.Series(2).Points.Count)
         Assert.Equal(22, f.msccSensorsResponse.Series(1).Points.Count)
         Assert.NotEqual(0, f.msccSensorsResponse.Series(0).Points.Count)
@@ -263,6 +264,9 @@ Public Class SensorReportTests
             f.btnReportPrint.PerformClick()
         End Using
         If printer Then Assert.NotEqual(0, Pages())
+        ' After the dialog the certificate is the sensor's again.
+        f.btnOpenReport.PerformClick()
+        Assert.StartsWith("KS76C.100 #12025", Forms.frmReport.tcReport.SelectedTab.Text)
     End Sub
 
     ''' <summary>The pages that frmSelection.Export rendered last, loaded as the printing code loads them.</summary>
