@@ -623,9 +623,12 @@ Partial Public Class frmMain
         End If
 
         ' Mono's BindingSource keeps a position beyond the rows a filter leaves, where Windows moves it
-        ' onto the last one, and the grid throws when bound to it again: the filter starts on the first.
+        ' onto the last one, and the grid throws when bound to it again: the filter is set on the first
+        ' row, and the position set back afterwards stops at the last.
+        Dim Position As Integer = bsSensors.Position
         bsSensors.Position = 0
         bsSensors.Filter = Filterstring
+        bsSensors.Position = Position
         dgvSensors.DataSource = bsSensors
         objConn.Dispose()
 

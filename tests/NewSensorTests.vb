@@ -287,6 +287,8 @@ Public Class NewSensorTests
             Dim sensor = CInt(Scalar("SELECT No FROM Sensors WHERE Serialnumber = 'E7007'"))
             Assert.Equal(CInt(Scalar("SELECT No FROM CalibrationSet WHERE SensorID = " & sensor)), CInt(Scalar("SELECT LastCalibrationSetID FROM Sensors WHERE No = " & sensor)))
             Assert.Equal(5, Count("Measurements WHERE MeasuringTypeID = 2 AND SensorID = " & sensor))
+            ' KS78 is a charge sensor: measured on the charge input, in pC.
+            Assert.Equal("pC/(m/s²)", Scalar("SELECT Unit FROM Measurements WHERE SensorID = " & sensor))
         Finally
             MainWindow.Close(main)
         End Try
