@@ -240,6 +240,28 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub GermanChosenStartsTheMainWindowInGerman()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
+        Dim automatic As Boolean = Settings.ProgramLanguageAutomatic, language As Integer = Settings.ProgramLanguage, upgraded As Boolean = Settings.Upgraded
+        Settings.ProgramLanguageAutomatic = False
+        Settings.ProgramLanguage = P.AppLanguage.German
+        Settings.Upgraded = True ' else OnStartup's Upgrade reloads the stored settings
+        CallPrivate(P.MyProject.Application, "OnStartup", New ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({})))
+        FreshDatabase()
+        Dim f = Start(FirstStart)
+        Try
+            Assert.StartsWith("Dies ist der erste Start des Programms.", shown(0))
+            Assert.Equal("Datei", f.tsmiFile.Text.Replace("&", ""))
+        Finally
+            MainWindow.Close(f)
+            Threading.Thread.CurrentThread.CurrentUICulture = culture
+            Settings.ProgramLanguageAutomatic = automatic
+            Settings.ProgramLanguage = language
+            Settings.Upgraded = upgraded
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DatabaseTabAddsUsersChangesThePasswordAndSavesMountings()
         Dim db As String = FreshDatabase()
         Dim f = Start(D.Click("OK"), D.Type("secret"), D.Type("secret"), D.Click("OK"))
