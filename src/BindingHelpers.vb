@@ -30,4 +30,13 @@ Friend Module BindingHelpers
         If e.ListChangedType = System.ComponentModel.ListChangedType.ItemChanged AndAlso e.NewIndex = bs.Position AndAlso Not DirectCast(bs.Current, DataRowView).IsEdit Then bs.CurrencyManager.Bindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.ReadValue())
     End Sub
 
+    ''' <summary>
+    ''' Mono's Process.Start of a file, a URL or a mailto: link opens nothing (it finds xdg-open but
+    ''' does not run it), so under Mono they are handed to xdg-open itself. Where that cannot start, it
+    ''' throws as Process.Start does, and each caller handles that as before.
+    ''' </summary>
+    Friend Sub OpenDocument(ByVal strTarget As String)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Process.Start(strTarget) Else Process.Start("xdg-open", """" & strTarget & """")
+    End Sub
+
 End Module

@@ -24,13 +24,13 @@ Public Class frmAbout
         Me.Close()
     End Sub
     Private Sub llPELSANOR_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llPELSANOR.LinkClicked
-        System.Diagnostics.Process.Start(strInternet)
+        OpenDocument(strInternet)
         llPELSANOR.LinkVisited = True
         Me.Close()
     End Sub
     Private Sub pbPELSANOR_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pbPELSANOR.MouseClick
         ' This does the same as the link label, and the dialog closes right after launching.
-        Process.Start(strInternet)
+        OpenDocument(strInternet)
         Me.Close()
     End Sub
 End Class

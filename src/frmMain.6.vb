@@ -177,7 +177,7 @@ Partial Public Class frmMain
                 Try
                     ' DirectoryPath has no trailing separator, so strHelpfile must begin with one.
                     ' A missing file or handler is ignored without notice.
-                    Process.Start(My.Application.Info.DirectoryPath & My.Resources.strHelpfile)
+                    OpenDocument(My.Application.Info.DirectoryPath & My.Resources.strHelpfile)
                 Catch ex As Exception
                 End Try
 
@@ -185,7 +185,7 @@ Partial Public Class frmMain
                 Try
                     ' Process.Start throws when no program is registered for mailto, which is
                     ' reported to the user.
-                    System.Diagnostics.Process.Start("mailto:support@vendor.example?subject=VC1xxCDB Support Request")
+                    OpenDocument("mailto:support@vendor.example?subject=VC1xxCDB Support Request")
                 Catch ex As Exception
                     MessageBox.Show(My.Resources.strNoCompatibleProgram, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End Try
@@ -205,6 +205,7 @@ Partial Public Class frmMain
         frmSettingsObj.bAdmin = bAdmin
         frmSettingsObj.tcSettings.SelectedIndex = Page
         Dim result As DialogResult = frmSettingsObj.ShowDialog
+        If bCloseImmediatly Then Close()
     End Sub
 
     ''' <summary>

@@ -138,9 +138,10 @@ Partial Public Class frmSettings
                     My.Settings.VC1xxCDBConnectionString = "Data Source=" & fbdSettings.SelectedPath & "\VC1xxCDB.sdf;Password=YOUR_DATABASE_PASSWORD;Persist Security Info=False"
                 End Try
                 MessageBox.Show(My.Resources.frmSettingsStrings.strProgramClose, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                bCloseImmediatly = True
+                ' Under Mono the program never ended when the main window was closed from inside this
+                ' modal dialog, so the main window closes itself once the dialog has ended.
+                frmMain.bCloseImmediatly = True
                 Me.Close()
-                frmMain.Close()
             End If
         End If
     End Sub
