@@ -370,4 +370,62 @@ Public Class StartupTests
             MainWindow.Close(f)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub HelpSupportRequestAndTheWebLinkOpenThroughXdgOpen()
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "xdg-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim log As String = IO.Path.Combine(folder, "log")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & log & """" & vbLf)
+        Process.Start("chmod", "+x " & folder & "/xdg-open").WaitForExit()
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        Dim f = MainWindow.StartFresh()
+        Try
+            Environment.SetEnvironmentVariable("PATH", folder & ":" & path)
+            Using driver As New DialogDriver(Sub(d) CallPrivate(d, "llPELSANOR_LinkClicked", Nothing, Nothing), D.Click("OK"))
+                f.HelpToolStripMenuItem.PerformClick()
+                f.tsmiSupportRequest.PerformClick()
+                f.AboutToolStripMenuItem.PerformClick()
+                MainWindow.Pump(1000)
+                Dim opened = IO.File.ReadAllLines(log)
+                Assert.Equal(3, opened.Length)
+                Assert.Contains(opened, Function(l) l.EndsWith("/VC1xxCDB.html"))
+                Assert.Contains("mailto:support@vendor.example?subject=VC1xxCDB Support Request", opened)
+                Assert.Contains(P.Resources.strInternet, opened)
+                ' Without xdg-open the support request says that no program can send it.
+                Environment.SetEnvironmentVariable("PATH", IO.Path.Combine(folder, "none"))
+                f.tsmiSupportRequest.PerformClick()
+                Assert.Equal(P.Resources.strNoCompatibleProgram, driver.Shown.Last())
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MovingTheDatabaseCopiesItAndClosesTheMainWindowOnceTheDialogHasEnded()
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "moved-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim connection As String = Settings.VC1xxCDBConnectionString
+        Dim f = MainWindow.StartFresh()
+        Dim s As frmSettings = Nothing
+        Dim dialogOpen As Boolean = True
+        AddHandler f.FormClosing, Sub() dialogOpen = s.Modal
+        Try
+            Using New DialogDriver(Sub(d)
+                s = CType(d, frmSettings)
+                s.fbdSettings.SelectedPath = folder
+                s.BeginInvoke(New MethodInvoker(Sub() CallPrivate(s, "llblDatabasePath_LinkClicked", s.llblDatabasePath, Nothing)))
+            End Sub, D.Click("Yes"), D.Click("OK"), D.Click("OK"))
+                f.tsmiDatabase.PerformClick()
+            End Using
+            Assert.True(IO.File.Exists(IO.Path.Combine(folder, "VC1xxCDB.sdf")))
+            Assert.Equal("Data Source=" & folder & "\VC1xxCDB.sdf", Settings.VC1xxCDBConnectionString.Split(";"c)(0))
+            ' Under Mono the program ends only if the main window closes after the dialog's loop.
+            Assert.False(dialogOpen)
+            Assert.False(f.Visible)
+        Finally
+            Settings.VC1xxCDBConnectionString = connection
+            MainWindow.Close(f)
+        End Try
+    End Sub
 End Class
