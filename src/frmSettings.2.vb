@@ -73,6 +73,16 @@ Partial Public Class frmSettings
 
     Private Sub frmSettings_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
+        ' The template's gain offers the gains of the device panel, G0 to G4 as values 0 to 4
+        tGain = New DataTable
+        tGain.Columns.Add("Gain")
+        tGain.Columns.Add("Value", GetType(Integer))
+        For i As Integer = 0 To frmMain.cbxDevicesGain.Items.Count - 1
+            tGain.Rows.Add(frmMain.cbxDevicesGain.Items(i), i)
+        Next
+        cbxTemplatesGain.DisplayMember = "Gain"
+        cbxTemplatesGain.ValueMember = "Value"
+        cbxTemplatesGain.DataSource = tGain
         Me.taMeasuringModes.Fill(Me.VC1xxCDBDataSet.MeasuringModes)
         Me.taTemplates.Fill(Me.VC1xxCDBDataSet.Templates)
         Me.taMountings.Fill(Me.VC1xxCDBDataSet.Mountings)
@@ -212,6 +222,11 @@ Partial Public Class frmSettings
         Templateupdate()
     End Sub
 
+    ' This sub checks the template name whenever it is changed
+    Private Sub txtTemplatesDescription_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTemplatesDescription.TextChanged
+        CheckTemplateName(txtTemplatesDescription)
+    End Sub
+
     ' This sud checks if a new written description of a template is not already
     ' used by another template to prevent, that more than one template
     ' with the same name exists
@@ -335,6 +350,12 @@ Partial Public Class frmSettings
     ' enabled or disabled
     Private Sub gbTemplatesSweep_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles gbTemplatesSweep.EnabledChanged
         CheckTemplatesPoints()
+    End Sub
+
+    ' This sub checks the sweep frequencies whenever one of them is changed while
+    ' Sweep is ticked (unticking it clears the error)
+    Private Sub txtTemplatesSweep_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTemplatesSweepStartFrequency.TextChanged, txtTemplatesSweepFlipFrequency.TextChanged, txtTemplatesSweepStopFrequency.TextChanged
+        If chbxTemplatesSweep.Checked Then ValidateSweepFrequencies(sender)
     End Sub
 
     ' This sub is used to synch the radiobuttons for the accuracy
@@ -498,9 +519,9 @@ Partial Public Class frmSettings
     End Sub
 
     Private Sub Templateupdate()
-        ' Some frequency input is not allowed that is why we won't update the
+        ' Some frequency input and names are not allowed that is why we won't update the
         ' database if an error is shown
-        If Me.epSettings.GetError(gbTemplatesSweep) = "" Then
+        If Me.epSettings.GetError(gbTemplatesSweep) = "" AndAlso Me.epSettings.GetError(txtTemplatesDescription) = "" Then
             Try
                 ValidateFocused(Me)
                 Me.bsTemplates.EndEdit()

@@ -259,6 +259,10 @@ Partial Public Class frmSettings
 
     End Sub
 
+    Private Sub txtMountingsDescription_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMountingsDescription.TextChanged
+        CheckMountingDescription(txtMountingsDescription)
+    End Sub
+
     Private Function CheckMountingDescription(ByVal txtbox As TextBox) As Boolean
         ' check if the mounting description is not repeated
 

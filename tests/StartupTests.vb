@@ -50,7 +50,7 @@ Public Class StartupTests
     End Function
 
     ''' <summary>Mono writes a bound value only when the focus leaves its box.</summary>
-    Private Shared Sub Fill(box As Control, text As String)
+    Friend Shared Sub Fill(box As Control, text As String)
         box.Focus()
         MainWindow.Pump(30)
         box.Text = text
@@ -284,7 +284,17 @@ Public Class StartupTests
             s.cbxMeasuringMode.Focus()
             s.cbxMeasuringMode.SelectedIndex = 0
             s.cbxTemplatesPoints.Focus()
-            s.cbxTemplatesPoints.SelectedIndex = 1
+            s.cbxTemplatesPoints.SelectedIndex = 2
+            s.cbxTemplatesGain.Focus()
+            s.cbxTemplatesGain.SelectedIndex = 2
+            ' Sweep ticked before its frequencies: typing them clears the error.
+            s.chbxTemplatesSweep.Focus()
+            s.chbxTemplatesSweep.Checked = True
+            Assert.Equal(SettingsText.strSweepData, s.epSettings.GetError(s.gbTemplatesSweep))
+            Fill(s.txtTemplatesSweepStartFrequency, "100")
+            Fill(s.txtTemplatesSweepFlipFrequency, "200")
+            Fill(s.txtTemplatesSweepStopFrequency, "5000")
+            Assert.Equal("", s.epSettings.GetError(s.gbTemplatesSweep))
             Dim check = Function(start As String, flip As String, [stop] As String) As Boolean
                 Fill(s.txtTemplatesSweepStartFrequency, start)
                 Fill(s.txtTemplatesSweepFlipFrequency, flip)
@@ -305,7 +315,7 @@ Public Class StartupTests
             s.txtTemplatesDescription.Focus()
             s.TemplatesBindingNavigatorSaveItem.PerformClick()
             Dim file As String = Settings.VC1xxCDBConnectionString.Split({"="c, ";"c})(1)
-            Assert.Equal("Sweep 100 Hz|100|200|5000", Sql(file, "SELECT Description || '|' || StartFrequency || '|' || FlipFrequency || '|' || StopFrequency FROM Templates;"))
+            Assert.Equal("Sweep 100 Hz|100|200|5000|25|2", Sql(file, "SELECT Description || '|' || StartFrequency || '|' || FlipFrequency || '|' || StopFrequency || '|' || Points || '|' || Gain FROM Templates;"))
         Finally
             s.Dispose()
             MainWindow.Close(f)

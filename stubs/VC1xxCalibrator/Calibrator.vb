@@ -4,7 +4,8 @@
 '   ON                  switch on (wake up)
 '   RFQ                 all settings, as a chain of the set commands below
 '   F<Hz> G<n> SET_I<n> L<n> A<n> Q<n> U<n> SET_S<start>,<flip>,<stop>,<increase>,<points>
-'   SET_X<f0>,...,<f9>  set commands; several may be joined with ";" and are taken all or none
+'   SET_X<f0>,...,<f9>  set commands; several may be joined with ";" and are taken all or none;
+'                       a part without a value ("G") leaves that setting as it is
 '   START, STOP         shaker on (it settles first) and off
 '   CAL                 shaker self-calibration (runs for CalibrationSeconds)
 '   DATA                state (OFF, SETTLE, RUN, CAL);frequency;reading counter;reading
@@ -94,7 +95,8 @@ Friend Class Calibrator
         For Each strPart As String In chain.Split(";"c)
             strPart = strPart.Trim()
             If strPart.StartsWith("SET_") Then strPart = strPart.Substring(4)
-            If strPart.Length < 2 OrElse Not dicSettings.ContainsKey(strPart(0)) Then Return "ERR UNKNOWN"
+            If strPart.Length = 0 OrElse Not dicSettings.ContainsKey(strPart(0)) Then Return "ERR UNKNOWN"
+            If strPart.Length = 1 Then Continue For
             Dim intValues As New List(Of Integer)
             For Each strValue As String In strPart.Substring(1).Split(","c)
                 Dim intValue As Integer
