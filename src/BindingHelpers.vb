@@ -30,4 +30,14 @@ Friend Module BindingHelpers
         If e.ListChangedType = System.ComponentModel.ListChangedType.ItemChanged AndAlso e.NewIndex = bs.Position AndAlso Not DirectCast(bs.Current, DataRowView).IsEdit Then bs.CurrencyManager.Bindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.ReadValue())
     End Sub
 
+    ''' <summary>
+    ''' Mono's Binding does not read its NullValue back as empty: it parses the "-" of an empty number
+    ''' box as a number, fails and keeps the focus in the box. frmMain hands the Parse of its text boxes'
+    ''' bindings here: the null text is stored as the data source's null value, as on Windows.
+    ''' </summary>
+    Friend Sub ParseNullValue(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        Dim b As Binding = DirectCast(sender, Binding)
+        If b.NullValue IsNot Nothing AndAlso b.NullValue.Equals(e.Value) Then e.Value = b.DataSourceNullValue
+    End Sub
+
 End Module

@@ -515,6 +515,10 @@ Partial Public Class frmMain
 
         ChangeSensitivityLabels()
 
+        ' A record's weight is shown before its unit, so a weight marked as too high under the
+        ' other unit is checked again.
+        If epMain.GetError(txtSensortypesWeight) <> "" Then CheckSensortypeWeight(txtSensortypesWeight)
+
         ' Focused is true only when the user clicked the box. Changes made by binding, by record
         ' navigation or by code (such as the new-item handler) relabel the form but write nothing
         ' to the database.
@@ -645,7 +649,7 @@ Partial Public Class frmMain
 
         ' As with the unit box, only a user selection writes ClassID. The labels are updated in
         ' every case.
-        If cbxClassID.Focused Then
+        If cbxClassID.Focused AndAlso Not bClosing Then
             I = bsSensortypes.Position
 
             MyConn = New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
@@ -662,9 +666,13 @@ Partial Public Class frmMain
             MyConn.Close()
             MyConn.Dispose()
 
+            ' Under Mono the refill moves to the first row while the combo still has the focus, and
+            ' this handler wrote that row's class to the current type; bClosing holds it off.
+            bClosing = True
             taSensortypes.Fill(VC1xxCDBDataSet.Sensortypes)
 
             bsSensortypes.Position = I
+            bClosing = False
         End If
 
         ' This runs on every selection change, including ones made by binding.

@@ -161,10 +161,10 @@ Partial Public Class frmMain
 
                 If Not chbxUnit.Checked Then
 
-                    ' When chbxUnit is unchecked, the entry is divided by 28.35 before the limit
-                    ' check. For example, 11340 becomes 400 and is accepted, while 14175 becomes
-                    ' 500 and is rejected.
-                    dbl = CDec(dbl) / 28.35
+                    ' When chbxUnit is unchecked, the entry in oz is multiplied by 28.35 before the
+                    ' limit check. For example, 14.1 becomes 399.7 and is accepted, while 20 becomes
+                    ' 567 and is rejected.
+                    dbl = CDec(dbl) * 28.35
 
                 End If
 

@@ -297,6 +297,9 @@ Partial Public Class frmMain
                 AddHandler txt.Validating, AddressOf Me.Textboxen_Validating
                 AddHandler txt.TextChanged, AddressOf Me.Textboxen_TextChanged
                 AddHandler txt.Leave, AddressOf Me.Textboxen_Leave
+                For Each b As Binding In txt.DataBindings
+                    AddHandler b.Parse, AddressOf ParseNullValue
+                Next
             End If
 
             ProcessControls(ctrl.Controls)

@@ -133,6 +133,14 @@ Partial Public Class frmMain
 
         Dim myTextbox As TextBox = CType(sender, TextBox)
 
+        ' Under Mono the next box is already the active control during Leave, so ValidateFocused
+        ' would write that one: this box's bindings are written here, as Validate does on Windows.
+        ' Text that is no number stays unwritten.
+        Try
+            myTextbox.DataBindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.WriteValue())
+        Catch ex As Exception
+        End Try
+
         Select Case True
             Case myTextbox.Name = txtCustomersName.Name
                 ' Only the two name fields rebuild the tree after saving. Other values are saved

@@ -171,6 +171,20 @@ Public Class CustomerSensortypeTests
                 Assert.Equal(c(1), f.epMain.GetError(f.txtSensortypesWeight))
             Next
             Assert.Equal(400.0, CDbl(Db("SELECT Weight FROM Sensortypes WHERE Name = 'KS76C.100'")))
+            ' Imperial: oz are turned into grams, so 20 oz (567 g) is too much and 14 oz is not; a metric
+            ' type shown next, whose weight comes before its unit, gets no mark.
+            f.chbxUnit.Focus()
+            MainWindow.Pump(50)
+            Using driver As New DialogDriver(DialogDriver.Click("No"))
+                Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
+            End Using
+            Enter(f.txtSensortypesWeight, "20")
+            Assert.Equal(frmMainStrings.strTooMuchLoad, f.epMain.GetError(f.txtSensortypesWeight))
+            Enter(f.txtSensortypesWeight, "14")
+            Assert.Equal("", f.epMain.GetError(f.txtSensortypesWeight))
+            f.bsSensortypes.Position = 1
+            Assert.Equal("", f.epMain.GetError(f.txtSensortypesWeight))
+            f.bsSensortypes.Position = 0
             ' CheckNumber: inclusive ranges, whole numbers where asked, "-" for no value.
             Dim cases = {(f.txtSensortypesRefFreqA, "69", False), (f.txtSensortypesRefFreqA, "70", True), (f.txtSensortypesRefFreqB, "10001", False),
                          (f.txtSensortypesRefFreqB, "80.5", False), (f.txtSensortypesOPTol, "101", False), (f.txtSensortypesOPTol, "-", True),
@@ -220,14 +234,43 @@ Public Class CustomerSensortypeTests
     End Sub
 
     <Fact>
+    Public Sub SensortypeEditsAreSavedOnLeavingTheBox()
+        Dim f = StartWithDemo("tpSensortypes")
+        Try
+            ' A new type's boxes show "-": they can be left unchanged and stay empty.
+            f.bnSensortypesAddNewItem.PerformClick()
+            Enter(f.txtSensortypesName, "T100")
+            f.txtSensortypesWeight.Focus()
+            MainWindow.Pump(50)
+            f.txtSensortypesOPTol.Focus()
+            MainWindow.Pump(100)
+            Assert.True(f.txtSensortypesOPTol.Focused)
+            Assert.Equal(1L, CLng(Db("SELECT COUNT(*) FROM Sensortypes WHERE Name = 'T100' AND Weight IS NULL AND Description IS NULL")))
+            ' A value typed is kept and saved when the box is left for another one.
+            f.bsSensortypes.Position = 1
+            f.txtSensortypesManufacturer.Focus()
+            MainWindow.Pump(50)
+            f.txtSensortypesManufacturer.Text = "ACME"
+            f.txtSensortypesDescription.Focus()
+            MainWindow.Pump(100)
+            Assert.Equal("ACME", Db("SELECT Manufacturer FROM Sensortypes WHERE Name = 'KS57'"))
+            Assert.Equal("ACME", f.txtSensortypesManufacturer.Text)
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SensortypeClassIsStored()
         Dim f = StartWithDemo("tpSensortypes")
         Try
+            f.bsSensortypes.Position = 1
             f.cbxClassID.Focus()
             MainWindow.Pump(50)
-            f.cbxClassID.SelectedIndex = 1
-            Assert.Equal(1L, CLng(Db("SELECT ClassID FROM Sensortypes WHERE Name = 'KS76C.100'")))
-            Assert.Contains("pC", f.lblSensA.Text)
+            f.cbxClassID.SelectedIndex = 0
+            Assert.Equal("2|0|2|2", Db("SELECT GROUP_CONCAT(ClassID, '|') FROM Sensortypes"))
+            Assert.Equal("KS57", f.txtSensortypesName.Text)
+            Assert.Contains("mV", f.lblSensA.Text)
         Finally
             MainWindow.Close(f)
         End Try
