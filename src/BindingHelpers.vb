@@ -39,4 +39,14 @@ Friend Module BindingHelpers
         If Type.GetType("Mono.Runtime") Is Nothing Then Process.Start(strTarget) Else Process.Start("xdg-open", """" & strTarget & """")
     End Sub
 
+    ''' <summary>
+    ''' Mono's Binding does not read its NullValue back as empty: it parses the "-" of an empty number
+    ''' box as a number, fails and keeps the focus in the box. frmMain hands the Parse of its text boxes'
+    ''' bindings here: the null text is stored as the data source's null value, as on Windows.
+    ''' </summary>
+    Friend Sub ParseNullValue(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        Dim b As Binding = DirectCast(sender, Binding)
+        If b.NullValue IsNot Nothing AndAlso b.NullValue.Equals(e.Value) Then e.Value = b.DataSourceNullValue
+    End Sub
+
 End Module
