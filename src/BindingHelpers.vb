@@ -30,4 +30,23 @@ Friend Module BindingHelpers
         If e.ListChangedType = System.ComponentModel.ListChangedType.ItemChanged AndAlso e.NewIndex = bs.Position AndAlso Not DirectCast(bs.Current, DataRowView).IsEdit Then bs.CurrencyManager.Bindings.Cast(Of Binding).ToList().ForEach(Sub(b) b.ReadValue())
     End Sub
 
+    ''' <summary>
+    ''' Mono's Process.Start of a file, a URL or a mailto: link opens nothing (it finds xdg-open but
+    ''' does not run it), so under Mono they are handed to xdg-open itself. Where that cannot start, it
+    ''' throws as Process.Start does, and each caller handles that as before.
+    ''' </summary>
+    Friend Sub OpenDocument(ByVal strTarget As String)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Process.Start(strTarget) Else Process.Start("xdg-open", """" & strTarget & """")
+    End Sub
+
+    ''' <summary>
+    ''' Mono's Binding does not read its NullValue back as empty: it parses the "-" of an empty number
+    ''' box as a number, fails and keeps the focus in the box. frmMain hands the Parse of its text boxes'
+    ''' bindings here: the null text is stored as the data source's null value, as on Windows.
+    ''' </summary>
+    Friend Sub ParseNullValue(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        Dim b As Binding = DirectCast(sender, Binding)
+        If b.NullValue IsNot Nothing AndAlso b.NullValue.Equals(e.Value) Then e.Value = b.DataSourceNullValue
+    End Sub
+
 End Module

@@ -50,7 +50,7 @@ Public Class StartupTests
     End Function
 
     ''' <summary>Mono writes a bound value only when the focus leaves its box.</summary>
-    Private Shared Sub Fill(box As Control, text As String)
+    Friend Shared Sub Fill(box As Control, text As String)
         box.Focus()
         MainWindow.Pump(30)
         box.Text = text
@@ -240,6 +240,28 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub GermanChosenStartsTheMainWindowInGerman()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
+        Dim automatic As Boolean = Settings.ProgramLanguageAutomatic, language As Integer = Settings.ProgramLanguage, upgraded As Boolean = Settings.Upgraded
+        Settings.ProgramLanguageAutomatic = False
+        Settings.ProgramLanguage = P.AppLanguage.German
+        Settings.Upgraded = True ' else OnStartup's Upgrade reloads the stored settings
+        CallPrivate(P.MyProject.Application, "OnStartup", New ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({})))
+        FreshDatabase()
+        Dim f = Start(FirstStart)
+        Try
+            Assert.StartsWith("Dies ist der erste Start des Programms.", shown(0))
+            Assert.Equal("Datei", f.tsmiFile.Text.Replace("&", ""))
+        Finally
+            MainWindow.Close(f)
+            Threading.Thread.CurrentThread.CurrentUICulture = culture
+            Settings.ProgramLanguageAutomatic = automatic
+            Settings.ProgramLanguage = language
+            Settings.Upgraded = upgraded
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DatabaseTabAddsUsersChangesThePasswordAndSavesMountings()
         Dim db As String = FreshDatabase()
         Dim f = Start(D.Click("OK"), D.Type("secret"), D.Type("secret"), D.Click("OK"))
@@ -284,7 +306,17 @@ Public Class StartupTests
             s.cbxMeasuringMode.Focus()
             s.cbxMeasuringMode.SelectedIndex = 0
             s.cbxTemplatesPoints.Focus()
-            s.cbxTemplatesPoints.SelectedIndex = 1
+            s.cbxTemplatesPoints.SelectedIndex = 2
+            s.cbxTemplatesGain.Focus()
+            s.cbxTemplatesGain.SelectedIndex = 2
+            ' Sweep ticked before its frequencies: typing them clears the error.
+            s.chbxTemplatesSweep.Focus()
+            s.chbxTemplatesSweep.Checked = True
+            Assert.Equal(SettingsText.strSweepData, s.epSettings.GetError(s.gbTemplatesSweep))
+            Fill(s.txtTemplatesSweepStartFrequency, "100")
+            Fill(s.txtTemplatesSweepFlipFrequency, "200")
+            Fill(s.txtTemplatesSweepStopFrequency, "5000")
+            Assert.Equal("", s.epSettings.GetError(s.gbTemplatesSweep))
             Dim check = Function(start As String, flip As String, [stop] As String) As Boolean
                 Fill(s.txtTemplatesSweepStartFrequency, start)
                 Fill(s.txtTemplatesSweepFlipFrequency, flip)
@@ -305,7 +337,7 @@ Public Class StartupTests
             s.txtTemplatesDescription.Focus()
             s.TemplatesBindingNavigatorSaveItem.PerformClick()
             Dim file As String = Settings.VC1xxCDBConnectionString.Split({"="c, ";"c})(1)
-            Assert.Equal("Sweep 100 Hz|100|200|5000", Sql(file, "SELECT Description || '|' || StartFrequency || '|' || FlipFrequency || '|' || StopFrequency FROM Templates;"))
+            Assert.Equal("Sweep 100 Hz|100|200|5000|25|2", Sql(file, "SELECT Description || '|' || StartFrequency || '|' || FlipFrequency || '|' || StopFrequency || '|' || Points || '|' || Gain FROM Templates;"))
         Finally
             s.Dispose()
             MainWindow.Close(f)
@@ -367,6 +399,64 @@ Public Class StartupTests
             End Using
             Assert.StartsWith("Version: ", version)
         Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpSupportRequestAndTheWebLinkOpenThroughXdgOpen()
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "xdg-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim log As String = IO.Path.Combine(folder, "log")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & log & """" & vbLf)
+        Process.Start("chmod", "+x " & folder & "/xdg-open").WaitForExit()
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        Dim f = MainWindow.StartFresh()
+        Try
+            Environment.SetEnvironmentVariable("PATH", folder & ":" & path)
+            Using driver As New DialogDriver(Sub(d) CallPrivate(d, "llPELSANOR_LinkClicked", Nothing, Nothing), D.Click("OK"))
+                f.HelpToolStripMenuItem.PerformClick()
+                f.tsmiSupportRequest.PerformClick()
+                f.AboutToolStripMenuItem.PerformClick()
+                MainWindow.Pump(1000)
+                Dim opened = IO.File.ReadAllLines(log)
+                Assert.Equal(3, opened.Length)
+                Assert.Contains(opened, Function(l) l.EndsWith("/VC1xxCDB.html"))
+                Assert.Contains("mailto:support@vendor.example?subject=VC1xxCDB Support Request", opened)
+                Assert.Contains(P.Resources.strInternet, opened)
+                ' Without xdg-open the support request says that no program can send it.
+                Environment.SetEnvironmentVariable("PATH", IO.Path.Combine(folder, "none"))
+                f.tsmiSupportRequest.PerformClick()
+                Assert.Equal(P.Resources.strNoCompatibleProgram, driver.Shown.Last())
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MovingTheDatabaseCopiesItAndClosesTheMainWindowOnceTheDialogHasEnded()
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "moved-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim connection As String = Settings.VC1xxCDBConnectionString
+        Dim f = MainWindow.StartFresh()
+        Dim s As frmSettings = Nothing
+        Dim dialogOpen As Boolean = True
+        AddHandler f.FormClosing, Sub() dialogOpen = s.Modal
+        Try
+            Using New DialogDriver(Sub(d)
+                s = CType(d, frmSettings)
+                s.fbdSettings.SelectedPath = folder
+                s.BeginInvoke(New MethodInvoker(Sub() CallPrivate(s, "llblDatabasePath_LinkClicked", s.llblDatabasePath, Nothing)))
+            End Sub, D.Click("Yes"), D.Click("OK"), D.Click("OK"))
+                f.tsmiDatabase.PerformClick()
+            End Using
+            Assert.True(IO.File.Exists(IO.Path.Combine(folder, "VC1xxCDB.sdf")))
+            Assert.Equal("Data Source=" & folder & "\VC1xxCDB.sdf", Settings.VC1xxCDBConnectionString.Split(";"c)(0))
+            ' Under Mono the program ends only if the main window closes after the dialog's loop.
+            Assert.False(dialogOpen)
+            Assert.False(f.Visible)
+        Finally
+            Settings.VC1xxCDBConnectionString = connection
             MainWindow.Close(f)
         End Try
     End Sub
