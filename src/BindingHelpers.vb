@@ -49,4 +49,14 @@ Friend Module BindingHelpers
         If b.NullValue IsNot Nothing AndAlso b.NullValue.Equals(e.Value) Then e.Value = b.DataSourceNullValue
     End Sub
 
+    ''' <summary>
+    ''' Mono's Binding writes a control's value back on every validation, where Windows writes only what
+    ''' the control changed, and a row written with its own values counts as modified: saving it wrote
+    ''' its old values over what the database had got since from elsewhere. frmMain hands the RowChanged
+    ''' of its sensors here: a row whose values are all its original ones counts as unchanged again.
+    ''' </summary>
+    Friend Sub KeepUnchangedRow(ByVal sender As Object, ByVal e As DataRowChangeEventArgs)
+        If e.Action = DataRowAction.Change AndAlso e.Row.RowState = DataRowState.Modified AndAlso e.Row.Table.Columns.Cast(Of DataColumn).All(Function(c) e.Row(c, DataRowVersion.Original).Equals(e.Row(c))) Then e.Row.AcceptChanges()
+    End Sub
+
 End Module

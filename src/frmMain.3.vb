@@ -34,6 +34,7 @@ Partial Public Class frmMain
             Me.taUsers.Fill(Me.VC1xxCDBDataSet.Users)
 
             Me.taCalibrationSets.Fill(Me.VC1xxCDBDataSet.CalibrationSet)
+            AddHandler Me.VC1xxCDBDataSet.Sensors.RowChanged, AddressOf KeepUnchangedRow
 
             Me.rdsSensortypes.Value = Me.VC1xxCDBDataSet.Sensortypes
             Me.rdsMeasurements.Value = Me.VC1xxCDBDataSet.Measurements

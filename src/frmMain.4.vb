@@ -80,6 +80,10 @@ Partial Public Class frmMain
                 ' Each keystroke in the number box refilters the frequency responses to the sensor
                 ' type whose ID is typed, using the raw text as the value.
                 bsSensortypesFrequencyResponses.Filter = "SensortypeID = " & myTextbox.Text
+                ' Under Mono the response combo's binding is pushed before this box's, so the refilter
+                ' drops the stored response it has just selected: it is read again, and the chart follows.
+                cbxSensortypesReferenceResponse.DataBindings(0).ReadValue()
+                DrawSensortypeReferenceResponse()
 
             Case myTextbox.Name = txtSensortypesName.Name
                 CheckSensortypeName(myTextbox)

@@ -311,6 +311,32 @@ Public Class CustomerSensortypeTests
     End Sub
 
     <Fact>
+    Public Sub TheStoredReferenceResponseIsShownOnReturnToTheType()
+        Dim f = StartWithDemo("tpSensortypes")
+        Dim chart = f.msccSensortypes_FrequencyResponse
+        Dim points = Function() String.Join("|", chart.Series(1).Points.Select(Function(p) p.YValues(0)))
+        Try
+            f.tcSensortypes.SelectedTab = f.tpReferenceResponse
+            ' Back from KS57 to KS76C.100, which has responses but none stored: none is shown.
+            f.bsSensortypes.Position = 1
+            f.bsSensortypes.Position = 0
+            Assert.Equal(-1, f.cbxSensortypesReferenceResponse.SelectedIndex)
+            Assert.False(chart.Visible)
+            f.cbxSensortypesReferenceResponse.Focus()
+            f.cbxSensortypesReferenceResponse.SelectedIndex = 2
+            Dim drawn = points()
+            f.tsbtnSaveSensortype.PerformClick()
+            f.bsSensortypes.Position = 1
+            f.bsSensortypes.Position = 0
+            Assert.Equal(CInt(Db("SELECT RefernceFRID FROM Sensortypes WHERE Name = 'KS76C.100'")), f.cbxSensortypesReferenceResponse.SelectedValue)
+            Assert.True(chart.Visible)
+            Assert.Equal(drawn, points())
+        Finally
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ChartMenuRedrawsAndSavesTheReferenceResponse()
         Dim f = StartWithDemo("tpSensortypes")
         Dim chart = f.msccSensortypes_FrequencyResponse

@@ -274,11 +274,15 @@ Public Class NewSensorTests
     Public Sub TemplateMeasurementOfAStoredSensorStoresItsCalibration()
         Dim main = Start()
         Try
-            Scalar("INSERT INTO Sensors (SensortypeID, Serialnumber, TemplateID, AxisID) SELECT s.No, 'E7007', t.No, 2 FROM Sensortypes s, Templates t WHERE s.Name = 'KS78' AND t.Description = 'Sweep only'")
+            Scalar("INSERT INTO Sensors (SensortypeID, Serialnumber, TemplateID, AxisID) SELECT s.No, 'E7007', t.No, 2 FROM Sensortypes s, Templates t WHERE s.Name = 'KS78' AND t.Description = 'Reference only'")
             main.taSensortypes.Fill(main.VC1xxCDBDataSet.Sensortypes)
             main.taTemplates.Fill(main.VC1xxCDBDataSet.Templates)
             main.tcMain.SelectedTab = main.tpSensors
             MainWindow.Pump(300)
+            ' The user picks the template first; Close must not write the sensor's old set back after the run.
+            main.cbxSensors_Templates.Focus()
+            CallPrivate(main, "cbxSensors_Templates_MouseUp", main.cbxSensors_Templates, Nothing)
+            main.cbxSensors_Templates.SelectedIndex = main.cbxSensors_Templates.FindStringExact("Sweep only")
             Run(AddressOf main.btnSensorsTemplateMeasurement.PerformClick, Sub(ns)
                     WaitFor(Function() ns.btnOK.Enabled, 30)
                     ns.btnOK.PerformClick()
