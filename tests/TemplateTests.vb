@@ -21,6 +21,7 @@ Public Class TemplateTests
                     c.Add.PerformClick()
                     StartupTests.Fill(c.Box, names(i))
                     Assert.Equal(If(i = 1 OrElse i = 2, c.Said, ""), s.epSettings.GetError(c.Box))
+                    Assert.Equal(i = 1 OrElse i = 2, IconShown(s, c.Box))
                     c.Save.PerformClick()
                 Next
                 Assert.Equal("Magnet,Stud", CStr(NewSensorTests.Scalar("SELECT group_concat(Description) FROM " & c.Table)))
@@ -30,6 +31,45 @@ Public Class TemplateTests
             MainWindow.Close(f)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub NewTemplateShowsNoNAndAStartAboveStopIsMarkedAndNotSaved()
+        Dim f = MainWindow.StartFresh()
+        Dim s As New frmSettings
+        Try
+            s.Show()
+            s.tcSettings.SelectedIndex = 2
+            s.BindingNavigatorAddNewItem.PerformClick()
+            StartupTests.Fill(s.txtTemplatesDescription, "Five")
+            s.cbxTemplatesN.Focus()
+            s.cbxTemplatesN.SelectedIndex = 4
+            s.TemplatesBindingNavigatorSaveItem.PerformClick()
+            ' The next template's N is NULL until chosen, so its box shows none.
+            s.BindingNavigatorAddNewItem.PerformClick()
+            Assert.Equal("", s.cbxTemplatesN.Text)
+            StartupTests.Fill(s.txtTemplatesDescription, "Downwards")
+            s.chbxTemplatesSweep.Checked = True
+            StartupTests.Fill(s.txtTemplatesSweepStartFrequency, "5000")
+            StartupTests.Fill(s.txtTemplatesSweepFlipFrequency, "2000")
+            StartupTests.Fill(s.txtTemplatesSweepStopFrequency, "1000")
+            s.TemplatesBindingNavigatorSaveItem.PerformClick()
+            Assert.Equal(SettingsText.strSweepData, s.epSettings.GetError(s.gbTemplatesSweep))
+            Assert.True(IconShown(s, s.gbTemplatesSweep))
+            Assert.Equal("Five=5", CStr(NewSensorTests.Scalar("SELECT group_concat(Description || '=' || IFNULL(N, '')) FROM Templates")))
+            s.BindingNavigatorMoveFirstItem.PerformClick()
+            Assert.Equal("5", s.cbxTemplatesN.Text)
+        Finally
+            s.Dispose()
+            MainWindow.Close(f)
+        End Try
+    End Sub
+
+    ''' <summary>Whether an error icon can be seen where it belongs: beside the control, within its parent.</summary>
+    Private Shared Function IconShown(s As frmSettings, c As Control) As Boolean
+        Dim at As New Drawing.Point(c.Right + s.epSettings.GetIconPadding(c) + s.epSettings.Icon.Width \ 2, c.Top + c.Height \ 2)
+        Dim icon As Control = c.Parent.GetChildAtPoint(at)
+        Return c.Parent.ClientRectangle.Contains(at) AndAlso icon IsNot Nothing AndAlso icon.Visible
+    End Function
 
     <Fact>
     Public Sub TemplateWithoutGainSetsTheCalibrator()
