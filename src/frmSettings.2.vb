@@ -84,10 +84,10 @@ Partial Public Class frmSettings
         cbxTemplatesGain.ValueMember = "Value"
         cbxTemplatesGain.DataSource = tGain
         ' Mono keeps a DropDownList's choice when its bound Text is set to the empty text of a NULL, which
-        ' clears it on Windows: the choice is cleared first, so a template without N shows none
+        ' clears it on Windows: the choice is cleared first, so a template without N shows none.
         AddHandler cbxTemplatesN.DataBindings("Text").Format, Sub(o, ev) If IsDBNull(ev.Value) Then cbxTemplatesN.SelectedIndex = -1
         ' Mono placed the error icons whose padding the designer sets beside their controls before the form
-        ' was scaled, then scaled their places again, beyond the parent near its right edge: placed anew
+        ' was scaled, then scaled their places again, beyond the parent near its right edge. They are placed anew.
         For Each ctrl As Control In {txtTemplatesDescription, cbxMeasuringMode, gbTemplatesSweep, cbxTemplatesPoints, txtMountingsDescription}
             epSettings.SetIconAlignment(ctrl, ErrorIconAlignment.MiddleLeft)
             epSettings.SetIconAlignment(ctrl, ErrorIconAlignment.MiddleRight)
