@@ -308,6 +308,9 @@ Partial Public Class frmMain
 
         Cursor = Cursors.Default
         bClosing = False
+        ' The refill moved to another record while the number box was gated: its responses are
+        ' filtered in, and its stored one selected and drawn, now.
+        Textboxen_TextChanged(txtSensortypeNo, EventArgs.Empty)
     End Sub
 
     Private Sub ResetErrors()

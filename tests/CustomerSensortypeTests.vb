@@ -331,6 +331,21 @@ Public Class CustomerSensortypeTests
             Assert.Equal(CInt(Db("SELECT RefernceFRID FROM Sensortypes WHERE Name = 'KS76C.100'")), f.cbxSensortypesReferenceResponse.SelectedValue)
             Assert.True(chart.Visible)
             Assert.Equal(drawn, points())
+            ' Back through the tab strip from another type: the refill shows KS76C.100 with its own
+            ' stored response, and the focused combo left unchanged writes nothing over it.
+            f.bsSensortypes.Position = 2
+            f.tcMain.SelectedTab = f.tpCustomers
+            f.tcMain.SelectedTab = f.tpSensortypes
+            MainWindow.Pump(100)
+            Assert.Equal(CInt(Db("SELECT RefernceFRID FROM Sensortypes WHERE Name = 'KS76C.100'")), f.cbxSensortypesReferenceResponse.SelectedValue)
+            Assert.Equal(drawn, points())
+            f.cbxSensortypesReferenceResponse.Focus()
+            MainWindow.Pump(50)
+            f.lbSensortypes.Focus()
+            f.bsSensortypes.Position = 1
+            f.tcMain.SelectedTab = f.tpCustomers
+            MainWindow.Pump(100)
+            Assert.NotEqual(DBNull.Value, Db("SELECT RefernceFRID FROM Sensortypes WHERE Name = 'KS76C.100'"))
         Finally
             MainWindow.Close(f)
         End Try
