@@ -26,7 +26,7 @@ Module DemoRecord
         DeleteDemoRecord()
 
         ' One connection and one command object are shared by every statement in this routine.
-        Dim conDemoData As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
+        Using conDemoData As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
         Dim rdWork As SqlCeResultSet
 
         Using cmdInsert As New SqlCeCommand
@@ -795,10 +795,11 @@ Module DemoRecord
         End Using
 
         rdWork.Dispose()
-        ' The connection lies outside the Using block, so it is closed and disposed separately
-        ' after the command.
+        ' The connection is closed and disposed after the command; its own Using block also
+        ' releases it if any statement above throws.
         conDemoData.Close()
         conDemoData.Dispose()
+        End Using
 
         ' Anzeige aktualisieren
         UpdateTables()
@@ -813,7 +814,7 @@ Module DemoRecord
     ''' </summary>
     Friend Sub DeleteDemoRecord()
 
-        Dim conDemoData As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
+        Using conDemoData As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
 
         Using cmdDelete As New SqlCeCommand
         With cmdDelete
@@ -915,6 +916,7 @@ Module DemoRecord
 
         conDemoData.Close()
         conDemoData.Dispose()
+        End Using
 
         ' Anzeige aktualisieren
         UpdateTables()
