@@ -60,6 +60,7 @@ Public Class frmLogin
             If Not (DBNull.Value.Equals(sqlResults.Item("Admin"))) Then
                 bAd = CBool(sqlResults.Item("Admin"))
             End If
+            sqlResults.Dispose()
         End Using
         sqlConnection1.Close()
         sqlConnection1.Dispose()
