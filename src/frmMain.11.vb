@@ -197,10 +197,11 @@ Partial Public Class frmMain
             taSensors.Update(VC1xxCDBDataSet.Sensors)
             TableAdapterManager.UpdateAll(VC1xxCDBDataSet)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End Try
 
-        ' The Add button is enabled again whether or not the save threw.
+        ' The Add button is enabled again only when the save did not throw.
         bnCustomersAddNewItem.Enabled = True
     End Sub
 
@@ -477,7 +478,7 @@ Partial Public Class frmMain
             binReader = New BinaryReader(ofdMain.OpenFile)
             ' The whole file is read into memory and stored as the Picture value of the current
             ' sensor type.
-            Bild = binReader.ReadBytes(CInt(ofdMain.OpenFile.Length))
+            Bild = binReader.ReadBytes(CInt(binReader.BaseStream.Length))
 
             ofdMain.OpenFile.Close()
             binReader.Close()
@@ -572,17 +573,27 @@ Partial Public Class frmMain
                     RefSensB = 0
                 End If
 
+                Dim FixedSens As Boolean = False
+                Select Case cbxClassID.SelectedValue
+                    Case 3, 4
+                        FixedSens = True
+                End Select
+
                 ' Checked means metric. Going to metric: 2 oz × 28.35 = 56.7 g, and sensitivities
-                ' are divided by 9.80665 (100 mV/g to about 10.197 mV/(m/s²)). Going back reverses
-                ' both factors.
+                ' of unit-dependent classes are divided by 9.80665 (100 mV/g to about 10.197
+                ' mV/(m/s²)). Going back reverses both factors.
                 If chbxUnit.CheckState = CheckState.Checked Then
                     Gewicht *= 28.35
-                    RefSensA /= 9.80665
-                    RefSensB /= 9.80665
+                    If Not FixedSens Then
+                        RefSensA /= 9.80665
+                        RefSensB /= 9.80665
+                    End If
                 Else
                     Gewicht /= 28.35
-                    RefSensA *= 9.80665
-                    RefSensB *= 9.80665
+                    If Not FixedSens Then
+                        RefSensA *= 9.80665
+                        RefSensB *= 9.80665
+                    End If
                 End If
 
                 MyConn = New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
