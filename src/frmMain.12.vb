@@ -45,6 +45,7 @@ Partial Public Class frmMain
                     sqlrs = sqlcmd.ExecuteResultSet(ResultSetOptions.Scrollable)
                     sqlrs.ReadFirst()
                     iCount = sqlrs.Item(0)
+                    sqlrs.Close()
 
                     sqlcmd.CommandText = "SELECT COUNT(*) FROM Sensortypes"
                     sqlcmd.Parameters.Clear()
@@ -366,11 +367,12 @@ Partial Public Class frmMain
             Dim intSensor As Integer = CMSrow.SensorID
 
             Dim sqlcon As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
-            Dim CREFRS As SqlCeResultSet
+            Dim CREFRS As SqlCeResultSet = Nothing
             Dim sName As String = ""
             Dim strUnit As String
 
             Using sqlcmd As New SqlCeCommand
+                Try
 
                 sqlcmd.Connection = sqlcon
                 sqlcon.Open()
@@ -475,6 +477,11 @@ Partial Public Class frmMain
                     CREFRS.Close()
 
                 End If
+
+                Finally
+                    If CREFRS IsNot Nothing Then CREFRS.Dispose()
+                    sqlcon.Dispose()
+                End Try
 
             End Using
 
@@ -660,6 +667,7 @@ Partial Public Class frmMain
                 taSensortypes.Update(Me.VC1xxCDBDataSet.Sensortypes)
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             bnSensortypesAddNewItem.Enabled = True
