@@ -204,8 +204,6 @@ Partial Public Class frmMain
             cmd.CommandText = "SELECT * FROM Customers ORDER BY Name"
 
             rs = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
-
-            rs = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
             If rs.HasRows Then
                 cbxSensors_CustomerSelector.Items.Add(My.Resources.frmMainStrings.strAll)
                 rs.ReadFirst()
@@ -315,6 +313,7 @@ Partial Public Class frmMain
                 Case b.Name = tsbtnSensorsAddNewSensor.Name
                     dr = f.ShowDialog()
             End Select
+            f.Dispose()
         Else
             MessageBox.Show(My.Resources.frmMainStrings.strCreateSensortypeFirst, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
@@ -344,7 +343,6 @@ Partial Public Class frmMain
         End Select
 
         Me.Cursor = Cursors.WaitCursor
-        Dim rs As SqlCeResultSet
         Dim objConn As SqlCeConnection
         Dim SensorIDList() As Integer
         Dim Position As Integer
@@ -371,13 +369,13 @@ Partial Public Class frmMain
             ' CalibrationSet. The deletes run one at a time, with no transaction around them.
             For j = 0 To SensorIDList.Length - 1
                 cmd.CommandText = "DELETE FROM Sensors WHERE No = " & SensorIDList(j)
-                rs = cmd.ExecuteResultSet(ResultSetOptions.Updatable)
+                cmd.ExecuteNonQuery()
                 cmd.CommandText = "DELETE FROM Measurements WHERE SensorID = " & SensorIDList(j)
-                rs = cmd.ExecuteResultSet(ResultSetOptions.Updatable)
+                cmd.ExecuteNonQuery()
                 cmd.CommandText = "DELETE FROM FrequencyResponses WHERE SensorID = " & SensorIDList(j)
-                rs = cmd.ExecuteResultSet(ResultSetOptions.Updatable)
+                cmd.ExecuteNonQuery()
                 cmd.CommandText = "DELETE FROM CalibrationSet WHERE SensorID = " & SensorIDList(j)
-                rs = cmd.ExecuteResultSet(ResultSetOptions.Updatable)
+                cmd.ExecuteNonQuery()
             Next
         End Using
         objConn.Close()
@@ -423,7 +421,7 @@ Partial Public Class frmMain
             Else
                 ' "All" is selected before the lists are cleared. bsSensors.Filter is then emptied
                 ' so every sensor shows.
-                cbxSensors_SensortypeSelector.SelectedIndex = 0
+                If cbxSensors_SensortypeSelector.Items.Count > 0 Then cbxSensors_SensortypeSelector.SelectedIndex = 0
                 cbxSensors_SensortypeSelector.Enabled = False
                 cbxSensors_SerialnumberSelector.Enabled = False
                 cbxSensors_CustomerSelector.Enabled = False
@@ -580,6 +578,7 @@ Partial Public Class frmMain
             Using cmd As New SqlCeCommand
                 cmd.Connection = objConn
                 objConn.Open()
+                Try
                 cmd.CommandText = "SELECT No FROM Sensortypes WHERE Name = @Name"
                 cmd.Parameters.AddWithValue("@Name", Convert.ToString(cbxSensors_SensortypeSelector.SelectedItem))
                 rs = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
@@ -589,15 +588,18 @@ Partial Public Class frmMain
                     rs.ReadFirst()
                     Filterstring = "SensortypeID = " & rs.Item("No")
                 End If
+                rs.Close()
+                Finally
                 objConn.Close()
+                End Try
             End Using
         End If
 
         If cbxSensors_SerialnumberSelector.SelectedItem <> My.Resources.frmMainStrings.strAllSensors Then
             If Filterstring = "" Then
-                Filterstring = "Serialnumber = '" & cbxSensors_SerialnumberSelector.SelectedItem & "'"
+                Filterstring = "Serialnumber = '" & Convert.ToString(cbxSensors_SerialnumberSelector.SelectedItem).Replace("'", "''") & "'"
             Else
-                Filterstring += " AND Serialnumber= '" & cbxSensors_SerialnumberSelector.SelectedItem & "'"
+                Filterstring += " AND Serialnumber= '" & Convert.ToString(cbxSensors_SerialnumberSelector.SelectedItem).Replace("'", "''") & "'"
             End If
         End If
 
@@ -605,6 +607,7 @@ Partial Public Class frmMain
             Using cmd As New SqlCeCommand
                 cmd.Connection = objConn
                 objConn.Open()
+                Try
                 cmd.CommandText = "SELECT No FROM Customers WHERE Name = @Name"
                 cmd.Parameters.AddWithValue("@Name", Convert.ToString(cbxSensors_CustomerSelector.SelectedItem))
                 rs = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
@@ -618,7 +621,10 @@ Partial Public Class frmMain
                         Filterstring += " AND CustomerID = " & rs.Item("No")
                     End If
                 End If
+                rs.Close()
+                Finally
                 objConn.Close()
+                End Try
             End Using
         End If
 
