@@ -10,14 +10,16 @@ Partial Public Class frmMain
         ' Only user-flagged customer changes are saved. The same save, rebuild and restore order
         ' applies as for templates.
         If Not bChangeCustOfSensor Then Exit Sub
+        Dim iPosition As Integer = bsSensors.Position
         Try
-            Dim iPosition As Integer = bsSensors.Position
             SensorUpdate()
             bChangeCustOfSensor = False
             FillTreeView()
             bsSensors.Position = iPosition
         Catch ex As Exception
             bChangeCustOfSensor = False
+            bsSensors.Position = iPosition
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -39,8 +41,8 @@ Partial Public Class frmMain
         ' The button state above follows every selection change. Saving and the tree rebuild
         ' happen only after a user selection.
         If Not bChangeTempOfSensor Then Exit Sub
+        Dim iPosition As Integer = bsSensors.Position
         Try
-            Dim iPosition As Integer = bsSensors.Position
             SensorUpdate()
             ' The flag is cleared before FillTreeView, so selection changes raised while the tree
             ' rebuilds do not save again.
@@ -53,6 +55,8 @@ Partial Public Class frmMain
             ' The flag is also cleared on failure, so a later selection change made by binding
             ' does not save.
             bChangeTempOfSensor = False
+            bsSensors.Position = iPosition
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -70,23 +74,26 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SensorDataUpdate(Optional WithResponse As Boolean = False)
         Me.Cursor = Cursors.WaitCursor
-        Select Case True
-            Case (tcSensors.SelectedTab.Name = tpSensorsDetails.Name)
-                UpdateReferenceData()
+        Try
+            Select Case True
+                Case (tcSensors.SelectedTab.Name = tpSensorsDetails.Name)
+                    UpdateReferenceData()
 
-            Case (tcSensors.SelectedTab.Name = tpSensorsTrendChart.Name)
-                UpdateTrendChart()
+                Case (tcSensors.SelectedTab.Name = tpSensorsTrendChart.Name)
+                    UpdateTrendChart()
 
-            Case (tcSensors.SelectedTab.Name = tpSensorsFrequencyResponse.Name)
-                If WithResponse Then UpdateSensorResponse()
+                Case (tcSensors.SelectedTab.Name = tpSensorsFrequencyResponse.Name)
+                    If WithResponse Then UpdateSensorResponse()
 
-        End Select
-        Me.Cursor = Cursors.Default
+            End Select
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     ''' <summary>
     ''' Validate and EndEdit push pending control edits into the dataset. Without them, the adapters
-    ''' would not see those edits. Any save error is swallowed without a message.
+    ''' would not see those edits. Any save error is shown to the user in a message.
     ''' </summary>
     Friend Sub SensorUpdate()
         ' Update Database
@@ -102,7 +109,7 @@ Partial Public Class frmMain
             Me.taCalibrationSets.Update(Me.VC1xxCDBDataSet.CalibrationSet)
             Me.TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -126,16 +133,16 @@ Partial Public Class frmMain
 
         ' Each sensortype field that is NULL becomes -1, which CheckBorders and the frequency
         ' checks below read as "not set". If no sensortype row is found or reading it fails, these
-        ' keep their zero defaults instead of -1.
-        Dim decOPSetPoint As Decimal
-        Dim decRSASetPoint As Decimal
-        Dim decRSBSetPoint As Decimal
-        Dim iClassID As Integer
-        Dim iOPTolerance As Integer
-        Dim iRSATolerance As Integer
-        Dim iRSBTolerance As Integer
-        Dim iRSAFrequency As Integer
-        Dim iRSBFrequency As Integer
+        ' keep their -1 defaults.
+        Dim decOPSetPoint As Decimal = -1
+        Dim decRSASetPoint As Decimal = -1
+        Dim decRSBSetPoint As Decimal = -1
+        Dim iClassID As Integer = -1
+        Dim iOPTolerance As Integer = -1
+        Dim iRSATolerance As Integer = -1
+        Dim iRSBTolerance As Integer = -1
+        Dim iRSAFrequency As Integer = -1
+        Dim iRSBFrequency As Integer = -1
 
         Try
             cmd1.Connection = cnn1
@@ -144,7 +151,14 @@ Partial Public Class frmMain
             cmd1.CommandText = "SELECT * FROM Sensors WHERE No = @SensorNo"
             cmd1.Parameters.AddWithValue("@SensorNo", txtSensorsNo.Text)
             rsSensor = cmd1.ExecuteResultSet(SqlServerCe.ResultSetOptions.Scrollable)
-            rsSensor.ReadFirst()
+            If Not rsSensor.ReadFirst() Then
+                txtSensorsAxis.Text = ""
+                txtSensorsSensortype.Text = ""
+                txtSensorsLastOP.Text = ""
+                txtSensorsRefSensA.Text = ""
+                txtSensorsRefSensB.Text = ""
+                Exit Sub
+            End If
 
             Try
                 cmd1.Parameters.Clear()
@@ -319,14 +333,18 @@ Partial Public Class frmMain
             rsSensor.Close()
 
         Finally
+            If rsSensortype IsNot Nothing Then
+                rsSensortype.Close()
+            End If
+            If rsSensor IsNot Nothing Then
+                rsSensor.Close()
+            End If
             If cmd1 IsNot Nothing Then
                 cmd1.Dispose()
             End If
+            cnn1.Close()
+            cnn1.Dispose()
         End Try
-
-        rsSensor.Close()
-        cnn1.Close()
-        cnn1.Dispose()
 
     End Sub
 
