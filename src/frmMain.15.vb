@@ -261,6 +261,8 @@ Partial Public Class frmMain
                         If intFreqB = -1 Then
                             msccSensorsTrend.Series(2).Enabled = False
                         Else
+                            rstMTrends.Close()
+
                             'Prendo le osservazioni della costante di taratura
                             cmdReader.CommandText = "SELECT * FROM Measurements WHERE MeasuringTypeID = 1 AND SensorID = @SensorNo AND Frequency = " & intFreqB & " ORDER BY Date"
                             rstMTrends = cmdReader.ExecuteResultSet(ResultSetOptions.Scrollable)
@@ -291,6 +293,8 @@ Partial Public Class frmMain
                         msccSensorsTrend.Series(1).Enabled = False
                         msccSensorsTrend.Series(2).Enabled = False
                     Else
+                        rstMTrends.Close()
+
                         'Prendo le osservazioni della costante di taratura
                         cmdReader.CommandText = "SELECT * FROM Measurements WHERE MeasuringTypeID = 1 AND SensorID = @SensorNo AND Frequency = " & intFreqB & " ORDER BY Date"
                         rstMTrends = cmdReader.ExecuteResultSet(ResultSetOptions.Scrollable)
@@ -373,6 +377,8 @@ Partial Public Class frmMain
                         'Leggo le osservazioni
                         rstMTrends.ReadFirst()
 
+                        strUnit = rstMTrends("Unit")
+
                         Do
                             If Not DBNull.Value.Equals(rstMTrends.Item("Date")) Then
                                 msccSensorsTrend.Series(0).Points.AddXY(rstMTrends.Item("Date"), rstMTrends.Item("Measurement"))
@@ -387,6 +393,8 @@ Partial Public Class frmMain
                             msccSensorsTrend.Series(1).Enabled = False
                             msccSensorsTrend.Series(2).Enabled = False
                         Else
+                            rstMTrends.Close()
+
                             'Prendo le osservazioni della costante di taratura
                             cmdReader.CommandText = "SELECT * FROM Measurements WHERE MeasuringTypeID = 1 AND SensorID = @SensorNo AND Frequency = " & intFreqB & " ORDER BY Date"
                             rstMTrends = cmdReader.ExecuteResultSet(ResultSetOptions.Scrollable)
