@@ -98,9 +98,10 @@ Partial Public Class frmMain
                 ' 20*Log10(0.5) = -6.02 dB, or (0.5 - 1) * 100 = -50 %.
                 Dim decMeasurementResult As Decimal = 1
                 Dim strYAxisTitle As String = ""
-                Dim msReader As SqlCeResultSet
+                Dim msReader As SqlCeResultSet = Nothing
 
                 Dim msConnection As New System.Data.SqlServerCe.SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
+                Try
                 Using msCommand As New System.Data.SqlServerCe.SqlCeCommand
                     msCommand.Connection = msConnection
                     msConnection.Open()
@@ -159,7 +160,7 @@ Partial Public Class frmMain
                         ' The three borders are reset to 0 whenever the sensor type, its row or a
                         ' column is missing. Otherwise values from the previously shown sensor
                         ' would remain.
-                        If Not System.DBNull.Value.Equals(rowSensors.SensortypeID) Then
+                        If Not System.DBNull.Value.Equals(rowSensors("SensortypeID")) Then
                             msCommand.CommandText = "SELECT * FROM Sensortypes WHERE No = " & rowSensors.SensortypeID
                             msReader = msCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Scrollable)
 
@@ -202,7 +203,7 @@ Partial Public Class frmMain
                             bseCurrent = CType(bsSensors.Current, DataRowView)
                             rowSensors = bseCurrent.Row
 
-                            If Not System.DBNull.Value.Equals(rowSensors.SensortypeID) Then
+                            If Not System.DBNull.Value.Equals(rowSensors("SensortypeID")) Then
                                 msCommand.CommandText = "SELECT * FROM Sensortypes WHERE No = " & rowSensors.SensortypeID
                                 msReader = msCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Scrollable)
 
@@ -277,6 +278,10 @@ Partial Public Class frmMain
                 msConnection.Close()
                 msConnection.Dispose()
                 msReader.Dispose()
+                Finally
+                    If msReader IsNot Nothing Then msReader.Dispose()
+                    msConnection.Dispose()
+                End Try
 
                 'Set the chart axes titles.
                 Dim Font As New Drawing.Font("Arial", 9, FontStyle.Bold)
