@@ -119,6 +119,7 @@ Partial Public Class frmMain
         Dim bIEPE As Boolean = False
         Dim intLastFGNo As Integer
 
+        Using connVC1xx
         Using cmdVC1xx
 
             cmdVC1xx.Connection = connVC1xx
@@ -297,6 +298,7 @@ Partial Public Class frmMain
 
                 ' // Disconnect from DB connection
                 connVC1xx.Close()
+                frmNewSensor.Dispose()
 
                 ' An unknown sensor type ends the start here, before any command is sent or the
                 ' dialog opens.
@@ -420,6 +422,7 @@ Partial Public Class frmMain
                 ' // Disconnect from DB connection
                 rdrVC1xx.Close()
                 connVC1xx.Close()
+                frmNewSensor.Dispose()
 
                 ' An unknown template also ends the start before sending anything.
                 Exit Sub
@@ -432,6 +435,7 @@ Partial Public Class frmMain
         rdrVC1xx.Close()
         connVC1xx.Close()
         connVC1xx.Dispose()
+        End Using
 
         ' Enabling only the template flow group makes the dialog run as a template measurement,
         ' not as adding a sensor.
