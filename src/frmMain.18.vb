@@ -128,9 +128,8 @@ Partial Public Class frmMain
                         Dim resultsetCalibrationSet As SqlCeResultSet = command.ExecuteResultSet(ResultSetOptions.Insensitive)
                         If resultsetCalibrationSet.HasRows Then
                             resultsetCalibrationSet.ReadFirst()
-                            ' Only the single-axis path reads the set's date. In the triaxial path
-                            ' dtmCalibrationDate stays Now, and that date goes into the report
-                            ' name.
+                            ' The set's date goes into the report name. In the triaxial path the
+                            ' last axis with a calibration set wins.
                             dtmCalibrationDate = CType(resultsetCalibrationSet("Date"), Date)
                         End If
                         resultsetCalibrationSet.Close()
@@ -214,6 +213,16 @@ Partial Public Class frmMain
                                 strSensorsZ += resultsetCalibrationSet("Measurement") & "|"
                             Else
                                 strSensorsZ = strSensorsZ & "0|"
+                            End If
+                            resultsetCalibrationSet.Close()
+
+                            'Calibrationset zur Sensor Id
+                            command.CommandText = "SELECT * FROM CalibrationSet WHERE No = " & shortLastCalibrationSetID
+
+                            resultsetCalibrationSet = command.ExecuteResultSet(ResultSetOptions.Insensitive)
+                            If resultsetCalibrationSet.HasRows Then
+                                resultsetCalibrationSet.ReadFirst()
+                                dtmCalibrationDate = CType(resultsetCalibrationSet("Date"), Date)
                             End If
                             resultsetCalibrationSet.Close()
 
