@@ -10,7 +10,11 @@ Partial Public Class frmMain
     ''' the bound data.
     ''' </summary>
     Private Sub ClearDeadSweeps()
-        Dim conn As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
+        ' Pending grid edits are committed and saved first so the reload after the deletes keeps them.
+        bsSensortypesFrequencyResponses.EndEdit()
+        bsSensors_FrequencyResponses.EndEdit()
+        TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)
+        Using conn As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
         Dim rsResponses, rsCount As SqlCeResultSet
         Using cmd As New SqlCeCommand()
             cmd.Connection = conn
@@ -19,6 +23,7 @@ Partial Public Class frmMain
             ' Scrollable lets ReadFirst position on the first row; Read then advances until it
             ' returns False.
             rsResponses = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
+            Using rsResponses
             If rsResponses.HasRows Then
                 rsResponses.ReadFirst()
                 Do
@@ -31,25 +36,26 @@ Partial Public Class frmMain
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@id", responseNo)
                     rsCount = cmd.ExecuteResultSet(ResultSetOptions.Scrollable)
+                    Using rsCount
                     rsCount.ReadFirst()
                     measurementCount = CInt(rsCount(0))
                     If measurementCount = 0 Then
                         cmd.CommandText = "DELETE FROM FrequencyResponses WHERE No = @id"
                         cmd.Parameters.Clear()
                         cmd.Parameters.AddWithValue("@id", rsResponses("No"))
-                        cmd.ExecuteResultSet(ResultSetOptions.Updatable)
+                        cmd.ExecuteResultSet(ResultSetOptions.Updatable).Dispose()
                     End If
                     rsCount.Close()
+                    End Using
                 Loop While rsResponses.Read()
             End If
             rsResponses.Close()
+            End Using
         End Using
         rsResponses.Dispose()
         conn.Close()
         conn.Dispose()
-        ' Pending grid edits are committed first so UpdateAll includes them.
-        bsSensortypesFrequencyResponses.EndEdit()
-        bsSensors_FrequencyResponses.EndEdit()
+        End Using
         ' Reloading after the deletes stops the bound table from still holding the removed sweeps
         ' when UpdateAll saves it.
         taFrequencyResponses.Fill(Me.VC1xxCDBDataSet.FrequencyResponses)
