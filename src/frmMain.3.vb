@@ -190,12 +190,13 @@ Partial Public Class frmMain
 
         Dim sqlconC As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
         Dim strSQL As String
-        Dim rsTable As SqlCeResultSet
+        Dim rsTable As SqlCeResultSet = Nothing
         Dim intTemp As Integer
 
         '
         'Create empty tables, if necessary
         '
+        Try
         Using sqlcomC As New SqlCeCommand
             sqlcomC.Connection = sqlconC
             sqlconC.Open()
@@ -278,9 +279,11 @@ Partial Public Class frmMain
             rsTable.Close()
         End Using
 
-        rsTable.Dispose()
-        sqlconC.Close()
-        sqlconC.Dispose()
+        Finally
+            If rsTable IsNot Nothing Then rsTable.Dispose()
+            sqlconC.Close()
+            sqlconC.Dispose()
+        End Try
     End Sub
 
     Private Sub ProcessControls(ByVal ctrls As Control.ControlCollection)
@@ -338,6 +341,8 @@ Partial Public Class frmMain
                     If frmInputPW.ShowDialog = DialogResult.OK Then
                         PWEnteredRe = frmInputPW.Value
                     End If
+                    frmInputPW.Dispose()
+                Else
                     frmInputPW.Dispose()
                 End If
 
@@ -447,6 +452,7 @@ Partial Public Class frmMain
                 Loop While rsdata.Read
             End If
 
+            rsdata.Close()
             strSQL = "SELECT DISTINCT Description FROM Sensortypes"
             sqlcommC.CommandText = strSQL
             rsdata = sqlcommC.ExecuteResultSet(ResultSetOptions.Scrollable)
