@@ -78,8 +78,9 @@ Partial Public Class frmMain
 
             Case myTextbox.Name = txtSensortypeNo.Name
                 ' Each keystroke in the number box refilters the frequency responses to the sensor
-                ' type whose ID is typed, using the raw text as the value.
-                bsSensortypesFrequencyResponses.Filter = "SensortypeID = " & myTextbox.Text
+                ' type whose ID is typed, when the text is a whole number.
+                Dim lSensortypeID As Long
+                If Long.TryParse(myTextbox.Text, lSensortypeID) Then bsSensortypesFrequencyResponses.Filter = "SensortypeID = " & lSensortypeID
                 ' Under Mono the response combo's binding is pushed before this box's, so the refilter
                 ' drops the stored response it has just selected: it is read again, and the chart follows.
                 cbxSensortypesReferenceResponse.DataBindings(0).ReadValue()
