@@ -205,6 +205,7 @@ Partial Public Class frmMain
         frmSettingsObj.bAdmin = bAdmin
         frmSettingsObj.tcSettings.SelectedIndex = Page
         Dim result As DialogResult = frmSettingsObj.ShowDialog
+        frmSettingsObj.Dispose()
         If bCloseImmediatly Then Close()
     End Sub
 
@@ -370,19 +371,18 @@ Partial Public Class frmMain
                 msccSensortypes_FrequencyResponse.Titles(0).Text = txtSensortypesName.Text & " " & My.Resources.strReference & "-" & My.Resources.strResponse
                 msccSensortypes_FrequencyResponse.Titles(0).Visible = True
                 chart = msccSensortypes_FrequencyResponse
-                strFilename = msccSensortypes_FrequencyResponse.Titles(0).Text.Replace(" ", "_")
+                strFilename = String.Join("_", msccSensortypes_FrequencyResponse.Titles(0).Text.Replace(" ", "_").Split(System.IO.Path.GetInvalidFileNameChars()))
 
             Case msccSensorsTrend.Visible
                 chart = msccSensorsTrend
-                strFilename = msccSensorsTrend.Titles(0).Text.Replace(" ", "_")
+                strFilename = String.Join("_", msccSensorsTrend.Titles(0).Text.Replace(" ", "_").Split(System.IO.Path.GetInvalidFileNameChars()))
 
             Case msccSensorsResponse.Visible
                 msccSensorsResponse.Titles(0).Text = cbxSensorsFrequencyResponses.Text
                 msccSensorsResponse.Titles(0).Visible = True
                 chart = msccSensorsResponse
-                ' For example, "Resp 1.5 kHz" becomes "Resp_1_5_kHz". Only the device sweep name
-                ' also has slashes replaced.
-                strFilename = cbxSensorsFrequencyResponses.Text.Replace(" ", "_").Replace(".", "_")
+                ' For example, "Resp 1.5 kHz" becomes "Resp_1_5_kHz".
+                strFilename = String.Join("_", cbxSensorsFrequencyResponses.Text.Replace(" ", "_").Replace(".", "_").Split(System.IO.Path.GetInvalidFileNameChars()))
 
             Case msccDevicesSweep.Visible
                 Dim frmActionObj As New frmInputBox(My.Resources.frmMainStrings.strChartName, 100, False, "", "")
