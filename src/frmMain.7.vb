@@ -78,10 +78,11 @@ Partial Public Class frmMain
         Encoding = System.Text.Encoding.GetEncoding(1252)
         Try
             ' Passing False overwrites an existing file instead of appending to it.
-            Dim Stream As New System.IO.StreamWriter(Filename, False, Encoding)
-            Stream.Write(Content)
-            Stream.Close()
+            Using Stream As New System.IO.StreamWriter(Filename, False, Encoding)
+                Stream.Write(Content)
+            End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -136,9 +137,9 @@ Partial Public Class frmMain
                 Case "10 %"
                     value = 0.1
                 Case "3 dB"
-                    ' This is the amplitude ratio for the labelled dB value, 10^(dB/20). In this
-                    ' branch it is used as a relative tolerance on FirstValue.
-                    value = 1.4125375446227544
+                    ' This is the amplitude ratio for the labelled dB value, 10^(dB/20), minus one.
+                    ' In this branch it is used as a relative tolerance on FirstValue.
+                    value = 0.41253754462275443
                 Case "10 dB"
                     value = 3.1622776601683795
                 Case "20 dB"
@@ -203,6 +204,16 @@ Partial Public Class frmMain
                 Select Case True
                     Case intF5 = 0 And intF10 = 0 And intF3dB = 0
                         DrawLinearFrequencyRangeZone = False
+                    ' Only intF10 is set: the ±10 % band ends at intF10.
+                    Case intF5 = 0 And intF3dB = 0
+                        .Series(0).Points.AddXY(FrequencyAxleX1, pcLw2, pcUp2)
+                        .Series(0).Points.AddXY(intF10, pcLw2, pcUp2)
+                        DrawLinearFrequencyRangeZone = True
+                    ' Only intF3dB is set: the ±3 dB band ends at intF3dB.
+                    Case intF5 = 0 And intF10 = 0
+                        .Series(0).Points.AddXY(FrequencyAxleX1, dbLw1, dbUp1)
+                        .Series(0).Points.AddXY(intF3dB, dbLw1, dbUp1)
+                        DrawLinearFrequencyRangeZone = True
                     Case intF3dB = 0
                         'Es wurden die kritischsten Grenzen angezeigt:
                         If intF5 > intF10 Then 'die Eingabe war fehlerhaft. 
