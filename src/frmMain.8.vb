@@ -179,7 +179,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub UpperLimitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpperLimitToolStripMenuItem.Click
-        Dim InputForm As New frmInputBox(My.Resources.frmMainStrings.strInputUpperBorder, 20, False, "", "")
+        Using InputForm As New frmInputBox(My.Resources.frmMainStrings.strInputUpperBorder, 20, False, "", "")
 
         If InputForm.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
@@ -198,10 +198,11 @@ Partial Public Class frmMain
         Catch ex As Exception
 
         End Try
+        End Using
     End Sub
 
     Private Sub LowerLimitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LowerLimitToolStripMenuItem.Click
-        Dim InputForm As New frmInputBox(My.Resources.frmMainStrings.strInputLowerBorder, 20, False, "", "")
+        Using InputForm As New frmInputBox(My.Resources.frmMainStrings.strInputLowerBorder, 20, False, "", "")
 
         If InputForm.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
@@ -220,6 +221,7 @@ Partial Public Class frmMain
         Catch ex As Exception
 
         End Try
+        End Using
     End Sub
 
     ''' <summary>
@@ -242,7 +244,7 @@ Partial Public Class frmMain
             Case dblMaxRangeLength >= 1
 
                 MaxValue = Math.Truncate(MaxValue) + 1
-                MinValue = Math.Truncate(MinValue)
+                MinValue = Math.Floor(MinValue)
 
             Case dblMaxRangeLength >= 0.1
 
@@ -306,7 +308,7 @@ Partial Public Class frmMain
                 If UpperBorder Then
                     Return Math.Truncate(Maximum) + 1
                 Else
-                    Return Math.Truncate(Minimum)
+                    Return Math.Floor(Minimum)
                 End If
 
             Case dblMaxRangeLength >= 0.1
@@ -511,7 +513,7 @@ Partial Public Class frmMain
         dgvSensors.DataSource = bsSensors
         FillTreeView()
 
-        bsSensors.Position = intSensorsIndex - 1
+        bsSensors.Position = intSensorsIndex
 
         Me.Cursor = Cursors.Default
         cmsSensors.Close()
@@ -523,7 +525,8 @@ Partial Public Class frmMain
     Private Sub tscbxSensorsNewSensortype_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tscbxSensorsNewSensortype.SelectedIndexChanged
         Me.Cursor = Cursors.WaitCursor
 
-        Dim intCurrentSensorsIndex As Integer = bsSensors.Position
+        ' The grid is sorted by sensortype, so the changed sensor is found again by its No.
+        Dim intCurrentSensorNo As Integer = CInt(CType(bsSensors.Current, DataRowView)("No"))
 
         ' Finds IDs of SelectedSensors
         Dim intSensors() As Integer
@@ -559,7 +562,7 @@ Partial Public Class frmMain
         dgvSensors.DataSource = bsSensors
         FillTreeView()
 
-        bsSensors.Position = intCurrentSensorsIndex - 1
+        bsSensors.Position = bsSensors.Find("No", intCurrentSensorNo)
 
         Me.Cursor = Cursors.Default
         cmsSensors.Close()
