@@ -17,7 +17,7 @@ Partial Public Class frmMain
 
         Dim intTemp As Integer
         Dim dtmReference As Decimal
-        Dim fnFont As Font
+        Static fnFont As Font
         Dim strYAxisTitle As String = ""
         Dim intCounter As Integer
         Dim sngMaximum As Double
@@ -76,7 +76,7 @@ Partial Public Class frmMain
         Next
 
         'Set the properties of the x axis. In this case the font of the title.
-        fnFont = New Font("Arial", 9, FontStyle.Bold)
+        If fnFont Is Nothing Then fnFont = New Font("Arial", 9, FontStyle.Bold)
 
         ' Axis settings, titles and legends are applied only while the chart is enabled. The
         ' points above are added either way.
