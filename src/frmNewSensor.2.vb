@@ -49,7 +49,9 @@ Partial Public Class frmNewSensor
         frmMain.Enabled = True
 
         ' The stored index must be valid for the loaded template list.
-        Me.cbxTemplate.SelectedIndex = My.Settings.LastTemplateOnNewSensor
+        If My.Settings.LastTemplateOnNewSensor < Me.cbxTemplate.Items.Count Then
+            Me.cbxTemplate.SelectedIndex = My.Settings.LastTemplateOnNewSensor
+        End If
 
         txtComment.Text = My.Settings.LastSensorComment
         txtMeasurementComment.Text = My.Settings.LastMeasurementComment
@@ -319,6 +321,9 @@ Partial Public Class frmNewSensor
                         bKeinTemplate = True
                         MessageBox.Show(My.Resources.frmNewSensorStrings.strChooseTemplate, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         blAddSensor = False
+                        mReader.Close()
+                        dbConnection.Close()
+                        dbConnection.Dispose()
                         Return blAddSensor
                     End If
 
@@ -339,6 +344,7 @@ Partial Public Class frmNewSensor
 
             ''Check if Sensor is triaxial
             dbCommand.CommandText = "SELECT Triaxial FROM Sensortypes WHERE No = " & cbxSensortyp.SelectedValue
+            mReader.Close()
             mReader = dbCommand.ExecuteResultSet(ResultSetOptions.Scrollable)
             mReader.ReadFirst()
             Dim blTriaxial As Boolean = mReader.Item(0)
@@ -365,6 +371,7 @@ Partial Public Class frmNewSensor
                     ' Each axis is counted separately, so a repeated run inserts only the axis
                     ' rows that are missing.
                     dbCommand.CommandText = "SELECT COUNT(*) FROM Sensors WHERE SensortypeID = " & cbxSensortyp.SelectedValue & " AND Serialnumber = '" & strSerialnumberSql & "' AND AxisID = 0"
+                    mReader.Close()
                     mReader = dbCommand.ExecuteResultSet(ResultSetOptions.Scrollable)
                     mReader.ReadFirst()
                     mExistCounter = mReader(0)
@@ -374,6 +381,7 @@ Partial Public Class frmNewSensor
                     End If
 
                     dbCommand.CommandText = "SELECT COUNT(*) FROM Sensors WHERE SensortypeID = " & cbxSensortyp.SelectedValue & " AND Serialnumber = '" & strSerialnumberSql & "' AND AxisID = 1"
+                    mReader.Close()
                     mReader = dbCommand.ExecuteResultSet(ResultSetOptions.Scrollable)
                     mReader.ReadFirst()
                     mExistCounter = mReader(0)
@@ -382,6 +390,7 @@ Partial Public Class frmNewSensor
                         dbCommand.ExecuteResultSet(ResultSetOptions.Updatable)
                     End If
                     dbCommand.CommandText = "SELECT COUNT(*) FROM Sensors WHERE SensortypeID = " & cbxSensortyp.SelectedValue & " AND Serialnumber = '" & strSerialnumberSql & "' AND AxisID = 2"
+                    mReader.Close()
                     mReader = dbCommand.ExecuteResultSet(ResultSetOptions.Scrollable)
                     mReader.ReadFirst()
                     mExistCounter = mReader(0)
