@@ -47,6 +47,7 @@ Partial Public Class frmNewSensor
             lblFF.Enabled = False
             'get serialnumber information
             conTemp = New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
+            Try
             Using SqlCommand As New SqlCeCommand
                 With SqlCommand
                     .Connection = conTemp
@@ -366,9 +367,11 @@ Partial Public Class frmNewSensor
                     End If
                 End With
             End Using
-            resSetCommand.Close()
+            Finally
+            If resSetCommand IsNot Nothing Then resSetCommand.Close()
             conTemp.Close()
             conTemp.Dispose()
+            End Try
             ' Enabling gbTemplateFlow raises gbTemplateFlow_EnabledChanged, which reads
             ' strSensortype, strSerialnumber, bySensoraxis, the strLast* texts, bIEPE, bSweep and
             ' bFixed, so this must stay after everything above has been loaded.
