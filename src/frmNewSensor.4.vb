@@ -734,7 +734,7 @@ Partial Public Class frmNewSensor
                     ' Without a sweep in the template, the fixed-frequency results are used as the
                     ' sweep data.
                     If Not bSweep Then
-                        SweepFrequencies = FixedFrequencies
+                        SweepFrequencies = MeasuredFixedFrequencies
                         SweepSensitivities = FixedSensitivities
                     End If
 
@@ -779,6 +779,7 @@ Partial Public Class frmNewSensor
         ' The timers are stopped first, so no tick can restart acquisition after it is stopped
         ' below.
         tWarmup.Stop()
+        tWait.Stop()
         tTemplate.Stop()
         ' frmMain's buttons toggle, so they are clicked only while their text shows a stop action.
         If frmMain.btnAquisision.Text = My.Resources.frmMainStrings.strStopAcquistion Then frmMain.btnAquisision.PerformClick()
