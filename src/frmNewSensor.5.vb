@@ -84,8 +84,9 @@ Partial Public Class frmNewSensor
 #End Region
 
         Dim SensorSQLConnection As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
-        Dim SensorSQLReader As SqlCeResultSet
+        Dim SensorSQLReader As SqlCeResultSet = Nothing
 
+        Try
         Using SensorSQLCommand As New SqlCeCommand
             SensorSQLCommand.Connection = SensorSQLConnection
 
@@ -230,7 +231,7 @@ Partial Public Class frmNewSensor
             End If
 
             ' Writing Ref1 to database
-            If Not (intRF1 = 0) AndAlso (bRef1_OK Or bForceSaving) Then
+            If bReferencePoints AndAlso Not (intRF1 = 0) AndAlso (bRef1_OK Or bForceSaving) Then
 
                 strMeasurement = decRef1.ToString.Replace(",", ".")
                 strMeasurementDev = decRef1Dev.ToString.Replace(",", ".")
@@ -258,7 +259,7 @@ Partial Public Class frmNewSensor
 
             End If
             ' Writing Ref2 to database
-            If Not (intRF2 = 0) AndAlso (bRef2_Ok Or bForceSaving) Then
+            If bReferencePoints AndAlso Not (intRF2 = 0) AndAlso (bRef2_Ok Or bForceSaving) Then
 
                 strMeasurement = decRef2.ToString.Replace(",", ".")
                 strMeasurementDev = decRef2Dev.ToString.Replace(",", ".")
@@ -402,11 +403,13 @@ Partial Public Class frmNewSensor
             End If
 
         End Using
+        Finally
         ' The reader still holds the last result set opened above, so it is disposed after the
         ' command.
-        SensorSQLReader.Dispose()
+        If SensorSQLReader IsNot Nothing Then SensorSQLReader.Dispose()
         SensorSQLConnection.Close()
         SensorSQLConnection.Dispose()
+        End Try
 
         ' Enabling Charts
         frmMain.cmsCharts.Enabled = True
