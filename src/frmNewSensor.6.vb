@@ -292,6 +292,14 @@ Partial Public Class frmNewSensor
                 ' or intF5.
                 Case (intF5 = 0) And (intF10 = 0) And (intF3dB = 0)
                     Return False
+                ' Only intF10 is set: band of ±10 % ends at intF10.
+                Case (intF5 = 0) And (intF3dB = 0)
+                    MSChart.Series(0).Points.AddXY(F0dB, d10n, d10p)
+                    MSChart.Series(0).Points.AddXY(intF10, d10n, d10p)
+                ' Only intF3dB is set: band of ±3 dB ends at intF3dB.
+                Case (intF5 = 0) And (intF10 = 0)
+                    MSChart.Series(0).Points.AddXY(F0dB, d3dBn, d3dBp)
+                    MSChart.Series(0).Points.AddXY(intF3dB, d3dBn, d3dBp)
                 ' Band steps from ±5 % at intF5 to ±10 % and ends at intF10.
                 Case intF3dB = 0
                     If Not intF5 <= intF10 Then Return False 'abort if the frequencies are not in increasing order'
@@ -371,7 +379,7 @@ Partial Public Class frmNewSensor
                 Case Limitstring = "10 %"
                     value = 0.1
                 Case Limitstring = "3 dB" 'g(3dB) = 1 / sqrt(2) =  0.7071067811865475244008443621049 = Sens_0 * (Y_3dB/100+1) = Sens_0 + Sens_0*Y_3dB/100'
-                    value = 1.4125375446227544
+                    value = 0.4125375446227544
                 Case Limitstring = "10 dB" 'g(10 dB) = 1 / sqrt(10) =  0.31622776601683795 = Sens_0 + Sens_0*Y_10dB/100'
                     value = 3.1622776601683795
                 Case Limitstring = "20 dB" 'g(20 dB) = 1 / sqrt(100) = 0.1 = Sens_0 + Sens_0*Y_20dB/100'
@@ -427,7 +435,7 @@ Partial Public Class frmNewSensor
         UpdateFrequencyResponse(rbDisplaySweep.Checked)
     End Sub
     Private Sub btnUpperLimit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpperLimit.Click
-        Dim inputbox As New frmInputBox(My.Resources.frmMainStrings.strInputUpperBorder, 20, False, "", "")
+        Using inputbox As New frmInputBox(My.Resources.frmMainStrings.strInputUpperBorder, 20, False, "", "")
         If inputbox.ShowDialog = DialogResult.Cancel Then
             Exit Sub
         Else
@@ -441,9 +449,10 @@ Partial Public Class frmNewSensor
 
             End Try
         End If
+        End Using
     End Sub
     Private Sub btnLowerLimit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLowerLimit.Click
-        Dim inputbox As New frmInputBox(My.Resources.frmMainStrings.strInputLowerBorder, 20, False, "", "")
+        Using inputbox As New frmInputBox(My.Resources.frmMainStrings.strInputLowerBorder, 20, False, "", "")
         If inputbox.ShowDialog = DialogResult.Cancel Then
             Exit Sub
         Else
@@ -456,6 +465,7 @@ Partial Public Class frmNewSensor
 
             End Try
         End If
+        End Using
     End Sub
     Private Sub gbSweep_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles gbSweep.EnabledChanged
         ' The chart stays hidden until UpdateFrequencyResponse runs again with data.
