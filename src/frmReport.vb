@@ -16,7 +16,9 @@ Public Class frmReport
             Point.X += (.Width + 10)
         End With
         Me.Location = Point
-        TabTarget = Me.CreateGraphics().MeasureString(" x", tcReport.Font)
+        Using g As Graphics = Me.CreateGraphics()
+            TabTarget = g.MeasureString(" x", tcReport.Font)
+        End Using
     End Sub
 
     Private Sub tcReport_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tcReport.MouseMove
