@@ -209,6 +209,7 @@ Public Class frmSearch
         ' Clearing the columns also removes the last search's button column. Otherwise each search
         ' would add another one.
         dgvSearchResult.Columns.Clear()
+        If cers IsNot Nothing Then cers.Dispose()
 
         Dim sqlstatement As String = ""
         ' LIKE treats '*' as a literal, so the user's '*' becomes the SQL wildcard '%'. For
@@ -303,7 +304,7 @@ Public Class frmSearch
                 ' into the SQL itself.
                 .Parameters.AddWithValue("@search", searchstring)
                 ' This result set is not closed here because the grid reads from it while bound.
-                ' It is closed in FormClosed.
+                ' It is closed by the next search or in FormClosed.
                 cers = .ExecuteResultSet(ResultSetOptions.Scrollable)
 
                 ' Connect to DataBinding
