@@ -704,6 +704,7 @@ Public Class frmSelection
             'Protokolltyp Einzelprotokoll
             'Verbindung mit der Datenbank herstellen
             connMultiVC1 = New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
+            Try
             ' Reference frequencies come from the selected sensortype, which is the same for every
             ' selected item. Values set once therefore apply to all reports in this run. A stored
             ' value outside the Int16 range throws on conversion.
@@ -816,6 +817,7 @@ Public Class frmSelection
                                 ' "|" in the same order as strSensors, with "0" when a set or
                                 ' measurement is missing, so positions stay aligned.
                                 Do
+                                    intSensorNo = -1
                                     Dim se As VC1xxCDBDataSet.SensorsRow
                                     se = dsVC1xx.Sensors.NewRow
                                     se.No = rsVC1xxCDB("No")
@@ -836,6 +838,13 @@ Public Class frmSelection
                                     End If
                                     dsVC1xx.Sensors.Rows.Add(se)
                                     If intSensorNo <> -1 Then
+                                        cmdMain.CommandText = "SELECT * FROM CalibrationSet WHERE No = " & intSensorNo
+                                        rsCalibrationSet = cmdMain.ExecuteResultSet(ResultSetOptions.Updatable)
+                                        If rsCalibrationSet.HasRows Then
+                                            rsCalibrationSet.ReadFirst()
+                                            dtmCalibrationDate = rsCalibrationSet("Date")
+                                        End If
+                                        rsCalibrationSet.Close()
                                         cmdMain.CommandText = "SELECT * FROM Measurements WHERE CalibrationSetID = " & intSensorNo & " AND MeasuringTypeID = 2 ORDER BY Frequency"
                                         rsCalibrationSet = cmdMain.ExecuteResultSet(ResultSetOptions.Updatable)
                                         If rsCalibrationSet.HasRows Then
@@ -1368,6 +1377,9 @@ Public Class frmSelection
                 connMultiVC1.Dispose()
 #End Region
             End If
+            Finally
+                connMultiVC1.Dispose()
+            End Try
         Else
             'Protokolltyp Sammelprotokoll
             Dim connGroupProt As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
@@ -1778,6 +1790,7 @@ Public Class frmSelection
         ev.Graphics.FillRectangle(Brushes.White, adjustedRect)
         ' Draw the report content
         ev.Graphics.DrawImage(pageImage, adjustedRect)
+        pageImage.Dispose()
         ' Prepare for the next page. Make sure we haven't hit the end.
         m_currentPageIndex += 1
         ' Printing stops after the last page stream. With 3 streams the handler runs for index 0,
