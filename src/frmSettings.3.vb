@@ -32,7 +32,7 @@ Partial Public Class frmSettings
             obReader = New BinaryReader(ofdSettings.OpenFile)
 
 
-            objBild = obReader.ReadBytes(ofdSettings.OpenFile.Length)
+            objBild = obReader.ReadBytes(obReader.BaseStream.Length)
 
             ' store the byte array to the database 
             ofdSettings.OpenFile.Close()
@@ -120,10 +120,12 @@ Partial Public Class frmSettings
                     End If
                 Else
                     ' nothing to do, just leave the sub because of the user cancel request
+                    TopMost = True
                     Exit Sub
                 End If
             Else
                 ' nothing to do, just leave the sub because of the user cancel request
+                TopMost = True
                 Exit Sub
             End If
         Else
@@ -161,10 +163,12 @@ Partial Public Class frmSettings
                             End If
                         Else
                             ' nothing to do, just leave the sub because of the user cancel request
+                            TopMost = True
                             Exit Sub
                         End If
                     Else
                         ' nothing to do, just leave the sub because of the user cancel request
+                        TopMost = True
                         Exit Sub
                     End If
                 Else
@@ -174,6 +178,7 @@ Partial Public Class frmSettings
                 End If
             Else
                 ' nothing to do, just leave the sub because of the user cancel request
+                TopMost = True
                 Exit Sub
             End If
         End If
@@ -229,7 +234,7 @@ Partial Public Class frmSettings
             Me.taUsers.Update(Me.VC1xxCDBDataSet.Users)
             Me.TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
@@ -347,7 +352,7 @@ Partial Public Class frmSettings
             Me.taMountings.Update(Me.VC1xxCDBDataSet.Mountings)
             Me.TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
