@@ -62,4 +62,10 @@ Public Class frmShakerCalibration
 
     End Sub
 
+    Private Sub frmShakerCalibration_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+
+        RemoveHandler VC1xx.VC1XXDataChanged, AddressOf CalibrationReady
+
+    End Sub
+
 End Class
