@@ -538,7 +538,7 @@ Partial Public Class frmSettings
                 Me.taTemplates.Update(Me.VC1xxCDBDataSet.Templates)
                 Me.TableAdapterManager.UpdateAll(Me.VC1xxCDBDataSet)
             Catch ex As Exception
-
+                MessageBox.Show(Me, ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
