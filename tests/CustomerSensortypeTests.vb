@@ -305,6 +305,15 @@ Public Class CustomerSensortypeTests
             Assert.NotEqual(0.0, type("Unit"))
             Assert.Equal(10.2 * 9.80665, type("ReferenceSensitivityA"), 3)
             Assert.Equal(converted, perG(), 6)
+            ' A velocity type's sensitivity, in mV/(mm/s), does not depend on the unit box.
+            f.cbxClassID.SelectedValue = 3
+            f.chbxUnit.Focus()
+            MainWindow.Pump(50)
+            Using driver As New DialogDriver(DialogDriver.Click("Yes"))
+                Raise(f.chbxUnit, "OnClick", EventArgs.Empty)
+            End Using
+            Assert.Equal(0.0, type("Unit"))
+            Assert.Equal(10.2 * 9.80665, type("ReferenceSensitivityA"), 3)
         Finally
             MainWindow.Close(f)
         End Try

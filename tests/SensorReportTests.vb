@@ -80,6 +80,7 @@ Public Class SensorReportTests
     <Fact>
     Public Sub TheFilterNarrowsTheGridByTypeSerialAndCustomerAndUncheckingShowsAllAgain()
         Sql("UPDATE Sensors SET CustomerID = NULL WHERE No = 5")
+        Sql("UPDATE Sensors SET Serialnumber = '12''034' WHERE No = 3")
         f.taSensors.Fill(f.VC1xxCDBDataSet.Sensors)
         ' The last row is selected, beyond the rows the filter leaves.
         SelectSensor(6)
@@ -91,6 +92,8 @@ Public Class SensorReportTests
         Assert.Equal(2, f.bsSensors.Count)
         f.cbxSensors_SensortypeSelector.SelectedIndex = 0
         f.cbxSensors_SerialnumberSelector.SelectedItem = "12031"
+        Assert.Equal(1, f.bsSensors.Count)
+        f.cbxSensors_SerialnumberSelector.SelectedItem = "12'034"
         Assert.Equal(1, f.bsSensors.Count)
         f.chbxSensorsFilter.Checked = False
         Assert.Equal(6, f.bsSensors.Count)
@@ -235,6 +238,8 @@ Public Class SensorReportTests
         Assert.True(f.tsmiSensorsChangeSensortype.Enabled)
         f.tscbxSensorsNewSensortype.SelectedIndex = 3
         Assert.Equal(4L, Num("SELECT SensortypeID FROM Sensors WHERE No = 3"))
+        ' The changed sensor stays selected.
+        Assert.Equal(3, CInt(DirectCast(f.bsSensors.Current, DataRowView)("No")))
         SelectSensor(3)
         f.dgvSensors.Rows(f.bsSensors.Position).Selected = True
         CallPrivate(f, "cmsSensors_Opening", f.cmsSensors, New System.ComponentModel.CancelEventArgs())
