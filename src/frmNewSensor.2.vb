@@ -249,11 +249,11 @@ Partial Public Class frmNewSensor
     ''' </summary>
     Private Function AddSensor(Optional ByVal newSensor As Boolean = False, Optional ByRef StartCalibration As Boolean = False) As Boolean
 
-        Dim mError As Boolean = False
+        Dim mInserted As Boolean = False
         Dim blAddSensor As Boolean
 
         If txtSerialnumber.Text = "" Then
-            mError = False
+            mInserted = False
         End If
 
         Dim dbConnection As New SqlCeConnection(My.Settings.VC1xxCDBConnectionString)
@@ -350,7 +350,7 @@ Partial Public Class frmNewSensor
             Dim blTriaxial As Boolean = mReader.Item(0)
 
 
-            ' An existing sensor is never inserted again. mError stays False and the caller
+            ' An existing sensor is never inserted again. mInserted stays False and the caller
             ' decides what happens next.
             If mExistCounter > 0 Then
                 If newSensor Then
@@ -365,8 +365,7 @@ Partial Public Class frmNewSensor
                 If blTriaxial = False Then
                     dbCommand.CommandText = "INSERT INTO Sensors (SensortypeID, Serialnumber, Comment, CustomerID, TemplateID, AxisID) VALUES (" & cbxSensortyp.SelectedValue & ", '" & strSerialnumberSql & "', '" & strCommentSql & "', " & strCustomerID & ", " & strTemplateID & ", 2)"
                     dbCommand.ExecuteResultSet(ResultSetOptions.Updatable)
-                    ' Despite its name, mError = True tells the caller the insert succeeded.
-                    mError = True
+                    mInserted = True
                 Else
                     ' Each axis is counted separately, so a repeated run inserts only the axis
                     ' rows that are missing.
@@ -398,7 +397,7 @@ Partial Public Class frmNewSensor
                         dbCommand.CommandText = "INSERT INTO Sensors (SensortypeID, Serialnumber, Comment, CustomerID, TemplateID, AxisID) VALUES (" & cbxSensortyp.SelectedValue & ", '" & strSerialnumberSql & "', '" & strCommentSql & "', " & strCustomerID & ", " & strTemplateID & ", 2)"
                         dbCommand.ExecuteResultSet(ResultSetOptions.Updatable)
                     End If
-                    mError = True
+                    mInserted = True
                 End If
 
             End If
@@ -411,7 +410,7 @@ Partial Public Class frmNewSensor
         mReader.Close()
         dbConnection.Close()
         dbConnection.Dispose()
-        Return mError
+        Return mInserted
 
     End Function
 
