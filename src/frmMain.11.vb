@@ -8,7 +8,7 @@ Partial Public Class frmMain
 
     Private Sub tsbtnCustomersDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnCustomersDelete.Click
 
-        Dim I, CID As Integer
+        Dim I, SID As Integer
         Dim ans As DialogResult
         Dim drSensors As SqlCeResultSet
 
@@ -40,13 +40,13 @@ Partial Public Class frmMain
                     ' sensor if one of the deletes throws.
                     Do
                         Try
-                            CID = CInt(drSensors(0))
+                            SID = CInt(drSensors(0))
 
-                            MyCmd.CommandText = "DELETE FROM FrequencyResponses WHERE SensorID = " & CID
+                            MyCmd.CommandText = "DELETE FROM FrequencyResponses WHERE SensorID = " & SID
                             MyCmd.ExecuteResultSet(ResultSetOptions.None)
-                            MyCmd.CommandText = "DELETE FROM Measurements WHERE SensorID = " & CID
+                            MyCmd.CommandText = "DELETE FROM Measurements WHERE SensorID = " & SID
                             MyCmd.ExecuteResultSet(ResultSetOptions.None)
-                            MyCmd.CommandText = "DELETE FROM CalibrationSet WHERE SensorID = " & CID
+                            MyCmd.CommandText = "DELETE FROM CalibrationSet WHERE SensorID = " & SID
                             MyCmd.ExecuteResultSet(ResultSetOptions.None)
 
                         Catch ex As Exception

@@ -361,7 +361,7 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Dim dblMaxFrequency As Decimal
+            Dim decFirstMeasurement As Decimal
             Dim CMDrv As DataRowView = DirectCast(bsSensortypesFrequencyResponses.Current, DataRowView)
             Dim CMSrow As VC1xxCDBDataSet.FrequencyResponsesRow = DirectCast(CMDrv.Row, VC1xxCDBDataSet.FrequencyResponsesRow)
             Dim intSensor As Integer = CMSrow.SensorID
@@ -384,7 +384,7 @@ Partial Public Class frmMain
                 ' dB and % mode, and its Frequency is shown as the basis in the axis title.
                 CREFRS.ReadFirst()
                 strUnit = CStr(CREFRS.Item("Unit"))
-                dblMaxFrequency = CDec(CREFRS.Item("Measurement"))
+                decFirstMeasurement = CDec(CREFRS.Item("Measurement"))
 
                 ' Select Case True takes the first checked Y mode. If none is checked, sName stays
                 ' empty and no points are added.
@@ -423,13 +423,13 @@ Partial Public Class frmMain
                                 ' Example: a measurement of 50 against a reference of 100 gives
                                 ' 20*log10(0.5), about -6.02 dB. In % mode 90 against 100 gives
                                 ' -10.
-                                msccSensortypes_FrequencyResponse.Series(1).Points.AddXY(CREFRS.Item("Frequency"), 20 * Math.Log10(CREFRS.Item("Measurement") / dblMaxFrequency))
+                                msccSensortypes_FrequencyResponse.Series(1).Points.AddXY(CREFRS.Item("Frequency"), 20 * Math.Log10(CREFRS.Item("Measurement") / decFirstMeasurement))
                             End If
 
                         Case tsmiYProzent.Checked
 
                             If Not DBNull.Value.Equals(CREFRS.Item("Frequency")) Then
-                                msccSensortypes_FrequencyResponse.Series(1).Points.AddXY(CREFRS.Item("Frequency"), (CREFRS.Item("Measurement") / dblMaxFrequency - 1) * 100)
+                                msccSensortypes_FrequencyResponse.Series(1).Points.AddXY(CREFRS.Item("Frequency"), (CREFRS.Item("Measurement") / decFirstMeasurement - 1) * 100)
                             End If
 
                     End Select
@@ -557,7 +557,7 @@ Partial Public Class frmMain
 
             If tsmiFrequencyRange.Checked Then
 
-                DrawLinearFrequencyRangeZone(msccSensortypes_FrequencyResponse, dblMaxFrequency)
+                DrawLinearFrequencyRangeZone(msccSensortypes_FrequencyResponse, decFirstMeasurement)
                 msccSensortypes_FrequencyResponse.Series(0).Enabled = True
 
             Else

@@ -314,7 +314,7 @@ Partial Public Class frmMain
     Private Function Userlogin() As Boolean
 
         Dim frmLogin As frmLogin
-        Dim bState As Boolean
+        Dim bLoggedIn As Boolean
         Dim frmInputPW As frmInputBox
 
         If Me.VC1xxCDBDataSet.Users.Rows.Count = 0 Then  'First time use, no users
@@ -378,13 +378,13 @@ Partial Public Class frmMain
         Else
 
             frmLogin = New frmLogin
-            bState = False
+            bLoggedIn = False
             If frmLogin.ShowDialog() = DialogResult.OK Then
-                bState = frmLogin.Value
+                bLoggedIn = frmLogin.Value
             End If
             frmLogin.Dispose()
 
-            Return bState
+            Return bLoggedIn
         End If
 
     End Function
