@@ -231,8 +231,8 @@ Module DemoRecord
 
             ' Frequency Response anlegen 
             ' --------------------------
-            dtmDate1 = CDate(New DateTime(2012, 6, 3, 10, 15, 0))
-            dtmDate2 = CDate(New DateTime(2013, 1, 31, 9, 10, 0))
+            dtmDate1 = New DateTime(2012, 6, 3, 10, 15, 0)
+            dtmDate2 = New DateTime(2013, 1, 31, 9, 10, 0)
 
             lngCalibrationSetID1 = 0
             lngCalibrationSetID2 = 0
@@ -358,8 +358,8 @@ Module DemoRecord
 
             ' Frequency Response anlegen 
             ' --------------------------
-            dtmDate1 = CDate(New DateTime(2012, 8, 6, 10, 15, 0))
-            dtmDate2 = CDate(New DateTime(2012, 12, 22, 9, 10, 0))
+            dtmDate1 = New DateTime(2012, 8, 6, 10, 15, 0)
+            dtmDate2 = New DateTime(2012, 12, 22, 9, 10, 0)
 
             ' Cleared before the new dates are added; otherwise a second @Date1 and @Date2 would
             ' sit beside those of sensor 12025.
@@ -474,8 +474,8 @@ Module DemoRecord
 
             ' Frequency Response anlegen 
             ' --------------------------
-            dtmDate1 = CDate(New DateTime(2012, 3, 20, 10, 15, 0))
-            dtmDate2 = CDate(New DateTime(2012, 8, 24, 9, 10, 0))
+            dtmDate1 = New DateTime(2012, 3, 20, 10, 15, 0)
+            dtmDate2 = New DateTime(2012, 8, 24, 9, 10, 0)
 
             .Parameters.Clear()
 
@@ -601,8 +601,8 @@ Module DemoRecord
 
             ' Frequency Response anlegen 
             ' --------------------------
-            dtmDate1 = CDate(New DateTime(2012, 5, 5, 10, 15, 0))
-            dtmDate2 = CDate(New DateTime(2012, 12, 22, 9, 10, 0))
+            dtmDate1 = New DateTime(2012, 5, 5, 10, 15, 0)
+            dtmDate2 = New DateTime(2012, 12, 22, 9, 10, 0)
 
             ' Both dates are added before the first statement that needs them, because for this
             ' sensor the calibration sets come before any frequency response. They are not cleared

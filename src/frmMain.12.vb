@@ -165,12 +165,12 @@ Partial Public Class frmMain
                     ' When chbxUnit is unchecked, the entry in oz is multiplied by 28.35 before the
                     ' limit check. For example, 14.1 becomes 399.7 and is accepted, while 20 becomes
                     ' 567 and is rejected.
-                    dbl = CDec(dbl) * 28.35
+                    dbl = dbl * 28.35
 
                 End If
 
                 ' The limit is inclusive, so exactly 400 passes.
-                If dbl > CType(400, Decimal) Then
+                If dbl > 400D Then
 
                     epMain.SetError(txtbox, My.Resources.frmMainStrings.strTooMuchLoad)
                     txtbox.Focus()
@@ -538,8 +538,8 @@ Partial Public Class frmMain
 
                     ' The highest and lowest plotted values go through CalculateBorders before
                     ' they become the Y limits.
-                    dblTopBorder = CDbl(PointHigh.YValues(0))
-                    dblDownBorder = CDbl(PointLow.YValues(0))
+                    dblTopBorder = PointHigh.YValues(0)
+                    dblDownBorder = PointLow.YValues(0)
 
                     CalculateBorders(dblTopBorder, dblDownBorder)
 

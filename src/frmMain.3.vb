@@ -581,7 +581,7 @@ Partial Public Class frmMain
 
 
             End Select
-            Me.SelectNextControl(DirectCast(tbxBox, Control), True, True, True, False)
+            Me.SelectNextControl(tbxBox, True, True, True, False)
         End If
     End Sub
 

@@ -27,11 +27,11 @@ Partial Public Class frmNewSensor
         Try
             With msSweep
                 'Clearing the MSChart'
-                CType(.ChartAreas(0), ChartArea).AxisX.IsLogarithmic = False
-                CType(.Series(0), Series).Points.Clear()
-                CType(.Series(1), Series).Points.Clear()
-                CType(.Series(2), Series).Points.Clear()
-                CType(.Series(3), Series).Points.Clear()
+                .ChartAreas(0).AxisX.IsLogarithmic = False
+                .Series(0).Points.Clear()
+                .Series(1).Points.Clear()
+                .Series(2).Points.Clear()
+                .Series(3).Points.Clear()
                 .Visible = True
             End With
 
@@ -58,7 +58,7 @@ Partial Public Class frmNewSensor
             strYAxistitle = "" 'init to avoid warning'
             Select Case True
                 Case rbNormal.Checked
-                    strYAxistitle = CType(My.Forms.frmMain.msccDevicesSweep.ChartAreas(0), ChartArea).AxisY.Title
+                    strYAxistitle = My.Forms.frmMain.msccDevicesSweep.ChartAreas(0).AxisY.Title
                 Case rbDB.Checked
                     ' dB and percent values are relative to the first point, so the first point
                     ' always plots as 0.
@@ -69,14 +69,14 @@ Partial Public Class frmNewSensor
             For i = 0 To DisplayFrequencies.Count - 1
                 Select Case True
                     Case rbNormal.Checked
-                        CType(msSweep.Series(3), Series).Points.AddXY(DisplayFrequencies(i), DisplaySensitivities(i))
+                        msSweep.Series(3).Points.AddXY(DisplayFrequencies(i), DisplaySensitivities(i))
                     Case rbDB.Checked
                         ' Example: sensitivities 10 then 5 give 20*log10(0.5) = -6.02 dB. A first
                         ' sensitivity of zero gives infinite or NaN values.
-                        CType(msSweep.Series(3), Series).Points.AddXY(DisplayFrequencies(i), 20 * Math.Log10(DisplaySensitivities(i) / DisplaySensitivities(0)))
+                        msSweep.Series(3).Points.AddXY(DisplayFrequencies(i), 20 * Math.Log10(DisplaySensitivities(i) / DisplaySensitivities(0)))
                     Case rbProzent.Checked
                         ' Example: sensitivities 10 then 5 give (0.5 - 1) * 100 = -50 %.
-                        CType(msSweep.Series(3), Series).Points.AddXY(DisplayFrequencies(i), (DisplaySensitivities(i) / DisplaySensitivities(0) - 1) * 100)
+                        msSweep.Series(3).Points.AddXY(DisplayFrequencies(i), (DisplaySensitivities(i) / DisplaySensitivities(0) - 1) * 100)
                 End Select
             Next i
 
@@ -87,38 +87,38 @@ Partial Public Class frmNewSensor
                     For j = 0 To RFGFrequencies.Count - 1
                         Select Case True
                             Case rbNormal.Checked
-                                CType(msSweep.Series(1), Series).Points.AddXY(RFGFrequencies(j), RFGSensitivities(j))
+                                msSweep.Series(1).Points.AddXY(RFGFrequencies(j), RFGSensitivities(j))
                             Case rbDB.Checked
-                                CType(msSweep.Series(1), Series).Points.AddXY(RFGFrequencies(j), 20 * Math.Log10(RFGSensitivities(j) / RFGSensitivities(0)))
+                                msSweep.Series(1).Points.AddXY(RFGFrequencies(j), 20 * Math.Log10(RFGSensitivities(j) / RFGSensitivities(0)))
                             Case rbProzent.Checked
-                                CType(msSweep.Series(1), Series).Points.AddXY(RFGFrequencies(j), (RFGSensitivities(j) / RFGSensitivities(0) - 1) * 100)
+                                msSweep.Series(1).Points.AddXY(RFGFrequencies(j), (RFGSensitivities(j) / RFGSensitivities(0) - 1) * 100)
                         End Select
                     Next j
-                    CType(msSweep.Series(1), Series).Enabled = True
+                    msSweep.Series(1).Enabled = True
                 Else
-                    CType(msSweep.Series(1), Series).Enabled = False
+                    msSweep.Series(1).Enabled = False
                 End If
             Else
-                CType(msSweep.Series(1), Series).Enabled = False
+                msSweep.Series(1).Enabled = False
             End If
             If chbxLastFR.Checked Then
                 If LastFGFrequencies.Count > 0 Then
                     For k = 0 To LastFGFrequencies.Count - 1
                         Select Case True
                             Case rbNormal.Checked
-                                CType(msSweep.Series(2), Series).Points.AddXY(LastFGFrequencies(k), LastFGSensitivities(k))
+                                msSweep.Series(2).Points.AddXY(LastFGFrequencies(k), LastFGSensitivities(k))
                             Case rbDB.Checked
-                                CType(msSweep.Series(2), Series).Points.AddXY(LastFGFrequencies(k), 20 * Math.Log10(LastFGSensitivities(k) / LastFGSensitivities(0)))
+                                msSweep.Series(2).Points.AddXY(LastFGFrequencies(k), 20 * Math.Log10(LastFGSensitivities(k) / LastFGSensitivities(0)))
                             Case rbProzent.Checked
-                                CType(msSweep.Series(2), Series).Points.AddXY(LastFGFrequencies(k), (LastFGSensitivities(k) / LastFGSensitivities(0) - 1) * 100)
+                                msSweep.Series(2).Points.AddXY(LastFGFrequencies(k), (LastFGSensitivities(k) / LastFGSensitivities(0) - 1) * 100)
                         End Select
                     Next k
-                    CType(msSweep.Series(2), Series).Enabled = True
+                    msSweep.Series(2).Enabled = True
                 Else
-                    CType(msSweep.Series(2), Series).Enabled = False
+                    msSweep.Series(2).Enabled = False
                 End If
             Else
-                CType(msSweep.Series(2), Series).Enabled = False
+                msSweep.Series(2).Enabled = False
             End If
 
             'definiere formatierungen'
@@ -130,48 +130,48 @@ Partial Public Class frmNewSensor
             If msSweep.Enabled Then
                 'formating the datapoint-serieses
                 If chbxHideDataPoints.Checked = True Then
-                    CType(msSweep.Series(1), Series).MarkerStyle = DataVisualization.Charting.MarkerStyle.None 'hide datapoints'
-                    CType(msSweep.Series(1), Series).BorderWidth = 2 'increase line thickness'
+                    msSweep.Series(1).MarkerStyle = DataVisualization.Charting.MarkerStyle.None 'hide datapoints'
+                    msSweep.Series(1).BorderWidth = 2 'increase line thickness'
 
-                    CType(msSweep.Series(2), Series).MarkerStyle = DataVisualization.Charting.MarkerStyle.None 'hide datapoints'
-                    CType(msSweep.Series(2), Series).BorderWidth = 2 'increase line thickness'
+                    msSweep.Series(2).MarkerStyle = DataVisualization.Charting.MarkerStyle.None 'hide datapoints'
+                    msSweep.Series(2).BorderWidth = 2 'increase line thickness'
 
-                    CType(msSweep.Series(3), Series).MarkerStyle = DataVisualization.Charting.MarkerStyle.None 'hide datapoints'
-                    CType(msSweep.Series(3), Series).BorderWidth = 2 'increase line thickness'
+                    msSweep.Series(3).MarkerStyle = DataVisualization.Charting.MarkerStyle.None 'hide datapoints'
+                    msSweep.Series(3).BorderWidth = 2 'increase line thickness'
 
                 Else
-                    CType(msSweep.Series(1), Series).MarkerStyle = DataVisualization.Charting.MarkerStyle.Triangle
-                    CType(msSweep.Series(1), Series).BorderWidth = 1
+                    msSweep.Series(1).MarkerStyle = DataVisualization.Charting.MarkerStyle.Triangle
+                    msSweep.Series(1).BorderWidth = 1
 
-                    CType(msSweep.Series(2), Series).MarkerStyle = DataVisualization.Charting.MarkerStyle.Cross
-                    CType(msSweep.Series(2), Series).BorderWidth = 1
+                    msSweep.Series(2).MarkerStyle = DataVisualization.Charting.MarkerStyle.Cross
+                    msSweep.Series(2).BorderWidth = 1
 
-                    CType(msSweep.Series(3), Series).MarkerStyle = DataVisualization.Charting.MarkerStyle.Square
-                    CType(msSweep.Series(3), Series).BorderWidth = 1
+                    msSweep.Series(3).MarkerStyle = DataVisualization.Charting.MarkerStyle.Square
+                    msSweep.Series(3).BorderWidth = 1
 
                 End If
                 'switch to logarithmic scale or not'
                 If rbLogarithmic.Checked = True Then
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.IsLogarithmic = True
+                    msSweep.ChartAreas(0).AxisX.IsLogarithmic = True
                     ' Fixed range of 10 Hz to 100 kHz, five decades.
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.Minimum = 10
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.Maximum = 100000
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.MajorGrid.Interval = 1 'exponent will be raised by 1'
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.MinorGrid.Interval = 1
+                    msSweep.ChartAreas(0).AxisX.Minimum = 10
+                    msSweep.ChartAreas(0).AxisX.Maximum = 100000
+                    msSweep.ChartAreas(0).AxisX.MajorGrid.Interval = 1 'exponent will be raised by 1'
+                    msSweep.ChartAreas(0).AxisX.MinorGrid.Interval = 1
                 Else
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.IsLogarithmic = False
+                    msSweep.ChartAreas(0).AxisX.IsLogarithmic = False
                     ' NaN lets the chart pick the maximum and the grid intervals itself.
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.Minimum = 0
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.Maximum = Double.NaN
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.MajorGrid.Interval = Double.NaN
-                    CType(msSweep.ChartAreas(0), ChartArea).AxisX.MinorGrid.Interval = Double.NaN
+                    msSweep.ChartAreas(0).AxisX.Minimum = 0
+                    msSweep.ChartAreas(0).AxisX.Maximum = Double.NaN
+                    msSweep.ChartAreas(0).AxisX.MajorGrid.Interval = Double.NaN
+                    msSweep.ChartAreas(0).AxisX.MinorGrid.Interval = Double.NaN
                 End If
                 'Formatting the axes'
-                CType(msSweep.ChartAreas(0), ChartArea).AxisX.TitleFont = APSBoldFont
-                CType(msSweep.ChartAreas(0), ChartArea).AxisY.TitleFont = APSBoldFont
+                msSweep.ChartAreas(0).AxisX.TitleFont = APSBoldFont
+                msSweep.ChartAreas(0).AxisY.TitleFont = APSBoldFont
                 ' The tolerance zone below reads this title to choose its units, so the title must
                 ' be set before the zone is drawn.
-                CType(msSweep.ChartAreas(0), ChartArea).AxisY.Title = strYAxistitle
+                msSweep.ChartAreas(0).AxisY.Title = strYAxistitle
 
                 'scale Y area to min and max'
                 With msSweep
@@ -179,8 +179,8 @@ Partial Public Class frmNewSensor
                     Dim dpMin As DataPoint
                     ' The Y range always follows the actual response only, not the reference or
                     ' last response.
-                    dpMax = CType(msSweep.Series(3), Series).Points.FindMaxByValue()
-                    dpMin = CType(msSweep.Series(3), Series).Points.FindMinByValue()
+                    dpMax = msSweep.Series(3).Points.FindMaxByValue()
+                    dpMin = msSweep.Series(3).Points.FindMinByValue()
                     dblUpperBorder = dpMax.YValues(0)
                     dblLowerBorder = dpMin.YValues(0)
                     My.Forms.frmMain.CalculateBorders(dblUpperBorder, dblLowerBorder)
@@ -191,17 +191,17 @@ Partial Public Class frmNewSensor
                             My.Settings.CalibrationUpperLimit = dblUpperBorder
                             My.Settings.CalibrationLowerLimit = dblLowerBorder
                         End If
-                        CType(msSweep.ChartAreas(0), ChartArea).AxisY.Maximum = My.Settings.CalibrationUpperLimit
-                        CType(msSweep.ChartAreas(0), ChartArea).AxisY.Minimum = My.Settings.CalibrationLowerLimit
+                        msSweep.ChartAreas(0).AxisY.Maximum = My.Settings.CalibrationUpperLimit
+                        msSweep.ChartAreas(0).AxisY.Minimum = My.Settings.CalibrationLowerLimit
                     Else
                         ' Only absolute values get the computed borders; dB and percent let the
                         ' chart scale itself.
                         If rbNormal.Checked Then 'autoscale'
-                            CType(msSweep.ChartAreas(0), ChartArea).AxisY.Maximum = dblUpperBorder
-                            CType(msSweep.ChartAreas(0), ChartArea).AxisY.Minimum = dblLowerBorder
+                            msSweep.ChartAreas(0).AxisY.Maximum = dblUpperBorder
+                            msSweep.ChartAreas(0).AxisY.Minimum = dblLowerBorder
                         Else 'unused feature in this specific case'
-                            CType(msSweep.ChartAreas(0), ChartArea).AxisY.Maximum = Double.NaN
-                            CType(msSweep.ChartAreas(0), ChartArea).AxisY.Minimum = Double.NaN
+                            msSweep.ChartAreas(0).AxisY.Maximum = Double.NaN
+                            msSweep.ChartAreas(0).AxisY.Minimum = Double.NaN
                         End If
                     End If
                 End With
@@ -214,19 +214,19 @@ Partial Public Class frmNewSensor
                     ' The return value is not checked; when nothing is drawn, Series(0) is still
                     ' enabled but has no points.
                     DrawLinearFrequencyRangeZone(msSweep, decSens0dB)
-                    CType(msSweep.Series(0), Series).Enabled = True
+                    msSweep.Series(0).Enabled = True
                 Else
-                    CType(msSweep.Series(0), Series).Enabled = False
+                    msSweep.Series(0).Enabled = False
                 End If
 
                 'Setting translated strings'
 
-                CType(msSweep.ChartAreas(0), ChartArea).AxisX.Title = My.Resources.ChartStrings.strFrequency
+                msSweep.ChartAreas(0).AxisX.Title = My.Resources.ChartStrings.strFrequency
 
-                CType(msSweep.Series(0), Series).LegendText = My.Resources.ChartStrings.strToleranceZone
-                CType(msSweep.Series(1), Series).LegendText = My.Resources.ChartStrings.strReferenceFrequencyResponse
-                CType(msSweep.Series(2), Series).LegendText = My.Resources.ChartStrings.strLastFrequencyResponse
-                CType(msSweep.Series(3), Series).LegendText = My.Resources.ChartStrings.strActualFrequencyResponse
+                msSweep.Series(0).LegendText = My.Resources.ChartStrings.strToleranceZone
+                msSweep.Series(1).LegendText = My.Resources.ChartStrings.strReferenceFrequencyResponse
+                msSweep.Series(2).LegendText = My.Resources.ChartStrings.strLastFrequencyResponse
+                msSweep.Series(3).LegendText = My.Resources.ChartStrings.strActualFrequencyResponse
 
                 'Enable chart
                 msSweep.Enabled = True
@@ -259,7 +259,7 @@ Partial Public Class frmNewSensor
             Select Case True
                 ' Units are taken from the Y-axis title, so "[dB]" and "[%]" must appear only in
                 ' those titles.
-                Case CType(MSChart.ChartAreas(0), ChartArea).AxisY.Title.Contains("[dB]") 'decibels'
+                Case MSChart.ChartAreas(0).AxisY.Title.Contains("[dB]") 'decibels'
                     ' 20*log10(1.05) = 0.42 dB and 20*log10(1.1) = 0.83 dB after rounding.
                     d5p = Math.Round(20 * Math.Log10(1.05), 2)
                     d10p = Math.Round(20 * Math.Log10(1.1), 2)
@@ -267,7 +267,7 @@ Partial Public Class frmNewSensor
                     d5n = -d5p
                     d10n = -d10p
                     d3dBn = -d3dBp
-                Case CType(MSChart.ChartAreas(0), ChartArea).AxisY.Title.Contains("[%]") 'percent
+                Case MSChart.ChartAreas(0).AxisY.Title.Contains("[%]") 'percent
                     d5p = 5
                     d10p = 10
                     ' (10^(3/20) - 1) * 100 = 41.25 %.
