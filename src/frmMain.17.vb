@@ -442,7 +442,7 @@ Partial Public Class frmMain
         frmNewSensor.gbTemplateFlow.Enabled = True
         frmNewSensor.gbAddSensor.Enabled = False
 
-        Dim dresFG As DialogResult = frmNewSensor.ShowDialog
+        frmNewSensor.ShowDialog()
 
         frmNewSensor.Dispose()
 

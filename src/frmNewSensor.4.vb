@@ -751,11 +751,10 @@ Partial Public Class frmNewSensor
 
         Dim rbButton As RadioButton = sender
         ' Checking an already checked button raises no CheckedChanged, so its handler is called
-        ' directly to repeat the step. Select Case b, with b True, runs the first branch whose
-        ' name matches.
+        ' directly to repeat the step. Select Case True runs the first branch whose name
+        ' matches.
         If rbButton.Checked Then
-            Dim b As Boolean = True
-            Select Case b
+            Select Case True
                 Case rbButton.Name = rbOP.Name
                     rbOP_CheckedChanged(rbButton, Nothing)
 

@@ -388,9 +388,7 @@ Partial Public Class frmSettings
     Private Function ValidateSweepFrequencies(ByVal txtbox As TextBox) As Boolean
         Dim enable As Boolean = gbTemplatesDetails.Enabled
         ' First I want to check if the frequencies are in range
-        Dim ok As Boolean = frmMain.CheckNumber(txtbox, 70D, 10000D, True)
-
-        If ok Then
+        If frmMain.CheckNumber(txtbox, 70D, 10000D, True) Then
 
             ' If the input is ok I want to check more for consistent user entries
             Dim start As Integer = 0
@@ -408,8 +406,7 @@ Partial Public Class frmSettings
             If txtTemplatesSweepFlipFrequency.Text <> "-" AndAlso txtTemplatesSweepFlipFrequency.Text <> "" Then flip = CInt(txtTemplatesSweepFlipFrequency.Text)
             If txtTemplatesSweepStopFrequency.Text <> "-" AndAlso txtTemplatesSweepStopFrequency.Text <> "" Then stop_ = CInt(txtTemplatesSweepStopFrequency.Text)
 
-            Dim condition As Boolean = start = 0 And stop_ = 0 And flip = 0
-            If condition Then
+            If start = 0 And stop_ = 0 And flip = 0 Then
                 If gbTemplatesSweep.Enabled Then
                     If Me.epSettings.GetError(gbTemplatesSweep) = "" Then Me.epSettings.SetError(gbTemplatesSweep, My.Resources.frmSettingsStrings.strSweepData)
                     Return False
