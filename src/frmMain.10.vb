@@ -338,9 +338,9 @@ Partial Public Class frmMain
             Dim bOK As Boolean = True
             ' All three boxes are checked before exiting rather than stopping at the first
             ' failure.
-            If CheckNumber(txtDevicesSweepStartFrequency, 70, 10000, True) = False Then bOK = False
-            If CheckNumber(txtDevicesSweepFlipFrequency, 70, 10000, True) = False Then bOK = False
-            If CheckNumber(txtDevicesSweepStopFrequency, 70, 10000, True) = False Then bOK = False
+            If CheckNumber(txtDevicesSweepStartFrequency, intMinFrequency, intMaxFrequency, True) = False Then bOK = False
+            If CheckNumber(txtDevicesSweepFlipFrequency, intMinFrequency, intMaxFrequency, True) = False Then bOK = False
+            If CheckNumber(txtDevicesSweepStopFrequency, intMinFrequency, intMaxFrequency, True) = False Then bOK = False
             If bOK = False Then Exit Sub
 
             If ValidateSweepFrequencies(txtDevicesSweepStartFrequency) = False Then Exit Sub
@@ -453,9 +453,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub TrasmitSweepSettings()
 
-        If CheckNumber(txtDevicesSweepStartFrequency, 70, 10000, True) = False Then Exit Sub
-        If CheckNumber(txtDevicesSweepFlipFrequency, 70, 10000, True) = False Then Exit Sub
-        If CheckNumber(txtDevicesSweepStopFrequency, 70, 10000, True) = False Then Exit Sub
+        If CheckNumber(txtDevicesSweepStartFrequency, intMinFrequency, intMaxFrequency, True) = False Then Exit Sub
+        If CheckNumber(txtDevicesSweepFlipFrequency, intMinFrequency, intMaxFrequency, True) = False Then Exit Sub
+        If CheckNumber(txtDevicesSweepStopFrequency, intMinFrequency, intMaxFrequency, True) = False Then Exit Sub
 
         If ValidateSweepFrequencies(txtDevicesSweepStartFrequency) = False Then Exit Sub
         If epMain.GetError(gbDevicesSweep) = "" Then

@@ -220,9 +220,9 @@ Partial Public Class frmMain
                         strCmd = "SET_I2"
                     Case 1
                         strCmd = "SET_I1"
-                        ' Only class 1 switches the input selection, to index 1. The other classes
-                        ' leave it as it was.
-                        cbxDevicesInput.SelectedIndex = 1
+                        ' Only class 1 switches the input selection, to the charge input. The other
+                        ' classes leave it as it was.
+                        cbxDevicesInput.SelectedIndex = VC1xx.InputSelector.CHARGE
                     Case 2
                         strCmd = "SET_I3"
                         bIEPE = True

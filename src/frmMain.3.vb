@@ -528,7 +528,7 @@ Partial Public Class frmMain
                     End If
 
                 Case tbxBox.Name = Me.txtSensortypesRefFreqA.Name
-                    If CheckNumber(tbxBox, 70, 10000, True) Then
+                    If CheckNumber(tbxBox, intMinFrequency, intMaxFrequency, True) Then
                         Me.SensortypeUpdate()
                     Else
                         tbxBox.SelectAll()
@@ -549,7 +549,7 @@ Partial Public Class frmMain
                     End If
 
                 Case tbxBox.Name = Me.txtSensortypesRefFreqB.Name
-                    If CheckNumber(tbxBox, 70, 10000, True) Then
+                    If CheckNumber(tbxBox, intMinFrequency, intMaxFrequency, True) Then
                         Me.SensortypeUpdate()
                     Else
                         tbxBox.SelectAll()

@@ -40,7 +40,7 @@ Partial Public Class frmMain
                 CheckNumber(myTextbox, 0, 100, True)
 
             Case myTextbox.Name = txtSensortypesRefFreqA.Name
-                CheckNumber(myTextbox, 70, 10000, True)
+                CheckNumber(myTextbox, intMinFrequency, intMaxFrequency, True)
 
             Case myTextbox.Name = txtSensortypesRefSensA.Name
                 CheckNumber(myTextbox, 0, 1000000, False)
@@ -49,7 +49,7 @@ Partial Public Class frmMain
                 CheckNumber(myTextbox, 0, 100, True)
 
             Case myTextbox.Name = txtSensortypesRefFreqB.Name
-                CheckNumber(myTextbox, 70, 10000, True)
+                CheckNumber(myTextbox, intMinFrequency, intMaxFrequency, True)
 
             Case myTextbox.Name = txtSensortypesRefSensB.Name
                 CheckNumber(myTextbox, 0, 1000000, False)
@@ -103,7 +103,7 @@ Partial Public Class frmMain
                 ChangeOPToleranceLabel()
 
             Case myTextbox.Name = txtSensortypesRefFreqA.Name
-                CheckNumber(myTextbox, 70, 10000, True)
+                CheckNumber(myTextbox, intMinFrequency, intMaxFrequency, True)
 
             Case myTextbox.Name = txtSensortypesRefSensA.Name
                 CheckNumber(myTextbox, 0, 1000000, False)
@@ -112,7 +112,7 @@ Partial Public Class frmMain
                 CheckNumber(myTextbox, 0, 100, True)
 
             Case myTextbox.Name = txtSensortypesRefFreqB.Name
-                CheckNumber(myTextbox, 70, 10000, True)
+                CheckNumber(myTextbox, intMinFrequency, intMaxFrequency, True)
 
             Case myTextbox.Name = txtSensortypesRefSensB.Name
                 CheckNumber(myTextbox, 0, 1000000, False)
@@ -191,7 +191,7 @@ Partial Public Class frmMain
                 End If
 
             Case myTextbox.Name = txtSensortypesRefFreqA.Name
-                If CheckNumber(myTextbox, 70, 10000, True) Then
+                If CheckNumber(myTextbox, intMinFrequency, intMaxFrequency, True) Then
                     SensortypeUpdate()
                 Else
                     myTextbox.SelectAll()
@@ -212,7 +212,7 @@ Partial Public Class frmMain
                 End If
 
             Case myTextbox.Name = txtSensortypesRefFreqB.Name
-                If CheckNumber(myTextbox, 70, 10000, True) Then
+                If CheckNumber(myTextbox, intMinFrequency, intMaxFrequency, True) Then
                     SensortypeUpdate()
                 Else
                     myTextbox.SelectAll()

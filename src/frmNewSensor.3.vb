@@ -170,7 +170,7 @@ Partial Public Class frmNewSensor
                                     bIsCurrentSupplyNecessary = False
                                     bIEPE = False
                                     strCommand = "SET_I1"
-                                    frmMain.cbxDevicesInput.SelectedIndex = 1
+                                    frmMain.cbxDevicesInput.SelectedIndex = VC1xx.InputSelector.CHARGE
                                 Case 2
                                     strCommand = "SET_I3"
                                     bIsCurrentSupplyNecessary = True

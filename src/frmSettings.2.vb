@@ -45,9 +45,9 @@ Partial Public Class frmSettings
         rbVC1xxOff.Checked = Not (My.Settings.Autostart)
         chbxLanguageAutomatic.Checked = My.Settings.ProgramLanguageAutomatic
         Select Case My.Settings.ProgramLanguage
-            Case 0
+            Case My.AppLanguage.English
                 rbLangEnglish.Checked = True
-            Case 1
+            Case My.AppLanguage.German
                 rbLangGerman.Checked = True
             Case Else
                 rbLangEnglish.Checked = True
@@ -190,9 +190,9 @@ Partial Public Class frmSettings
         My.Settings.ProgramLanguageAutomatic = chbxLanguageAutomatic.Checked
         Select Case True
             Case rbLangEnglish.Checked
-                My.Settings.ProgramLanguage = 0
+                My.Settings.ProgramLanguage = My.AppLanguage.English
             Case rbLangGerman.Checked
-                My.Settings.ProgramLanguage = 1
+                My.Settings.ProgramLanguage = My.AppLanguage.German
         End Select
         Select Case cbxConvidence.SelectedIndex
             Case 0

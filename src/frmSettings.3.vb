@@ -409,9 +409,9 @@ Partial Public Class frmSettings
         End Select
 
         Select Case My.Settings.Language
-            Case 0
+            Case frmSelection.LanguageSelector.DE
                 rbGerman.Checked = True
-            Case 1
+            Case frmSelection.LanguageSelector.ENG
                 rbEnglish.Checked = True
             Case Else
                 rbEnglish.Checked = True
@@ -471,9 +471,9 @@ Partial Public Class frmSettings
 
         Select Case True
             Case rbGerman.Checked
-                My.Settings.Language = 0
+                My.Settings.Language = frmSelection.LanguageSelector.DE
             Case rbEnglish.Checked
-                My.Settings.Language = 1
+                My.Settings.Language = frmSelection.LanguageSelector.ENG
         End Select
 
         Select Case True
