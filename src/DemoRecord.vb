@@ -795,10 +795,6 @@ Module DemoRecord
         End Using
 
         rdWork.Dispose()
-        ' The connection is closed and disposed after the command; its own Using block also
-        ' releases it if any statement above throws.
-        conDemoData.Close()
-        conDemoData.Dispose()
         End Using
 
         ' Anzeige aktualisieren
@@ -913,9 +909,6 @@ Module DemoRecord
 
         End With
         End Using
-
-        conDemoData.Close()
-        conDemoData.Dispose()
         End Using
 
         ' Anzeige aktualisieren

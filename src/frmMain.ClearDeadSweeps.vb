@@ -45,16 +45,11 @@ Partial Public Class frmMain
                         cmd.Parameters.AddWithValue("@id", rsResponses("No"))
                         cmd.ExecuteResultSet(ResultSetOptions.Updatable).Dispose()
                     End If
-                    rsCount.Close()
                     End Using
                 Loop While rsResponses.Read()
             End If
-            rsResponses.Close()
             End Using
         End Using
-        rsResponses.Dispose()
-        conn.Close()
-        conn.Dispose()
         End Using
         ' Reloading after the deletes stops the bound table from still holding the removed sweeps
         ' when UpdateAll saves it.

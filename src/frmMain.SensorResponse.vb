@@ -274,10 +274,6 @@ Partial Public Class frmMain
                         msccSensorsResponse.Enabled = False
                     End If
                 End Using
-
-                msConnection.Close()
-                msConnection.Dispose()
-                msReader.Dispose()
                 Finally
                     If msReader IsNot Nothing Then msReader.Dispose()
                     msConnection.Dispose()

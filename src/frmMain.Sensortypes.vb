@@ -485,10 +485,6 @@ Partial Public Class frmMain
 
             End Using
 
-            sqlcon.Dispose()
-            sqlcon.Close()
-            CREFRS.Dispose()
-
             ' Achse und Schrift formatieren
 
             If tsmiLogaritmic.Checked Then

@@ -433,8 +433,6 @@ Partial Public Class frmMain
         End Using
 
         rdrVC1xx.Close()
-        connVC1xx.Close()
-        connVC1xx.Dispose()
         End Using
 
         ' Enabling only the template flow group makes the dialog run as a template measurement,

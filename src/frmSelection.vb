@@ -1021,8 +1021,6 @@ Public Class frmSelection
 #End Region
                     Next
                 End Using
-                connMultiVC1.Close()
-                connMultiVC1.Dispose()
 #End Region
             Else
 #Region "Single Protocol - list of calibrationsets"
@@ -1373,8 +1371,6 @@ Public Class frmSelection
 #End Region
                     End If
                 End Using
-                connMultiVC1.Close()
-                connMultiVC1.Dispose()
 #End Region
             End If
             Finally
