@@ -371,18 +371,18 @@ Partial Public Class frmMain
                 msccSensortypes_FrequencyResponse.Titles(0).Text = txtSensortypesName.Text & " " & My.Resources.strReference & "-" & My.Resources.strResponse
                 msccSensortypes_FrequencyResponse.Titles(0).Visible = True
                 chart = msccSensortypes_FrequencyResponse
-                strFilename = String.Join("_", msccSensortypes_FrequencyResponse.Titles(0).Text.Replace(" ", "_").Split(System.IO.Path.GetInvalidFileNameChars()))
+                strFilename = msccSensortypes_FrequencyResponse.Titles(0).Text.Replace(" ", "_")
 
             Case msccSensorsTrend.Visible
                 chart = msccSensorsTrend
-                strFilename = String.Join("_", msccSensorsTrend.Titles(0).Text.Replace(" ", "_").Split(System.IO.Path.GetInvalidFileNameChars()))
+                strFilename = msccSensorsTrend.Titles(0).Text.Replace(" ", "_")
 
             Case msccSensorsResponse.Visible
                 msccSensorsResponse.Titles(0).Text = cbxSensorsFrequencyResponses.Text
                 msccSensorsResponse.Titles(0).Visible = True
                 chart = msccSensorsResponse
                 ' For example, "Resp 1.5 kHz" becomes "Resp_1_5_kHz".
-                strFilename = String.Join("_", cbxSensorsFrequencyResponses.Text.Replace(" ", "_").Replace(".", "_").Split(System.IO.Path.GetInvalidFileNameChars()))
+                strFilename = cbxSensorsFrequencyResponses.Text.Replace(" ", "_").Replace(".", "_")
 
             Case msccDevicesSweep.Visible
                 Dim frmActionObj As New frmInputBox(My.Resources.frmMainStrings.strChartName, 100, False, "", "")
@@ -405,6 +405,8 @@ Partial Public Class frmMain
 
                 frmActionObj.Dispose()
         End Select
+        ' Type names, serial numbers and response names may hold characters a file name cannot.
+        strFilename = String.Join("_", strFilename.Split(System.IO.Path.GetInvalidFileNameChars()))
 
         strPath = fbdMain.SelectedPath
         tsmiSender = CType(sender, ToolStripMenuItem)
