@@ -81,20 +81,13 @@ Partial Public Class frmNewSensor
                     ' Code page 1252 cannot represent characters outside that code page, so such
                     ' characters in titles do not survive as written.
                     FileEncoding = System.Text.Encoding.GetEncoding(1252)
-                    Writer = Nothing
                     Try
                         Writer = New StreamWriter(FileName, False, FileEncoding)
-                        Writer.Write(Content)
-                        Writer.Close()
+                        Using Writer
+                            Writer.Write(Content)
+                        End Using
                     Catch ex As Exception
                         MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    Finally
-                        If Writer IsNot Nothing Then
-                            Try
-                                Writer.Dispose()
-                            Catch
-                            End Try
-                        End If
                     End Try
             End Select
         End If
