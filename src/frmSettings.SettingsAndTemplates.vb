@@ -396,15 +396,15 @@ Partial Public Class frmSettings
             Dim stop_ As Integer = 0
 
             ' Getting the values of the three textboxes and convert them to integer
-            ' if the user wrote something to the textbox
+            ' if the user wrote a whole number to the textbox, else they stay 0
             ' Please note:
             ' * is interpreted by VC1xxCDB as high frequency flip
             ' meaning that there is no flip
             ' - is interpreted by VC1xxCDB as low frequency flip
             ' meaning that there is no startfrequency
-            If txtTemplatesSweepStartFrequency.Text <> "-" AndAlso txtTemplatesSweepStartFrequency.Text <> "" Then start = CInt(txtTemplatesSweepStartFrequency.Text)
-            If txtTemplatesSweepFlipFrequency.Text <> "-" AndAlso txtTemplatesSweepFlipFrequency.Text <> "" Then flip = CInt(txtTemplatesSweepFlipFrequency.Text)
-            If txtTemplatesSweepStopFrequency.Text <> "-" AndAlso txtTemplatesSweepStopFrequency.Text <> "" Then stop_ = CInt(txtTemplatesSweepStopFrequency.Text)
+            Integer.TryParse(txtTemplatesSweepStartFrequency.Text, start)
+            Integer.TryParse(txtTemplatesSweepFlipFrequency.Text, flip)
+            Integer.TryParse(txtTemplatesSweepStopFrequency.Text, stop_)
 
             If start = 0 And stop_ = 0 And flip = 0 Then
                 If gbTemplatesSweep.Enabled Then

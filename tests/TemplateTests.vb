@@ -55,6 +55,10 @@ Public Class TemplateTests
             s.TemplatesBindingNavigatorSaveItem.PerformClick()
             Assert.Equal(SettingsText.strSweepData, s.epSettings.GetError(s.gbTemplatesSweep))
             Assert.True(IconShown(s, s.gbTemplatesSweep))
+            ' Text that is no number in one box leaves it unset while another box is typed in.
+            StartupTests.Fill(s.txtTemplatesSweepFlipFrequency, "*")
+            StartupTests.Fill(s.txtTemplatesSweepStartFrequency, "500")
+            Assert.Equal(SettingsText.strSweepData, s.epSettings.GetError(s.gbTemplatesSweep))
             Assert.Equal("Five=5", CStr(NewSensorTests.Scalar("SELECT group_concat(Description || '=' || IFNULL(N, '')) FROM Templates")))
             s.BindingNavigatorMoveFirstItem.PerformClick()
             Assert.Equal("5", s.cbxTemplatesN.Text)
